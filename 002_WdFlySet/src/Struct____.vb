@@ -1,0 +1,96 @@
+Option Explicit On
+''' <summary>
+''' One Boolean per Word field type, named after the WdFieldType member with the same suffix. A new
+''' instance has every flag False. This is a structure, so assigning it copies all flags, and a
+''' change to the copy never reaches the original.
+''' </summary>
+Public Structure Struct_域处理
+  Dim 域_FileSize As Boolean
+  Dim 域_FootnoteRef As Boolean
+  Dim 域_FormDropDown As Boolean
+  Dim 域_Formula As Boolean
+  Dim 域_GoToButton As Boolean
+  Dim 域_Hyperlink As Boolean
+  Dim 域_Import As Boolean
+  Dim 域_IncludePicture As Boolean
+  Dim 域_Index As Boolean
+  Dim 域_Info As Boolean
+  Dim 域_LastSavedBy As Boolean
+  Dim 域_ListNum As Boolean
+  Dim 域_MacroButton As Boolean
+  Dim 域_MergeField As Boolean
+  Dim 域_MergeRec As Boolean
+  Dim 域_MergeSeq As Boolean
+  Dim 域_Next As Boolean
+  Dim 域_NextIf As Boolean
+  Dim 域_NoteRef As Boolean
+  Dim 域_NumChars As Boolean
+  Dim 域_NumPages As Boolean
+  Dim 域_NumWords As Boolean
+  Dim 域_OCX As Boolean
+  Dim 域_Page As Boolean
+  Dim 域_PageRef As Boolean
+  Dim 域_Print As Boolean
+  Dim 域_PrintDate As Boolean
+  Dim 域_Private As Boolean
+  Dim 域_Quote As Boolean
+  Dim 域_Ref As Boolean
+  Dim 域_RefDoc As Boolean
+  Dim 域_RevisionNum As Boolean
+  Dim 域_SaveDate As Boolean
+  Dim 域_Section As Boolean
+  Dim 域_SectionPages As Boolean
+  Dim 域_Sequence As Boolean
+  Dim 域_Set As Boolean
+  Dim 域_SkipIf As Boolean
+  Dim 域_StyleRef As Boolean
+  Dim 域_Subject As Boolean
+  Dim 域_Subscriber As Boolean
+  Dim 域_Symbol As Boolean
+  Dim 域_Template As Boolean
+  Dim 域_Time As Boolean
+  Dim 域_Title As Boolean
+  Dim 域_TOA As Boolean
+  Dim 域_TOAEntry As Boolean
+  Dim 域_TOC As Boolean
+  Dim 域_TOCEntry As Boolean
+  Dim 域_UserAddress As Boolean
+  Dim 域_UserInitials As Boolean
+  Dim 域_UserName As Boolean
+  Dim 域_Addin As Boolean
+  Dim 域_Advance As Boolean
+  Dim 域_Ask As Boolean
+  Dim 域_Author As Boolean
+  Dim 域_AutoNum As Boolean
+  Dim 域_AutoNumLegal As Boolean
+  Dim 域_AutoNumOutline As Boolean
+  Dim 域_AutoText As Boolean
+  Dim 域_AutoTextList As Boolean
+  Dim 域_BarCode As Boolean
+  Dim 域_Comments As Boolean
+  Dim 域_Compare As Boolean
+  Dim 域_CreateDate As Boolean
+  Dim 域_Data As Boolean
+  Dim 域_Database As Boolean
+  Dim 域_Date As Boolean
+  Dim 域_DDE As Boolean
+  Dim 域_DDEAuto As Boolean
+  Dim 域_DocProperty As Boolean
+  Dim 域_DocVariable As Boolean
+  Dim 域_EditTime As Boolean
+  Dim 域_Embed As Boolean
+  Dim 域_Empty As Boolean
+  Dim 域_Expression As Boolean
+  Dim 域_FileName As Boolean
+  Dim 域_FillIn As Boolean
+  Dim 域_FormCheckBox As Boolean
+  Dim 域_FormTextInput As Boolean
+  Dim 域_Glossary As Boolean
+  Dim 域_HTMLActiveX As Boolean
+  Dim 域_If As Boolean
+  Dim 域_Include As Boolean
+  Dim 域_IncludeText As Boolean
+  Dim 域_IndexEntry As Boolean
+  Dim 域_KeyWord As Boolean
+  Dim 域_Link As Boolean
+End Structure
