@@ -57,7 +57,7 @@ Partial Public Class ClsSet
                     中文字体串 = mytable.Rows(index).Item(Style_字段索引(33)).ToString
                 Else : 中文字体串 = "宋体, 12pt"
                 End If
-                格式.Font_中文字体 = CType(conv.ConvertFromString(中文字体串), Font) '字段用逗号分隔
+                格式.Font_中文字体 = CType(conv.ConvertFromString(中文字体串), Drawing.Font) '字段用逗号分隔
                 ' The font string must be "name, size". Without a comma InStr gives 0, the length
                 ' becomes -1 and Mid throws, which ends in the outer Catch.
                 Dim 中文字体名 As String = Mid(中文字体串, 1, InStr(中文字体串, ",") - 1)
@@ -80,7 +80,7 @@ Partial Public Class ClsSet
                         Case Else
                             中文字体串 = 中文字体串.Replace(中文字体名, "宋体")
                     End Select
-                    格式.Font_中文字体 = CType(conv.ConvertFromString(中文字体串), Font) '一定放在这里，要动态变化，不要放到上面一起了
+                    格式.Font_中文字体 = CType(conv.ConvertFromString(中文字体串), Drawing.Font) '一定放在这里，要动态变化，不要放到上面一起了
                     格式.Word_Font = 读取Word字体格式(格式.Font_中文字体, 格式.Color_颜色, 格式.Str_Font_西文字体, 格式)
                 Else
                     'ST变量赋值到WORD变量上
@@ -92,7 +92,7 @@ Partial Public Class ClsSet
                     序号字体串 = mytable.Rows(index).Item(Style_字段索引(34)).ToString
                 Else : 序号字体串 = "宋体, 12pt"
                 End If
-                格式.Font_序号中文字体 = CType(conv.ConvertFromString(序号字体串), Font)
+                格式.Font_序号中文字体 = CType(conv.ConvertFromString(序号字体串), Drawing.Font)
                 Dim 序号字体名 As String = Mid(序号字体串, 1, InStr(序号字体串, ",") - 1)
                 ' Same substitution for the serial-number font, which is paired with its own
                 ' Western font.
@@ -110,7 +110,7 @@ Partial Public Class ClsSet
                             序号字体串 = 序号字体串.Replace(序号字体名, "宋体")
                     End Select
 
-                    格式.Font_序号中文字体 = CType(conv.ConvertFromString(序号字体串), Font)
+                    格式.Font_序号中文字体 = CType(conv.ConvertFromString(序号字体串), Drawing.Font)
 
                     格式.Word_序号Font = 读取Word字体格式(格式.Font_序号中文字体, 格式.Color_颜色, 格式.Str_Font_序号西文字体, 格式)
                 Else

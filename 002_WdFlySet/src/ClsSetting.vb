@@ -1,17 +1,10 @@
-Imports System.Windows.Forms
+﻿Imports System.Windows.Forms
 
 Partial Public Class ClsSet
     ''' <summary>
     ''' Each field holds the running counters and the check flag for one numbering style.
     ''' </summary>
-    Public 中文_第X篇, 中文_第X章, 中文_第X节, _
-           数字_2Ji, 数字_3Ji, 数字_4Ji, _
-           中文_一二三, 中文_单圆括号一二三, 中文_双圆括号一二三, 中文_双方括号一二三, _
-           数字_123, 数字_单圆括号123, 数字_双圆括号123, 数字_双方括号123, _
-           英文_ABC, 英文_单圆括号ABC, 英文_双圆括号ABC, 英文_双方括号ABC, _
-           特殊字符_圈123, 特殊字符_罗马123, _
-           中文_图标题, 英文_Fig, 中文_表标题, 英文_Tab, _
-           英文_小写abc, 英文_小写单圆括号abc, 英文_小写双圆括号abc, 英文_小写双方括号abc As Struct_自定义格式
+    Public 中文_第X篇 As Struct_自定义格式
     Public C_编号检查 As Struct_编号检查
 
     ''' <summary>

@@ -105,6 +105,12 @@ Public Structure Struct_自定义格式
   Dim Boolean_段落右对齐不处理 As Boolean
   Dim Boolean_段落居中对齐不处理 As Boolean
   Dim Boolean_段落小于等于设定字号不处理 As Boolean
+  ''' <summary>A numbered paragraph whose number runs on inside the paragraph is set as body text.</summary>
+  Dim Boolean_序号在段落中连续时设为正文 As Boolean
+  ''' <summary>A paragraph ending in punctuation is set as body text.</summary>
+  Dim Boolean_段尾有标点时设为正文 As Boolean
+  ''' <summary>Fields in the paragraph are checked before it is laid out.</summary>
+  Dim Boolean_是否检查域 As Boolean
   Dim Boolean_段落大于等于设定字号不处理 As Boolean
   Dim Boolean_段落包含1至2级大纲不处理 As Boolean
   ''' <summary>

@@ -119,6 +119,8 @@ Public Structure Struct_表格与图形处理
   Dim 处理虚边框表格智能对齐 As Boolean
   '取消虚边框表格文字环绕
   Dim 取消虚边框表格文字环绕 As Boolean
+  '虚边框表格自动调整
+  Dim 处理虚边框表格自动调整 As Boolean
   ''' <summary>
   ''' A separate Boolean from the four 处理虚边框表格 options above. Each of them can be set on its own.
   ''' </summary>

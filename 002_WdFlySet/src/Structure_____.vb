@@ -153,6 +153,7 @@ Public Structure Struct_企业化设置
     Public 一键处理_浮动式图形排版 As Boolean
     Public 一键处理_修正图文框 As Boolean
 
+    Public 一键处理_处理前清除所有大纲级别设置 As Boolean
     Public 一键处理_页面设置 As Boolean 'Doc.Sections.Item(IntSec).PageSetup
     Public 一键处理_设置脚注 As Boolean
     Public 一键处理_设置目录 As Boolean '目录设置，备用目录，非目录界面设置，各级目录，格式设置，参考附件Word4.1  WITH 目录界面进行格式设置

@@ -6,6 +6,7 @@ Public Enum E_快速设置模式
     自动模式 = 0
     宏模式 = 1
     清除模式 = 2
+    仅复制模式 = 3
 End Enum
 
 ''' <summary>

@@ -35,7 +35,7 @@ Partial Public Class Worker
                     ' step shows a fresh progress bar.
                     SharedState.ClassSettings.mController.SetPercent(0)
                     SharedState.ClassSettings.mController.设置总完成量(StringTable.Lookup.GetProcess(268100))
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094),
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094),
                    "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString,
                      StringTable.Lookup.GetProcess(152738), "", 2,
                      SharedState.ClassSettings.Col_重要颜色)
@@ -55,7 +55,7 @@ Partial Public Class Worker
                             Else
                                 ' After the user confirms, the row uses the same prefix as the
                                 ' rows for skipped steps, not the prefix used when a step runs.
-                                SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094),
+                                SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094),
                                      "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString,
                                      StringTable.Lookup.GetProcess(273170), "", 2,
                                       SharedState.ClassSettings.Col_重要颜色)
@@ -70,7 +70,7 @@ Partial Public Class Worker
                             If x = MsgBoxResult.No Then
                                 GoTo 收尾
                             Else
-                                SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094),
+                                SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094),
                                                                 "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString,
                                                                 StringTable.Lookup.GetProcess(273302), "", 2,
                                                                  SharedState.ClassSettings.Col_重要颜色)
@@ -80,7 +80,7 @@ Partial Public Class Worker
                 Else
                     ' When the hidden/white check is off, step 1 is still logged, using the prefix
                     ' for skipped steps.
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094),
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094),
                         "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString,
                        StringTable.Lookup.GetProcess(152738), "", 2,
                         SharedState.ClassSettings.Col_重要颜色)
@@ -99,11 +99,11 @@ Partial Public Class Worker
                 If .C_企业化设置.一键处理_清除批注 Then
                     SharedState.ClassSettings.mController.SetPercent(0)
                     SharedState.ClassSettings.mController.设置总完成量(StringTable.Lookup.GetProcess(268100))
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(68772), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(68772), "", 2, SharedState.ClassSettings.Col_重要颜色)
                     ClearComments(True)
 
                 Else
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(68772), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(68772), "", 2, SharedState.ClassSettings.Col_重要颜色)
                 End If
                 i = i + 1
                 If SharedState.ClassSettings.mController.Running = False Then
@@ -115,10 +115,10 @@ Partial Public Class Worker
                     '接受修订
                     SharedState.ClassSettings.mController.SetPercent(0)
                     SharedState.ClassSettings.mController.设置总完成量(StringTable.Lookup.GetProcess(268100))
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(68906), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(68906), "", 2, SharedState.ClassSettings.Col_重要颜色)
                     AcceptRevisions(True)
                 Else
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(68906), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(68906), "", 2, SharedState.ClassSettings.Col_重要颜色)
                 End If
                 i = i + 1
                 If SharedState.ClassSettings.mController.Running = False Then
@@ -131,10 +131,10 @@ Partial Public Class Worker
                 If .C_企业化设置.一键处理_自动编号转文本编号 And SharedState.ClassSettings.Chk_自定编号转文本编号 = False Then
                     SharedState.ClassSettings.mController.SetPercent(0)
                     SharedState.ClassSettings.mController.设置总完成量(StringTable.Lookup.GetProcess(268100))
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(26440), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(26440), "", 2, SharedState.ClassSettings.Col_重要颜色)
                     ListNumbersToText(True)
                 Else
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(26440), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(26440), "", 2, SharedState.ClassSettings.Col_重要颜色)
                 End If
                 i = i + 1
                 If SharedState.ClassSettings.mController.Running = False Then
@@ -144,11 +144,11 @@ Partial Public Class Worker
                 If .C_企业化设置.一键处理_域转文本 Then
                     SharedState.ClassSettings.mController.SetPercent(0)
                     SharedState.ClassSettings.mController.设置总完成量(StringTable.Lookup.GetProcess(268100))
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(69040), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(69040), "", 2, SharedState.ClassSettings.Col_重要颜色)
                     FieldsToText(True)
 
                 Else
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(69040), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(69040), "", 2, SharedState.ClassSettings.Col_重要颜色)
                 End If
                 i = i + 1
                 If SharedState.ClassSettings.mController.Running = False Then
@@ -158,10 +158,10 @@ Partial Public Class Worker
                 If .C_企业化设置.一键处理_取消超级链接 Then
                     SharedState.ClassSettings.mController.SetPercent(0)
                     SharedState.ClassSettings.mController.设置总完成量(StringTable.Lookup.GetProcess(268100))
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(69220), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(69220), "", 2, SharedState.ClassSettings.Col_重要颜色)
                     RemoveHyperlinks(True)
                 Else
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(69220), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(69220), "", 2, SharedState.ClassSettings.Col_重要颜色)
                 End If
                 i = i + 1
                 If SharedState.ClassSettings.mController.Running = False Then
@@ -171,10 +171,10 @@ Partial Public Class Worker
                 If .C_企业化设置.一键处理_清除分隔符 Then
                     SharedState.ClassSettings.mController.SetPercent(0)
                     SharedState.ClassSettings.mController.设置总完成量(StringTable.Lookup.GetProcess(268100))
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(69430), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(69430), "", 2, SharedState.ClassSettings.Col_重要颜色)
                     ClearSeparators(True)
                 Else
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(69430), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(69430), "", 2, SharedState.ClassSettings.Col_重要颜色)
                 End If
                 i = i + 1
                 If SharedState.ClassSettings.mController.Running = False Then
@@ -185,10 +185,10 @@ Partial Public Class Worker
                 If .C_企业化设置.一键处理_清除段首尾空格 Then
                     SharedState.ClassSettings.mController.SetPercent(0)
                     SharedState.ClassSettings.mController.设置总完成量(StringTable.Lookup.GetProcess(268100))
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(69638), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(69638), "", 2, SharedState.ClassSettings.Col_重要颜色)
                     TrimParagraphSpaces()
                 Else
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(69638), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(69638), "", 2, SharedState.ClassSettings.Col_重要颜色)
                 End If
                 i = i + 1
                 If SharedState.ClassSettings.mController.Running = False Then
@@ -203,11 +203,11 @@ Partial Public Class Worker
                         SharedState.ClassSettings.mController.SetPercent(0)
                         SharedState.ClassSettings.mController.设置总完成量(StringTable.Lookup.GetProcess(268100))
 
-                        SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(69820), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                        SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(69820), "", 2, SharedState.ClassSettings.Col_重要颜色)
                         RemoveEmptyParagraphs(True)
                     End If
                 Else
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(69820), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(69820), "", 2, SharedState.ClassSettings.Col_重要颜色)
                 End If
                 i = i + 1
                 If SharedState.ClassSettings.mController.Running = False Then
@@ -217,10 +217,10 @@ Partial Public Class Worker
                 If .C_企业化设置.一键处理_浮动式图形转嵌入式图形 Then
                     SharedState.ClassSettings.mController.SetPercent(0)
                     SharedState.ClassSettings.mController.设置总完成量(StringTable.Lookup.GetProcess(268100))
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(272882), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(272882), "", 2, SharedState.ClassSettings.Col_重要颜色)
                     FloatingToInline()
                 Else
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(272882), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(272882), "", 2, SharedState.ClassSettings.Col_重要颜色)
                 End If
                 i = i + 1
                 If SharedState.ClassSettings.mController.Running = False Then
@@ -233,14 +233,14 @@ Partial Public Class Worker
                     ' Only the logged label depends on the selection-only flag. ResetBodyFormat is
                     ' handed Rng_选择范围 in both cases.
                     If SharedState.ClassSettings.Chk_限于选定区域 = False Then
-                        SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(203328), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                        SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(203328), "", 2, SharedState.ClassSettings.Col_重要颜色)
                     Else
-                        SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(273318), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                        SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(273318), "", 2, SharedState.ClassSettings.Col_重要颜色)
                     End If
 
                     ResetBodyFormat(SharedState.ClassSettings.C_选择区域.Rng_选择范围, True)
                 Else
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(203328), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(203328), "", 2, SharedState.ClassSettings.Col_重要颜色)
                 End If
                 i = i + 1
                 If SharedState.ClassSettings.mController.Running = False Then
@@ -253,10 +253,10 @@ Partial Public Class Worker
                 If .C_企业化设置.一键处理_页面设置 Then
                     SharedState.ClassSettings.mController.SetPercent(0)
                     SharedState.ClassSettings.mController.设置总完成量(StringTable.Lookup.GetProcess(268100))
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(273372), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(273372), "", 2, SharedState.ClassSettings.Col_重要颜色)
                     ApplyPageSetup()
                 Else
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(273372), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(273372), "", 2, SharedState.ClassSettings.Col_重要颜色)
                 End If
                 i = i + 1
                 If SharedState.ClassSettings.mController.Running = False Then
@@ -268,10 +268,10 @@ Partial Public Class Worker
                 If .C_企业化设置.一键处理_段落排版 Then
                     SharedState.ClassSettings.mController.SetPercent(0)
                     SharedState.ClassSettings.mController.设置总完成量(StringTable.Lookup.GetProcess(268100))
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(107208), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(107208), "", 2, SharedState.ClassSettings.Col_重要颜色)
                     FormatParagraphs()
                 Else
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(107208), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(107208), "", 2, SharedState.ClassSettings.Col_重要颜色)
                 End If
                 i = i + 1
                 If SharedState.ClassSettings.mController.Running = False Then
@@ -286,13 +286,13 @@ Partial Public Class Worker
                     ' formatting on, only a row with its own prefix is logged and no table call is
                     ' made here.
                     If .C_企业化设置.一键处理_段落排版 Then
-                        SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(273388) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(107330), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                        SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(273388) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(107330), "", 2, SharedState.ClassSettings.Col_重要颜色)
                     Else
-                        SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(107330), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                        SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(107330), "", 2, SharedState.ClassSettings.Col_重要颜色)
                         FormatTables()
                     End If
                 Else
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(107330), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(107330), "", 2, SharedState.ClassSettings.Col_重要颜色)
                 End If
                 i = i + 1
                 If SharedState.ClassSettings.mController.Running = False Then
@@ -304,21 +304,21 @@ Partial Public Class Worker
                 If .C_企业化设置.一键处理_嵌入式图形及公式排版 Then
                     SharedState.ClassSettings.mController.SetPercent(0)
                     SharedState.ClassSettings.mController.设置总完成量(StringTable.Lookup.GetProcess(268100))
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(273402), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(273402), "", 2, SharedState.ClassSettings.Col_重要颜色)
                     FormatInlineShapes()
                     SharedState.ClassSettings.mController.SetPercent(0)
                     SharedState.ClassSettings.mController.设置总完成量(StringTable.Lookup.GetProcess(268100))
                     FormatEquations(False, True, True)
                 Else
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(273402), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(273402), "", 2, SharedState.ClassSettings.Col_重要颜色)
                 End If
                 If .C_企业化设置.一键处理_修正图文框 Then
                     SharedState.ClassSettings.mController.SetPercent(0)
                     SharedState.ClassSettings.mController.设置总完成量(StringTable.Lookup.GetProcess(268100))
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(69970), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(69970), "", 2, SharedState.ClassSettings.Col_重要颜色)
                     FixFrames(True)
                 Else
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(69970), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(69970), "", 2, SharedState.ClassSettings.Col_重要颜色)
                 End If
                 ' Inline shapes, equations and frames all share one step number, because there is
                 ' no increment between them. With this layout the twenty increments line up with j
@@ -332,10 +332,10 @@ Partial Public Class Worker
                 If .C_企业化设置.一键处理_浮动式图形排版 Then
                     SharedState.ClassSettings.mController.SetPercent(0)
                     SharedState.ClassSettings.mController.设置总完成量(StringTable.Lookup.GetProcess(268100))
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(107342), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(107342), "", 2, SharedState.ClassSettings.Col_重要颜色)
                     FormatFloatingShapes()
                 Else
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(107342), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(107342), "", 2, SharedState.ClassSettings.Col_重要颜色)
                 End If
                 i = i + 1
                 If SharedState.ClassSettings.mController.Running = False Then
@@ -347,10 +347,10 @@ Partial Public Class Worker
                 If .C_企业化设置.一键处理_页面设置 Then
                     SharedState.ClassSettings.mController.SetPercent(0)
                     SharedState.ClassSettings.mController.设置总完成量(StringTable.Lookup.GetProcess(268100))
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(273426), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(273426), "", 2, SharedState.ClassSettings.Col_重要颜色)
                     FinishPageSetup()
                 Else
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(273426), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(273426), "", 2, SharedState.ClassSettings.Col_重要颜色)
                 End If
                 i = i + 1
                 If SharedState.ClassSettings.mController.Running = False Then
@@ -361,10 +361,10 @@ Partial Public Class Worker
                 If .C_企业化设置.一键处理_设置脚注 Then
                     SharedState.ClassSettings.mController.SetPercent(0)
                     SharedState.ClassSettings.mController.设置总完成量(StringTable.Lookup.GetProcess(268100))
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(153168), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(153168), "", 2, SharedState.ClassSettings.Col_重要颜色)
                     FormatFootnotes()
                 Else
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(153168), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(153168), "", 2, SharedState.ClassSettings.Col_重要颜色)
                 End If
                 i = i + 1
                 If SharedState.ClassSettings.mController.Running = False Then
@@ -376,7 +376,7 @@ Partial Public Class Worker
                 If .C_企业化设置.一键处理_表格排版 And .C_表格与图形处理.跨页表格标题行重复 Then
                     SharedState.ClassSettings.mController.SetPercent(0)
                     SharedState.ClassSettings.mController.设置总完成量(StringTable.Lookup.GetProcess(268100))
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(273442), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(273442), "", 2, SharedState.ClassSettings.Col_重要颜色)
                     ' The browse mode is set on the shared settings before RepeatTableHeaders is
                     ' called. The value is left in place after the run.
                     .C_表格与图形处理.表格浏览模式 = WdFlySet.E_表格浏览或调整模式.设置所有跨页表格首行为标题并重复
@@ -393,13 +393,13 @@ Partial Public Class Worker
                     ' When processing is limited to a selection, the table of contents is never
                     ' built. Only a skipped-style row with its own label is logged.
                     If .Chk_限于选定区域 = False Then
-                        SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(152658), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                        SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272834) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(152658), "", 2, SharedState.ClassSettings.Col_重要颜色)
                         BuildTableOfContents()
                     Else
-                        SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(273468), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                        SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(273468), "", 2, SharedState.ClassSettings.Col_重要颜色)
                     End If
                 Else
-                    SharedState.ClassSettings.mController.排版ListView(.Count_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(152658), "", 2, SharedState.ClassSettings.Col_重要颜色)
+                    SharedState.ClassSettings.mController.排版ListView(.Cout_PB, StringTable.Lookup.GetProcess(60094), "", StringTable.Lookup.GetProcess(272848) & i.ToString & StringTable.Lookup.GetProcess(114720) & j.ToString, StringTable.Lookup.GetProcess(152658), "", 2, SharedState.ClassSettings.Col_重要颜色)
                 End If
                 i = i + 1
                 If SharedState.ClassSettings.mController.Running = False Then

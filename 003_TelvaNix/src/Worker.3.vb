@@ -115,14 +115,14 @@ Partial Public Class Worker
         Catch ex As Exception
             ' Any failure during detection, including a short settings string, skips all header
             ' and footer work.
-            mController.排版ListView(Count_PB, "●", "", WdFlySet.Win32Api.mGetStr_网络服务器连接出错请稍后重试(), "■■错误0：遍历所有节，获取来源节和目标节，其他功能也会收到同样错误：", "", 7, Col_警告颜色)
+            mController.排版ListView(Cout_PB, "●", "", WdFlySet.Win32Api.mGetStr_网络服务器连接出错请稍后重试(), "■■错误0：遍历所有节，获取来源节和目标节，其他功能也会收到同样错误：", "", 7, Col_警告颜色)
             Exit Sub
         End Try
 
         ' Zero means the end section was missing or not numeric in the settings, so no section is
         ' processed.
         If 预设末节号 = 0 Then
-            mController.排版ListView(Count_PB, "●", "", WdFlySet.Win32Api.mGetStr_网络服务器连接出错请稍后重试(), "■■错误1：首节页眉页脚的设置要求未配置", "", 7, Col_警告颜色)
+            mController.排版ListView(Cout_PB, "●", "", WdFlySet.Win32Api.mGetStr_网络服务器连接出错请稍后重试(), "■■错误1：首节页眉页脚的设置要求未配置", "", 7, Col_警告颜色)
         Else
             mController.SetPercent(0)
             mController.Display("预设正文末节号" & 预设末节号 & "正文起始章号" & SS1来源 & "，章节结束章号" & SS2修改 & "。")
@@ -283,7 +283,7 @@ Partial Public Class Worker
                         ' sections are reported with warning colour whatever their content.
                         If .PageSetup.PageHeight <= .PageSetup.PageWidth Then
                             If .Range.Characters.Count > 12 Then
-                                mController.排版ListView(Count_PB, "章节结束", .Index.ToString, sFY, "" & _
+                                mController.排版ListView(Cout_PB, "章节结束", .Index.ToString, sFY, "" & _
                                 "EPSFY" & .Index & "  页脚文本:" & .Footers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).Range.Text & "  建立链接：" & .Footers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).LinkToPrevious & _
                                 vbCr & "EPSTX  页眉文本：" & .Headers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).Range.Text & "  建立链接：" & .Headers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).LinkToPrevious & _
                                 vbCr & "EPRowJP  分栏数" & .PageSetup.TextColumns.Count & "  差异显示" & .PageSetup.OddAndEvenPagesHeaderFooter & "  首页不同" & .PageSetup.DifferentFirstPageHeaderFooter & _
@@ -291,7 +291,7 @@ Partial Public Class Worker
                             Else
                                 ' This page number comes from wherever the selection's end
                                 ' currently sits, not from this section.
-                                mController.排版ListView(Count_PB, "章节结束", oWORD.Selection.Information(Word.WdInformation.wdActiveEndPageNumber).ToString, sFY, "" & _
+                                mController.排版ListView(Cout_PB, "章节结束", oWORD.Selection.Information(Word.WdInformation.wdActiveEndPageNumber).ToString, sFY, "" & _
                                 "EPSFY" & .Index & "  页脚文本:" & .Footers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).Range.Text & "  建立链接：" & .Footers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).LinkToPrevious & _
                                 vbCr & "EPSTX  页眉文本：" & .Headers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).Range.Text & "  建立链接：" & .Headers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).LinkToPrevious & _
                                 vbCr & "EPRowJP  分栏数" & .PageSetup.TextColumns.Count & "  差异显示" & .PageSetup.OddAndEvenPagesHeaderFooter & "  首页不同" & .PageSetup.DifferentFirstPageHeaderFooter & _
@@ -305,27 +305,27 @@ Partial Public Class Worker
                             ' configured length. Otherwise it is marked as unprocessed.
                             If .Range.Characters.First.Text = C_章与节.章识别首字 Then
                                 If sFY.Length <= 中文_第X章.Len_判断长度 Then
-                                    mController.排版ListView(Count_PB, "章节结束", .Index.ToString, sFY, "" & _
+                                    mController.排版ListView(Cout_PB, "章节结束", .Index.ToString, sFY, "" & _
                                     "EPSFY" & .Index & "  页脚文本:" & .Footers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).Range.Text & "  建立链接：" & .Footers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).LinkToPrevious & _
                                     vbCr & "EPSTX  页眉文本：" & .Headers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).Range.Text & "  建立链接：" & .Headers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).LinkToPrevious & _
                                     vbCr & "EPRowJP  分栏数" & .PageSetup.TextColumns.Count & "  差异显示" & .PageSetup.OddAndEvenPagesHeaderFooter & "  首页不同" & .PageSetup.DifferentFirstPageHeaderFooter & _
                                     vbCr & " 第节 ", "", 111, 中文_第X章.Color_颜色)
                                 Else
-                                    mController.排版ListView(Count_PB, "章节结束", .Index.ToString, sFY, "" & _
+                                    mController.排版ListView(Cout_PB, "章节结束", .Index.ToString, sFY, "" & _
                                     "EPSFY" & .Index & "  页脚文本:" & .Footers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).Range.Text & "  建立链接：" & .Footers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).LinkToPrevious & _
                                     vbCr & "EPSTX  页眉文本：" & .Headers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).Range.Text & "  建立链接：" & .Headers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).LinkToPrevious & _
                                     vbCr & "EPRowJP  分栏数" & .PageSetup.TextColumns.Count & "  差异显示" & .PageSetup.OddAndEvenPagesHeaderFooter & "  首页不同" & .PageSetup.DifferentFirstPageHeaderFooter & _
                                     vbCr & " 第节 ", "", 1, Col_未处理颜色)
                                 End If
                             Else
-                                mController.排版ListView(Count_PB, "章节结束", .Index.ToString, sFY, "" & _
+                                mController.排版ListView(Cout_PB, "章节结束", .Index.ToString, sFY, "" & _
                                 "EPSFY" & .Index & "  页脚文本:" & .Footers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).Range.Text & "  建立链接：" & .Footers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).LinkToPrevious & _
                                 vbCr & "EPSTX  页眉文本：" & .Headers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).Range.Text & "  建立链接：" & .Headers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).LinkToPrevious & _
                                 vbCr & "EPRowJP  分栏数" & .PageSetup.TextColumns.Count & "  差异显示" & .PageSetup.OddAndEvenPagesHeaderFooter & "  首页不同" & .PageSetup.DifferentFirstPageHeaderFooter & _
                                 vbCr & " 第节 ", "", 111, Col_默认颜色)
                             End If
                         Else
-                            mController.排版ListView(Count_PB, "章节结束", .Index.ToString, sFY, "" & _
+                            mController.排版ListView(Cout_PB, "章节结束", .Index.ToString, sFY, "" & _
                             "EPSFY" & .Index & "  页脚文本:" & .Footers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).Range.Text & "  建立链接：" & .Footers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).LinkToPrevious & _
                             vbCr & "EPSTX  页眉文本：" & .Headers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).Range.Text & "  建立链接：" & .Headers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).LinkToPrevious & _
                             vbCr & "EPRowJP  分栏数" & .PageSetup.TextColumns.Count & "  差异显示" & .PageSetup.OddAndEvenPagesHeaderFooter & "  首页不同" & .PageSetup.DifferentFirstPageHeaderFooter & _
@@ -335,7 +335,7 @@ Partial Public Class Worker
                 Catch ex As Exception
                     ' One failing section is logged and skipped, and the remaining sections are
                     ' still processed.
-                    mController.排版ListView(Count_PB, ex.Message & "跳过设置页眉页脚文本，不影响其他步骤排版", i.ToString, "设置页眉页脚文本", "", "", 7, Col_警告颜色)
+                    mController.排版ListView(Cout_PB, ex.Message & "跳过设置页眉页脚文本，不影响其他步骤排版", i.ToString, "设置页眉页脚文本", "", "", 7, Col_警告颜色)
                 End Try
             Next
             ' Afterwards the cursor goes back to the start of the document and print view is

@@ -21,11 +21,11 @@ Partial Public Class OneKey
 
         Dim mTables As Word.Tables
 
-        WFS.PreviousObj.PrevTableLastRow_IsDo = False
-        WFS.PreviousObj.PrevTableLastRow_Title = 0
+        WFS.PreviousObj.BolTableLastRow_IsDo = False
+        WFS.PreviousObj.intTableLastRow_Title = 0
         '判断选择区域，设置处理范围
         mTables = WFS.C_选择区域.Rng_选择范围.Tables
-        If (WFS.Chk_SelectRange Or WFS.Chk_一键处理) Then '选择区域处理（含整篇处理）
+        If (WFS.Chk_éäºéå®åºå Or WFS.Chk_一键处理) Then '选择区域处理（含整篇处理）
             I = WFS.C_选择区域.Rng_前部范围.Tables.Count
             tCount_表格 = WFS.C_选择区域.Rng_前部范围.Tables.Count + WFS.C_选择区域.Rng_选择范围.Tables.Count
             '注意数量修正
@@ -107,7 +107,7 @@ Partial Public Class OneKey
                     ' Skips the paragraph above when the previous table already took it as its
                     ' line below. This happens when two tables are separated by a single
                     ' paragraph.
-                    If Fc_Tab > .PreviousObj.PrevTableLastRow_Title Or (Not .PreviousObj.PrevTableLastRow_IsDo) Then
+                    If Fc_Tab > .PreviousObj.intTableLastRow_Title Or (Not .PreviousObj.BolTableLastRow_IsDo) Then
                         ' A count of 1 is only the paragraph mark, so empty paragraphs are never
                         ' treated as captions.
                         If Rng_上一行首段落.Characters.Count > 1 Then '段落中存在判断标识文字
@@ -132,7 +132,7 @@ Partial Public Class OneKey
                             ' The line two above is taken only when it does not end in a mark from
                             ' Str_段尾标点 and lies past the previous table's line below. Fc_Hz = 0
                             ' means it starts the document.
-                            If InStr(WFS.表格_副标题栏2.Str_段尾标点, Rng_上一行尾段落.Characters(Rng_上一行尾段落.Characters.Count - 1).Text) = 0 And (Fc_Hz > .PreviousObj.PrevTableLastRow_Title Or Fc_Hz = 0 Or (Not .PreviousObj.PrevTableLastRow_IsDo)) Then '非段尾标点并且要求行列号递进
+                            If InStr(WFS.表格_副标题栏2.Str_段尾标点, Rng_上一行尾段落.Characters(Rng_上一行尾段落.Characters.Count - 1).Text) = 0 And (Fc_Hz > .PreviousObj.intTableLastRow_Title Or Fc_Hz = 0 Or (Not .PreviousObj.BolTableLastRow_IsDo)) Then '非段尾标点并且要求行列号递进
                                 If Rng_上一行尾段落.Characters.First.Text = Me.WFS.C_R3.Str_表 Or Rng_上一行尾段落.Characters(Rng_上一行尾段落.Characters.Count - 1).Text = Me.WFS.C_R3.Str_表 Then '段落中存在判断标识文字
                                     If 指定段落表格标题处理(.C_表格与图形处理.Bol_表格主标题处理, Rng_上一行尾段落, Split(WFS.C_R3.Str_表, ","), Me.WFS.中文_表标题, .C_表格与图形处理.表格主标题对齐方式, Split(Me.WFS.表格_单位.Str_特征字符串, ","), False) Then
                                     End If
@@ -157,13 +157,13 @@ Partial Public Class OneKey
                                 .ParagraphFormat.KeepWithNext = True
                             End With
                         End With
-                        .PreviousObj.PrevTableLastRow_IsDo = True
+                        .PreviousObj.BolTableLastRow_IsDo = True
                     Else
-                        .PreviousObj.PrevTableLastRow_IsDo = False
+                        .PreviousObj.BolTableLastRow_IsDo = False
                     End If
                     ' Recorded even when nothing was styled. The next table honours it only while
-                    ' PrevTableLastRow_IsDo is True.
-                    .PreviousObj.PrevTableLastRow_Title = Rng_下一行首段落.Start '记录本行序号
+                    ' BolTableLastRow_IsDo is True.
+                    .PreviousObj.intTableLastRow_Title = Rng_下一行首段落.Start '记录本行序号
                 End With
             End If
             rng_表格标题前部 = Nothing

@@ -66,15 +66,15 @@ Partial Public Class OneKey
                     ' Only paragraphs starting at or after the position stored for the
                     ' previous table are examined. This keeps text that follows that table
                     ' from being pulled to this one as a caption.
-                    If MyP1.Start >= WFS.PreviousObj.PrevTableLastRow_Page And WFS.C_表格与图形处理.Int_表格自动分页标题最大段落数 > 0 Then
+                    If MyP1.Start >= WFS.PreviousObj.intTableLastRow_Page And WFS.C_表格与图形处理.Int_表格自动分页标题最大段落数 > 0 Then
                         str_标题行 = 表格自动分页标题行设置(MyP1, MyKeyW, 1)
                         ' Length 4 means paragraph 1 returned exactly "前1段;" (kept) or "×1段;"
                         ' (cleared), and length 8 is the same test for two entries. Any other
                         ' result stops the walk, so a paragraph is handled only when the one
                         ' nearer the table qualified.
-                        If MyP2.Start >= WFS.PreviousObj.PrevTableLastRow_Page And str_标题行.Length = 4 And WFS.C_表格与图形处理.Int_表格自动分页标题最大段落数 > 1 Then
+                        If MyP2.Start >= WFS.PreviousObj.intTableLastRow_Page And str_标题行.Length = 4 And WFS.C_表格与图形处理.Int_表格自动分页标题最大段落数 > 1 Then
                             str_标题行 = str_标题行 & 表格自动分页标题行设置(MyP2, MyKeyW, 2)
-                            If MyP3.Start >= WFS.PreviousObj.PrevTableLastRow_Page And str_标题行.Length = 8 And WFS.C_表格与图形处理.Int_表格自动分页标题最大段落数 > 2 Then
+                            If MyP3.Start >= WFS.PreviousObj.intTableLastRow_Page And str_标题行.Length = 8 And WFS.C_表格与图形处理.Int_表格自动分页标题最大段落数 > 2 Then
                                 str_标题行 = str_标题行 & 表格自动分页标题行设置(MyP3, MyKeyW, 3)
                             End If
                         End If
@@ -82,7 +82,7 @@ Partial Public Class OneKey
 
                     ' Stores the start of the paragraph after this table for the next call.
                     ' Borderless tables return earlier and leave it unchanged.
-                    WFS.PreviousObj.PrevTableLastRow_Page = MyP4.Start
+                    WFS.PreviousObj.intTableLastRow_Page = MyP4.Start
 
                     If VS_表格分页_设置与下段同页 = True Then
                         If WFS.C_表格与图形处理.Int_表格自动分页表格内设置行数 > 0 Then

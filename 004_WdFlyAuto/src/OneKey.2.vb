@@ -26,7 +26,7 @@ Partial Public Class OneKey
             End With
             Dim PreRng As Integer = -1
             Dim TableIndex As Integer
-            If WFS.Chk_SelectRange Then
+            If WFS.Chk_éäºéå®åºå Then
                 ' Counting starts from the tables before the selection, so reported table numbers
                 ' match their order in the whole document.
                 TableIndex = WFS.C_选择区域.Rng_前部范围.Tables.Count
@@ -34,7 +34,7 @@ Partial Public Class OneKey
                 TableIndex = 0
             End If
             With WFS  '重置上个歧义段落的范围，让它可以复用
-                .PreviousObj.PrevRangStart = -1
+                .PreviousObj.intStart = -1
                 .PreviousObj.Bol歧义编号数字_123 = False
                 .PreviousObj.Bol歧义编号中文_一二三 = False
                 .PreviousObj.Bol歧义编号中文_双圆括号一二三 = False
@@ -144,7 +144,7 @@ Partial Public Class OneKey
                                     Case 16 To 32, 255, -24156, -24159  '段前空格
                                         ' Marking this paragraph as the reference start prevents
                                         ' the body style from being applied at the end.
-                                        WFS.PreviousObj.PrevRangStart = .Range.Paragraphs(1).Range.Start
+                                        WFS.PreviousObj.intStart = .Range.Paragraphs(1).Range.Start
                                         WFS.mController.排版ListView(WFS.Cout_PB, "段前空格", .Information(WdInformation.wdActiveEndPageNumber).ToString, Left(myRange.Text, 15), "未处理，Asc={" & First_ASC & "},请检查该段落（预处理工具清除段首尾空格）", "", 4, WFS.Col_未处理颜色)
                                     Case 48 To 57 '以数字123开始的可能情况
                                         ' The loop stops before the paragraph mark. This keeps the
@@ -258,7 +258,7 @@ Partial Public Class OneKey
                                 End Select
 
                                 '最后判断一下之前是否有图片或公式,没有才设置为普通正文  
-                                If WFS.PreviousObj.PrevRangStart < .Range.Paragraphs(1).Range.Start AndAlso Not WFS.Chk_主要标题排版 Then
+                                If WFS.PreviousObj.intStart < .Range.Paragraphs(1).Range.Start AndAlso Not WFS.Chk_主要标题排版 Then
                                     Style_设置字体和段落格式(myRange, WFS.数字_5Ji)
                                 End If
 
@@ -406,8 +406,8 @@ Partial Public Class OneKey
                         End If  '其他情况不予处理，比如大段的浮动式图形
                     End If
                 End If
-                WFS.PreviousObj.PrevRangStart = .Start  '非标题羡慕冲突问题的图片位置才会转变为基准点
-                WFS.PreviousObj.PrevStyle = WFS.嵌入式图形  '记录最新格式作为后段序号冲突判断基础
+                WFS.PreviousObj.intStart = .Start  '非标题羡慕冲突问题的图片位置才会转变为基准点
+                WFS.PreviousObj.Styleä½¿ç¨æ ¼å¼ = WFS.嵌入式图形  '记录最新格式作为后段序号冲突判断基础
                 ' Duplicate keeps a separate Range, so later changes to lsRange do not move the
                 ' recorded position.
                 WFS.PreviousObj.Rng歧义编号范围 = lsRange.Duplicate '记录最新位置，用于二步处理

@@ -26,7 +26,7 @@ Partial Public Class OneKey
             vPos = 0
             vBackspaceslength = 0
             vEndPostion = WFS.C_选择区域.Rng_选择范围.End
-            If WFS.Chk_SelectRange = True Then
+            If WFS.Chk_éäºéå®åºå = True Then
                 vSelRangeTableCount = WFS.C_选择区域.Rng_前部范围.Tables.Count
             Else
                 vSelRangeTableCount = 0
@@ -34,7 +34,7 @@ Partial Public Class OneKey
             With WFS
                 ' Clears the state carried between paragraphs so nothing from an earlier run
                 ' affects this one.
-                .PreviousObj.PrevRangStart = -1
+                .PreviousObj.intStart = -1
                 .PreviousObj.Bol歧义编号数字_123 = False
                 .PreviousObj.Bol歧义编号中文_一二三 = False
                 .PreviousObj.Bol歧义编号中文_双圆括号一二三 = False
@@ -179,13 +179,13 @@ Partial Public Class OneKey
             vPos = 0
             bTemp1 = 0
             vEndPostion = WFS.C_选择区域.Rng_选择范围.End
-            If WFS.Chk_SelectRange = True Then
+            If WFS.Chk_éäºéå®åºå = True Then
                 vSelRangeTableCount = WFS.C_选择区域.Rng_前部范围.Tables.Count
             Else
                 vSelRangeTableCount = 0
             End If
             With WFS
-                .PreviousObj.PrevRangStart = -1
+                .PreviousObj.intStart = -1
                 .PreviousObj.Bol歧义编号数字_123 = False
                 .PreviousObj.Bol歧义编号中文_一二三 = False
                 .PreviousObj.Bol歧义编号中文_双圆括号一二三 = False

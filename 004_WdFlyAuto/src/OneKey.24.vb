@@ -43,16 +43,16 @@ Partial Public Class OneKey
             TempAil = Asc(WFS.C_R3.Str_第)
             ' When only a selection is processed, table numbering continues from the tables in
             ' Rng_前部范围, so logged table numbers count those first.
-            If WFS.Chk_SelectRange Then
+            If WFS.Chk_éäºéå®åºå Then
                 mCount = WFS.C_选择区域.Rng_前部范围.Tables.Count
             Else
                 mCount = 0
             End If
             '初始化PreviousObj
             With WFS
-                ' With -1, the first paragraph's Start is always above PrevRangStart, so the check
+                ' With -1, the first paragraph's Start is always above intStart, so the check
                 ' before default body formatting passes for it.
-                .PreviousObj.PrevRangStart = -1
+                .PreviousObj.intStart = -1
                 .PreviousObj.Bol歧义编号数字_123 = False
                 .PreviousObj.Bol歧义编号中文_一二三 = False
                 .PreviousObj.Bol歧义编号中文_双圆括号一二三 = False
@@ -258,10 +258,10 @@ Partial Public Class OneKey
                                 End If
 
                                 ' Default body formatting applies only when neither heading-only
-                                ' option is set. It is also skipped when PrevRangStart is at or
+                                ' option is set. It is also skipped when intStart is at or
                                 ' past this paragraph's start.
                                 If Not WFS.Chk_主要标题排版 And Not WFS.Chk_所有标题排版 Then
-                                    If WFS.PreviousObj.PrevRangStart < .Start Then
+                                    If WFS.PreviousObj.intStart < .Start Then
                                         Call Style_设置字体和段落格式(myRange, WFS.数字_5Ji)
                                     End If
                                 End If

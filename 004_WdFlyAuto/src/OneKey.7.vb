@@ -326,10 +326,10 @@ Partial Public Class OneKey
                 ' Formatting and the record of the previous style happen only when lsRange starts
                 ' after the last recorded start, so a position is not formatted twice by this
                 ' path.
-                If WFS.PreviousObj.PrevRangStart < .Start Then
+                If WFS.PreviousObj.intStart < .Start Then
                     Style_设置字体和段落格式(lsRange, WFS.数字_5Ji)
-                    WFS.PreviousObj.PrevStyle = 使用格式
-                    WFS.PreviousObj.PrevRangStart = .Start
+                    WFS.PreviousObj.Styleä½¿ç¨æ ¼å¼ = 使用格式
+                    WFS.PreviousObj.intStart = .Start
                 End If
 
             Catch ex As Exception
@@ -419,11 +419,11 @@ Partial Public Class OneKey
 
                 '######################################################结束处理63303 19个 自定义符号集＊1
 
-                If WFS.PreviousObj.PrevRangStart < .Start Then
+                If WFS.PreviousObj.intStart < .Start Then
                     .Font.Size = WFS.数字_5Ji.Word_Font.Size  '20090429
                     Style_设置字体和段落格式(lsRange, WFS.数字_5Ji)
-                    WFS.PreviousObj.PrevStyle = WFS.数字_5Ji
-                    WFS.PreviousObj.PrevRangStart = .Start
+                    WFS.PreviousObj.Styleä½¿ç¨æ ¼å¼ = WFS.数字_5Ji
+                    WFS.PreviousObj.intStart = .Start
                 End If
 
                 ' This is set last, so the paragraph font applied above does not replace the

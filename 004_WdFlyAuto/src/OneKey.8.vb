@@ -90,8 +90,8 @@ Partial Public Class OneKey
                 ' This records where the paragraph starts and sets body style as the previous
                 ' style, so the following paragraph can be checked against it.
                 If 找到中文量词 Then '可能是序列编号，将段落结尾处记录，方便紧接着的段落检测排除
-                    WFS.PreviousObj.PrevRangStart = .Start
-                    WFS.PreviousObj.PrevStyle = WFS.数字_5Ji
+                    WFS.PreviousObj.intStart = .Start
+                    WFS.PreviousObj.Styleä½¿ç¨æ ¼å¼ = WFS.数字_5Ji
                 End If
             Catch ex As Exception
                 ' Errors are written to the list with the page number and are not rethrown.
@@ -191,8 +191,8 @@ Partial Public Class OneKey
                     End If
                 Next
                 If 找到中文量词 Then '可能是序列编号，将段落结尾处记录，方便紧接着的段落检测排除
-                    WFS.PreviousObj.PrevRangStart = .Start
-                    WFS.PreviousObj.PrevStyle = WFS.数字_5Ji
+                    WFS.PreviousObj.intStart = .Start
+                    WFS.PreviousObj.Styleä½¿ç¨æ ¼å¼ = WFS.数字_5Ji
                 End If
             Catch ex As Exception
                 WFS.mController.排版ListView(WFS.Cout_PB, "未知错误", .Information(WdInformation.wdActiveEndPageNumber).ToString, .Text, "PX111 中出现错误：" & ex.Message, "", 7, WFS.Col_警告颜色)
@@ -254,13 +254,13 @@ Partial Public Class OneKey
                     End With
                 End If
                 If 找到中文量词 Then '可能是序列编号，将段落结尾处记录，方便紧接着的段落检测排除
-                    WFS.PreviousObj.PrevRangStart = .Start
-                    WFS.PreviousObj.PrevStyle = WFS.数字_5Ji
-                ElseIf WFS.PreviousObj.PrevRangStart < .Start Then
+                    WFS.PreviousObj.intStart = .Start
+                    WFS.PreviousObj.Styleä½¿ç¨æ ¼å¼ = WFS.数字_5Ji
+                ElseIf WFS.PreviousObj.intStart < .Start Then
                     Style_设置字体和段落格式(lsRange, WFS.数字_5Ji)
                     WFS.mController.排版ListView(WFS.Cout_PB, 使用格式.Str_特征字符串 & "{异常}", .Information(WdInformation.wdActiveEndPageNumber).ToString, .Text, "该段落包含歧义编号，修正为正文，可以：①手工检查，②歧义编号参数中关闭：1、2、3", "", 4, WFS.Col_未处理颜色)
-                    WFS.PreviousObj.PrevRangStart = .Start
-                    WFS.PreviousObj.PrevStyle = 使用格式
+                    WFS.PreviousObj.intStart = .Start
+                    WFS.PreviousObj.Styleä½¿ç¨æ ¼å¼ = 使用格式
                 End If
             Catch ex As Exception
                 WFS.mController.排版ListView(WFS.Cout_PB, "未知错误", .Information(WdInformation.wdActiveEndPageNumber).ToString, .Text, "P123 中出现错误：" & ex.Message, "", 7, WFS.Col_警告颜色)

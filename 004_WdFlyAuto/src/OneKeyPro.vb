@@ -20,12 +20,12 @@ Partial Public Class OneKey
             '参数初始化▼----------------------------------- 
             Dim EndPoint As Integer = WFS.C_选择区域.Rng_选择范围.End
             Dim ShapeCount As Integer
-            If WFS.Chk_SelectRange Then ShapeCount = WFS.C_选择区域.Rng_前部范围.Tables.Count Else ShapeCount = 0
+            If WFS.Chk_éäºéå®åºå Then ShapeCount = WFS.C_选择区域.Rng_前部范围.Tables.Count Else ShapeCount = 0
             '参数初始化▲-----------------------------------
             '选区开始
             With WFS
                 ' Clears numbering state left by an earlier run; -1 matches no paragraph start.
-                .PreviousObj.PrevRangStart = -1
+                .PreviousObj.intStart = -1
                 .PreviousObj.Bol歧义编号数字_123 = False
                 .PreviousObj.Bol歧义编号中文_一二三 = False
                 .PreviousObj.Bol歧义编号中文_双圆括号一二三 = False

@@ -27,6 +27,14 @@ Namespace Microsoft.Office.Interop.Word
             End If
         End Sub
 
+        ''' <summary>The Word started last that has not quit; a new one when none runs.</summary>
+        Friend Shared Function Current() As Application
+            SyncLock Running
+                If Running.Count > 0 Then Return Running.Last()
+            End SyncLock
+            Return New Application()
+        End Function
+
         Private Shared Sub WriteAllOnExit(sender As Object, e As EventArgs)
             For Each app In Running.ToArray()
                 For Each d In app.DocumentList.ToArray()

@@ -74,6 +74,14 @@ Namespace Microsoft.Office.Interop.Word
             Return result
         End Function
 
+        ''' <summary>The application of the bound range, or for own values the running Word (started when none runs).</summary>
+        Public ReadOnly Property Application As Application
+            Get
+                If Target IsNot Nothing Then Return Target.Application
+                Return Application.Current()
+            End Get
+        End Property
+
         Friend Sub CopyFrom(source As FormatBag)
             For Each kv In source.SetValues()
                 Assign(kv.Key, kv.Value)
@@ -949,6 +957,12 @@ Namespace Microsoft.Office.Interop.Word
                 Function(t) t.Position.ToString(Globalization.CultureInfo.InvariantCulture) & "|" & CInt(t.Alignment) & "|" & CInt(t.Leader))))
         End Sub
 
+        Public ReadOnly Property Application As Application
+            Get
+                Return Owner.Application
+            End Get
+        End Property
+
         Public ReadOnly Property Count As Integer
             Get
                 Return List().Count
@@ -991,6 +1005,20 @@ Namespace Microsoft.Office.Interop.Word
         Public Sub Clear()
             Owner.Store(Owner.List().Where(Function(t) Math.Abs(t.Position - Position) > 0.01))
         End Sub
+    End Class
+
+End Namespace
+
+Namespace Microsoft.Office.Interop.Word
+
+    ''' <summary>The creatable class of ParagraphFormat, as the interop names it.</summary>
+    Partial Public Class ParagraphFormatClass
+        Inherits ParagraphFormat
+    End Class
+
+    ''' <summary>The creatable class of Font, as the interop names it.</summary>
+    Partial Public Class FontClass
+        Inherits Font
     End Class
 
 End Namespace

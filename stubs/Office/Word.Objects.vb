@@ -830,6 +830,12 @@ Namespace Microsoft.Office.Interop.Word
             If Owners.Length > 0 Then Owners(0).Document?.Touch()
         End Sub
 
+        Public ReadOnly Property TextColumns As TextColumns
+            Get
+                Return New TextColumns(Me)
+            End Get
+        End Property
+
         ''' <summary>Turning the page swaps its width and height, as in Word.</summary>
         Public Property Orientation As WdOrientation
             Get
@@ -1008,6 +1014,44 @@ Namespace Microsoft.Office.Interop.Word
                 Assign("GutterPos", v)
             End Set
         End Property
+    End Class
+
+    ''' <summary>The text columns of a page setup: their count and the spacing between them.</summary>
+    Partial Public Class TextColumns
+        Private ReadOnly Owner As PageSetup
+
+        Friend Sub New(owner As PageSetup)
+            Me.Owner = owner
+        End Sub
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return Math.Max(1, CInt(Owner.Value("TextColumns.Count")))
+            End Get
+        End Property
+
+        Public Property Spacing As Single
+            Get
+                Dim v = Owner.Value("TextColumns.Spacing")
+                Return If(CSng(v) = 0, 21.0F, CSng(v))
+            End Get
+            Set(v As Single)
+                Owner.Assign("TextColumns.Spacing", v)
+            End Set
+        End Property
+
+        Public Property EvenlySpaced As Integer = -1
+
+        ''' <summary>The width of each column: the text width less the spacing, shared equally.</summary>
+        Public ReadOnly Property Width As Single
+            Get
+                Return (Owner.PageWidth - Owner.LeftMargin - Owner.RightMargin - Spacing * (Count - 1)) / Count
+            End Get
+        End Property
+
+        Public Sub SetCount(NumColumns As Integer)
+            Owner.Assign("TextColumns.Count", NumColumns)
+        End Sub
     End Class
 
     Partial Public Class HeadersFooters
