@@ -13,7 +13,7 @@ Partial Public Class 预处理_查找或清除分隔符
             .C_企业化设置.分隔符处理_分页符 = Me.分页符CheckBox.Checked
             .C_企业化设置.分隔符处理_分栏符 = Me.分栏符CheckBox.Checked
             .C_企业化设置.分隔符处理_换行符 = Me.换行符CheckBox.Checked
-            .C_企业化设置.分隔符处理_包括表格内 = Me.包括表格区域CheckBox.Checked
+            .C_企业化设置.分隔符处理_表格 = Me.包括表格区域CheckBox.Checked
             .C_企业化设置.分隔符处理_不清除标题前合理的分隔符 = Me.保留标题前合理的分隔符CheckBox.Checked
             .C_企业化设置.分隔符处理_不清除断开续前节的分隔符 = Me.保留断开续前节的分隔符CheckBox.Checked
 
@@ -28,13 +28,13 @@ Partial Public Class 预处理_查找或清除分隔符
 
     Private Sub 预处理_查找或清除分隔符_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Controls.Add(WdFlySet.Win32Api.addline(Me, 100))
-        限于选定区域CheckBox.Enabled = 公共模块.CSet.Bol_开启选定区域
+        限于选定区域CheckBox.Enabled = 公共模块.CSet.C_企业化设置.Boolean_是否开启选定区域
         With 公共模块.CSet
             Me.分节符CheckBox.Checked = .C_企业化设置.分隔符处理_分节符
             Me.分页符CheckBox.Checked = .C_企业化设置.分隔符处理_分页符
             Me.分栏符CheckBox.Checked = .C_企业化设置.分隔符处理_分栏符
             Me.换行符CheckBox.Checked = .C_企业化设置.分隔符处理_换行符
-            Me.包括表格区域CheckBox.Checked = .C_企业化设置.分隔符处理_包括表格内
+            Me.包括表格区域CheckBox.Checked = .C_企业化设置.分隔符处理_表格
             Me.保留标题前合理的分隔符CheckBox.Checked = .C_企业化设置.分隔符处理_不清除标题前合理的分隔符
             Me.保留断开续前节的分隔符CheckBox.Checked = .C_企业化设置.分隔符处理_不清除断开续前节的分隔符
 

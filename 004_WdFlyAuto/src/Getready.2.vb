@@ -83,7 +83,7 @@ Partial Public Class Getready
                             Count_空格 = CutRange.Characters.Count    '计算删除后指向范围字符数
                             CutRange.Text = String.Empty  '删除多余空格
                             WFS.mController.排版ListView(WFS.Cout_PB, "清段尾特殊字符", .Information(Word.WdInformation.wdActiveEndPageNumber).ToString, Left(CutRangeDup.Text, 15), "删{" & Count_空格 & "}个;Asc={" & AscList & "}", "", 111, WFS.Col_未处理颜色)
-                        ElseIf WFS.C_企业化设置.清除空格_包括表格内 Then    '清除表格内
+                        ElseIf WFS.C_企业化设置.清除空格_表格 Then    '清除表格内
                             Dim tCell As Word.Paragraph
                             ' All paragraphs of the whole table are cleaned at once, not only the
                             ' one that was matched.

@@ -10,7 +10,7 @@ Partial Public Class Getready
 
     ''' <summary>
     ''' Removes the run of characters from 尾部空格字符 that sits right before each paragraph mark,
-    ''' reports each paragraph it changed, and does tables cell by cell only when 清除空格_包括表格内 is set.
+    ''' reports each paragraph it changed, and does tables cell by cell only when 清除空格_表格 is set.
     ''' The same string is used as a wildcard character class and for InStr tests, so both must
     ''' accept its characters.
     ''' </summary>
@@ -103,7 +103,7 @@ Partial Public Class Getready
                                 WFS.mController.排版ListView(WFS.Cout_PB, "清段尾特殊字符", .Information(WdInformation.wdActiveEndPageNumber).ToString, Left(WDR.Text, 15), "删{" & I & "}个;Asc={" & LngAsc & "}", "", 111, WFS.Col_未处理颜色)
                             End If
                         Else
-                            If WFS.C_企业化设置.清除空格_包括表格内 Then
+                            If WFS.C_企业化设置.清除空格_表格 Then
                                 I = 0
                                 For Each eachParagraph In .Tables(1).Range.Paragraphs
                                     WDR = eachParagraph.Range

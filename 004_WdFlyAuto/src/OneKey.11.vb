@@ -152,7 +152,7 @@ Partial Public Class OneKey
         With lsRange
             ' The size check skips only when the paragraph is at least half a point smaller. With
             ' a configured size of 12, a paragraph at 11.5 is skipped and one at 12 is processed.
-            If 使用格式.Boolean_段落小于设定字号不处理 = True And .Font.Size <= 使用格式.Word_Font.Size - 0.5 Then
+            If 使用格式.Boolean_段落小于等于设定字号不处理 = True And .Font.Size <= 使用格式.Word_Font.Size - 0.5 Then
                 WFS.mController.排版ListView(WFS.Cout_PB, 使用格式.Str_特征字符串 & "{异常}", .Information(WdInformation.wdActiveEndPageNumber).ToString, .Text, "未处理，段落字体小于设定字号，可以：①手工检查，②参数中关闭：段落小于设定字号不处理！", , 4, WFS.Col_未处理颜色)
             ElseIf 使用格式.Boolean_段落右对齐不处理 = True And .ParagraphFormat.Alignment = WdParagraphAlignment.wdAlignParagraphRight Then
                 WFS.mController.排版ListView(WFS.Cout_PB, 使用格式.Str_特征字符串 & "{异常}", .Information(WdInformation.wdActiveEndPageNumber).ToString, .Text, "未处理，段落为右对齐，可以：①手工检查，②参数中关闭：段落右对齐不处理！", , 4, WFS.Col_未处理颜色)

@@ -134,7 +134,7 @@ Partial Public Class OneKey
                                     ' A note qualifies only when its first character is in the
                                     ' note feature list and the paragraph has under 160
                                     ' characters.
-                                    If InStr(WFS.KeyWords.Str_表和图前后注释特征, MyP_end.Next.Paragraphs(1).Range.Characters(1).Text, CompareMethod.Text) > 0 And MyP_end.Next.Paragraphs(1).Range.Characters.Count < 160 Then
+                                    If InStr(WFS.KeyWords.Str_图表前后注释特征, MyP_end.Next.Paragraphs(1).Range.Characters(1).Text, CompareMethod.Text) > 0 And MyP_end.Next.Paragraphs(1).Range.Characters.Count < 160 Then
                                         Select Case MyP_end.Next.Paragraphs(1).Range.Characters(1).Text
                                             Case "资" : If InStr(MyP_end.Next.Paragraphs(1).Range.Text, "资料", CompareMethod.Text) = 1 Then .ParagraphFormat.KeepWithNext = True
                                             Case "数" : If InStr(MyP_end.Next.Paragraphs(1).Range.Text, "数据", CompareMethod.Text) = 1 Then .ParagraphFormat.KeepWithNext = True

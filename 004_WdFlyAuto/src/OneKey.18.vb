@@ -134,7 +134,7 @@ Partial Public Class OneKey
                                     End If
                                 Else
                                     '是表格内
-                                    If 清除分隔符 And WFS.C_企业化设置.分隔符处理_包括表格内 Then
+                                    If 清除分隔符 And WFS.C_企业化设置.分隔符处理_表格 Then
                                         T查找范围 = WFS.W0.Range(WFS.oWORD.Selection.Paragraphs(1).Range.Start, WFS.oWORD.Selection.Start)
                                         If T查找范围.Characters.Count <= 4 And InStr(WFS.KeyWords.Str_数字和中文符号, T查找范围.Characters.First.Text) > 0 Then
                                             If 分隔符清除判断(T查找范围, 特殊字符, "") Then

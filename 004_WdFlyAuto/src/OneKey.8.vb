@@ -233,7 +233,7 @@ Partial Public Class OneKey
                                 ' lsRange do not move the stored one.
                                 WFS.PreviousObj.Rng歧义编号范围 = lsRange.Duplicate
                                 WFS.PreviousObj.Int歧义编号长度 = 序号长度
-                                If WFS.歧义编号低级别1.Boolean_是否处理 Then Auto_段落样式_设置(lsRange, 序号长度, WFS.歧义编号低级别1)
+                                If WFS.歧义编号数字_123低级别.Boolean_是否处理 Then Auto_段落样式_设置(lsRange, 序号长度, WFS.歧义编号数字_123低级别)
                             Else
                                 Auto_段落样式_设置(lsRange, 序号长度, 使用格式)
                             End If
@@ -247,7 +247,7 @@ Partial Public Class OneKey
                         If .C_歧义编号.数字_123高级别判断条件1 Or .C_歧义编号.数字_123高级别判断条件2 Or .C_歧义编号.数字_123高级别判断条件3 Then
                             ' Long paragraphs are never held as ambiguous.
                             WFS.PreviousObj.Bol歧义编号数字_123 = False
-                            If WFS.歧义编号低级别1.Boolean_是否处理 Then Auto_段落样式_设置(lsRange, 序号长度, WFS.歧义编号低级别1)
+                            If WFS.歧义编号数字_123低级别.Boolean_是否处理 Then Auto_段落样式_设置(lsRange, 序号长度, WFS.歧义编号数字_123低级别)
                         Else
                             Auto_段落样式_设置(lsRange, 序号长度, 使用格式)
                         End If

@@ -159,20 +159,20 @@ Partial Public Class Tools
         WFS.mController.Display("半角全角符号自动修正...")
         With WFS
             ' A full-width dot between digits becomes half-width, so "3．5" becomes "3.5".
-            If .C_企业化设置.纠错报告_数字间半角点统一 Then
+            If .C_企业化设置.纠错报告_数字间半角统一 Then
                 单字符批量替换_纠错工具("[0-9]．[0-9]", "．", ".", False, 0, True, " 数字间,已修正")
             End If
             ' The character after the punctuation may also be a comma, a space or a tab.
-            If .C_企业化设置.纠错报告_字母间标点统一为半角 Then
+            If .C_企业化设置.纠错报告_字母间半角统一 Then
                 单字符批量替换_纠错工具("[A-Za-z][；，：][A-Za-z," & WFS.KeyWords.Str_空格和制表符 & "]", "；，：", ";,:", False, 0, True, " 字母间,已修正")
             End If
             ' There are two passes because one wildcard class tests only one side: punctuation
             ' after Chinese text, then punctuation before it.
-            If .C_企业化设置.纠错报告_汉字前后标点统一为全角 Then
+            If .C_企业化设置.纠错报告_汉字前后全角统一 Then
                 单字符批量替换_纠错工具("[─-﨩][;,:.~]", ";,:.~", "；，：．～", False, 0, True, " 汉字后,已修正")
                 单字符批量替换_纠错工具("[;,:.~][─-﨩]", ";,:.~", "；，：．～", False, 0, True, " 汉字前,已修正")
             End If
-            If .C_企业化设置.纠错报告_序号内圆括弧统一为全角 Then
+            If .C_企业化设置.纠错报告_段落首部全角统一 Then
                 单字符批量替换_纠错工具("[\(\)]", "()", "（）", True, 5, True, " 序号中,已修正")
             End If
         End With

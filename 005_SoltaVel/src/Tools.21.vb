@@ -105,7 +105,7 @@ Partial Public Class Tools
                                         End If
                                     Else
                                         '处理表
-                                        If Me.WFS.C_企业化设置.纠错报告_半角全角符号自动修正包括表格 Then
+                                        If Me.WFS.C_企业化设置.纠错报告_符号修正包括表格区域 Then
                                             If Bol_是否替换 Then
                                                 Me.WFS.mController.排版ListView(Me.WFS.Cout_PB, "符号修正", .Information(Word.WdInformation.wdActiveEndPageNumber).ToString, LS_range.Text _
                                                 , lsCont.Characters(i).Text & "→" & Str_替换字符 & Str_提示 & "(表)", "", 39, Me.WFS.Col_表格颜色)
@@ -139,7 +139,7 @@ Partial Public Class Tools
                                     End If
                                 Else
                                     '处理表
-                                    If Me.WFS.C_企业化设置.纠错报告_半角全角符号自动修正包括表格 Then
+                                    If Me.WFS.C_企业化设置.纠错报告_符号修正包括表格区域 Then
                                         If Bol_是否替换 Then
                                             Me.WFS.mController.排版ListView(Me.WFS.Cout_PB, "符号修正", .Information(Word.WdInformation.wdActiveEndPageNumber).ToString, LS_range.Text _
                                             , lsCont.Characters(i).Text & "→" & Str_替换字符 & Str_提示 & "(表)", "", 39, Me.WFS.Col_表格颜色)

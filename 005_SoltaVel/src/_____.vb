@@ -24,7 +24,7 @@ Public Class 辅助工具_字符批量替换
         查找_字符串整体依次
     End Enum
     ''' <summary>
-    ''' Modal entry point. WFS must be assigned before ShowDialog because Load reads WFS.Bol_开启选定区域.
+    ''' Modal entry point. WFS must be assigned before ShowDialog because Load reads WFS.C_企业化设置.Boolean_是否开启选定区域.
     ''' The form is disposed on return and cannot be shown again. Results are left in My.Settings
     ''' and WFS.Chk_限于选定区域.
     ''' </summary>
@@ -120,7 +120,7 @@ Public Class 辅助工具_字符批量替换
         ' replaced by the preset that the ComboBox handler writes. Restoring the radio pairs fires
         ' 一次性处理RadioButton_CheckedChanged, which also sets 限于选定区域CheckBox.Enabled.
         With My.Settings
-            限于选定区域CheckBox.Enabled = WFS.Bol_开启选定区域
+            限于选定区域CheckBox.Enabled = WFS.C_企业化设置.Boolean_是否开启选定区域
             替换模式RadioButton.Checked = .VS_批量替换模式_替换模式
             查找模式RadioButton.Checked = Not .VS_批量替换模式_替换模式
             字符串逐个处理RadioButton.Checked = .VS_批量替换模式_字符串逐个处理

@@ -87,7 +87,7 @@ Public Class 辅助工具_上下标字符
         Me.Controls.Add(addline(Me, 100))
 
 
-        限于选定区域CheckBox.Enabled = WFS.Bol_开启选定区域
+        限于选定区域CheckBox.Enabled = WFS.C_企业化设置.Boolean_是否开启选定区域
 
         With My.Settings
 

@@ -52,7 +52,7 @@ Public Class 图形工具_图形统一修正
     Private Sub 合作伙伴_图形裁剪_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Me.Controls.Add(addline(Me, 100))
 
-        限于选定区域CheckBox.Enabled = WFS.Bol_开启选定区域
+        限于选定区域CheckBox.Enabled = WFS.C_企业化设置.Boolean_是否开启选定区域
         图标题Button.Font = WFS.中文_图标题.Font_中文字体
         图标题Button.ForeColor = WFS.中文_图标题.Color_颜色
 

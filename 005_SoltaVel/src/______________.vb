@@ -50,7 +50,7 @@ Public Class 表格工具_选中表格或周边段落
 
     Private Sub 表格工具_选中表格或周边段落_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         Controls.Add(addline(Me, 100))
-        限于选定区域CheckBox.Enabled = WFS.Bol_开启选定区域
+        限于选定区域CheckBox.Enabled = WFS.C_企业化设置.Boolean_是否开启选定区域
         With My.Settings
             选中所有表格区域RadioButton.Checked = False
             选中所有非表格区域RadioButton.Checked = False

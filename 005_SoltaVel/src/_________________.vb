@@ -30,7 +30,7 @@ Public Class 图形工具_选中嵌入式图形或周边段落
 
     Private Sub 图形工具_选中文档中嵌入式图形周边段落_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Controls.Add(Win32Api.addline(Me, 100))
-        限于选定区域CheckBox.Enabled = WFS.Bol_开启选定区域
+        限于选定区域CheckBox.Enabled = WFS.C_企业化设置.Boolean_是否开启选定区域
         Dim 设置 As My.MySettings = My.Settings
         选中嵌入式图形所在段落RadioButton.Checked = False
         选中嵌入式图形前1段落RadioButton.Checked = False
