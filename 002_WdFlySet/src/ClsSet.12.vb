@@ -585,14 +585,12 @@ Partial Public Class ClsSet
 
                 ' Safe mode is switched on when any of these is set: the keep-underline, keep-bold
                 ' or keep-strikethrough flag, or the colour, size or Chinese-font difference flag.
-                ' It is also switched on when the alignment holds 9999999. The alignment tested
-                ' belongs to the Word_Paragraphs passed in, because the new format is stored only
-                ' after this test. Moving that assignment above the test would change the result.
+                ' It is also switched on when the alignment just read holds 9999999.
+                格式.Word_Paragraphs = Temp_Word_Format
                 If 格式.Boolean_保留下划线 Or 格式.Boolean_保留加粗 Or 格式.Boolean_保留删除线 Or 格式.Boolean_颜色不同 Or 格式.Boolean_字号不同 Or 格式.Boolean_中文不同 Or CInt(格式.Word_Paragraphs.Alignment) = 9999999 Then
                     格式.Boolean_触发安全模式 = True
                 Else : 格式.Boolean_触发安全模式 = False
                 End If
-                格式.Word_Paragraphs = Temp_Word_Format
             Else
                 ' When no row exists for this name, the record is copied from 正文处理. It keeps its
                 ' own name as both name and feature string and is marked not to be processed.

@@ -159,6 +159,7 @@ Partial Public Class Tools
     End Sub
     '========================================================================================================================
     Private Sub Tools_纠错工具_检查所有编号()
+        WFS.初始化_纠错检查()
         ' Walks the paragraphs from the start point while they stay inside the chosen range. Table
         ' contents are jumped over.
         Dim SpaceMax As Integer = WFS.C_章与节.分隔符间隔长度_4j

@@ -25,6 +25,7 @@ Partial Public Class Tools
     Private VS_纠错工具_最高大纲级别 As Integer
     Private VS_纠错工具_最低大纲级别 As Integer
     Private Sub Tools_纠错工具_检查大纲编号()
+        WFS.初始化_纠错检查()
         Dim k As Integer
         ' Levels 1 to 9 match wdOutlineLevel1 to wdOutlineLevel9; 10 is body text and is kept
         ' out. The bounds may come in either order, but when they are equal neither branch
