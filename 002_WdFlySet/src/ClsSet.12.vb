@@ -31,7 +31,7 @@ Partial Public Class ClsSet
             If index >= 0 Then
 
                 ' FontConverter parses strings such as "宋体, 12pt" into a Font.
-                Dim conv As TypeConverter = TypeDescriptor.GetConverter(GetType(Font))
+                Dim conv As TypeConverter = TypeDescriptor.GetConverter(GetType(Drawing.Font))
 
                 '2、读取字体
                 '（1）段落标题颜色
@@ -391,10 +391,8 @@ Partial Public Class ClsSet
                     End If
 
                     ' The value 9999998 selects automatic spacing before. Points and line units
-                    ' are zeroed, and SpaceBeforeAuto is set to -1, Word's True. This read happens
-                    ' before the "> 0" check used everywhere else, so column index 10 must point
-                    ' at a real column.
-                    If CInt(mytable.Rows(index).Item(Style_字段索引(10))) = 9999998 Then
+                    ' are zeroed, and SpaceBeforeAuto is set to -1, Word's True.
+                    If Style_字段索引(10) > 0 AndAlso CInt(mytable.Rows(index).Item(Style_字段索引(10))) = 9999998 Then
                         .SpaceBefore = 0
                         .LineUnitBefore = 0
                         .SpaceBeforeAuto = -1
@@ -410,9 +408,8 @@ Partial Public Class ClsSet
                         End If
                         .SpaceBeforeAuto = 0
                     End If
-                    ' Same rule for spacing after, on column index 11, which must likewise point
-                    ' at a real column.
-                    If CInt(mytable.Rows(index).Item(Style_字段索引(11))) = 9999998 Then
+                    ' Same rule for spacing after, on column index 11.
+                    If Style_字段索引(11) > 0 AndAlso CInt(mytable.Rows(index).Item(Style_字段索引(11))) = 9999998 Then
                         .SpaceAfter = 0
                         .LineUnitAfter = 0
                         .SpaceAfterAuto = -1

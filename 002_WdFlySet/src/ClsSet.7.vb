@@ -182,8 +182,8 @@ Partial Public Class ClsSet
         cmd.Parameters.Add("@嵌入式图形_图形标题智能识别", DbType.Int32).Value = C_表格与图形处理.嵌入式图形_图形标题智能识别
         cmd.Parameters.Add("@嵌入式图形_图形后插入空行", DbType.Int32).Value = C_表格与图形处理.嵌入式图形_图形后插入空行
         cmd.Parameters.Add("@嵌入式图形_图形前插入空行", DbType.Int32).Value = C_表格与图形处理.嵌入式图形_图形前插入空行
-        cmd.Parameters.Add("@嵌入式图形_图形后删除空行", DbType.Int32).Value = C_表格与图形处理.嵌入式图形_图形后插入空行
-        cmd.Parameters.Add("@嵌入式图形_图形前删除空行", DbType.Int32).Value = C_表格与图形处理.嵌入式图形_图形前插入空行
+        cmd.Parameters.Add("@嵌入式图形_图形后删除空行", DbType.Int32).Value = C_表格与图形处理.嵌入式图形_图形后删除空行
+        cmd.Parameters.Add("@嵌入式图形_图形前删除空行", DbType.Int32).Value = C_表格与图形处理.嵌入式图形_图形前删除空行
         cmd.Parameters.Add("@嵌入式图形_段落文本对齐方式修正为居中", DbType.Int32).Value = C_表格与图形处理.嵌入式图形_段落文本对齐方式修正为居中
         cmd.Parameters.Add("@嵌入式图形_表格区域", DbType.Int32).Value = C_表格与图形处理.嵌入式图形_表格区域
         cmd.Parameters.Add("@嵌入式图形_非表格区域", DbType.Int32).Value = C_表格与图形处理.嵌入式图形_非表格区域

@@ -533,7 +533,7 @@ Partial Public Class ClsSet
                 C_企业化设置.插入目录_表目录 = False
             End If
 
-            ix_db3 = get_db3value(tmp, "插入目录_自定义目录格式") '未改
+            ix_db3 = get_db3value(tmp, "插入目录_目录格式随标题") '未改
             If ix_db3 > 0 Then
                 C_企业化设置.插入目录_自定义目录格式 = CBool(tmp.Rows(0).Item(ix_db3))
             Else
