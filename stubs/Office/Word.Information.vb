@@ -28,12 +28,18 @@ Namespace Microsoft.Office.Interop.Word
                     If c <> ChrW(13) OrElse Not (i + 1 < s.Length AndAlso s.Text(i + 1) = ChrW(7)) Then line += 1 : column = 1 : x = 0
                     Continue For
                 End If
-                Dim size = CSng(If(s.Chars(i).Font.GetValueOrDefault("Size", 10.5F), 10.5F))
-                Dim w = If(AscW(c) >= &H2E80, size, size / 2)
+                Dim w = CharWidth(s, i)
                 If x + w > width AndAlso x > 0 Then line += 1 : column = 1 : x = 0
                 x += w : column += 1
             Next
+            ' The character at pos goes to the next line when it does not fit on this one.
+            If pos < s.Length AndAlso x > 0 AndAlso x + CharWidth(s, pos) > width Then line += 1 : column = 1 : x = 0
             Return (page, line, column, x)
+        End Function
+
+        Private Shared Function CharWidth(s As Story, i As Integer) As Single
+            Dim size = CSng(s.Chars(i).Font.GetValueOrDefault("Size", 10.5F))
+            Return If(AscW(s.Text(i)) >= &H2E80, size, size / 2)
         End Function
 
         Public Function Information(Type As WdInformation) As Object

@@ -602,7 +602,9 @@ Namespace Microsoft.Office.Interop.Word
                 Case WdStatistic.wdStatisticCharactersWithSpaces : Return t.Count(Function(c) c = " "c OrElse AscW(c) >= 32)
                 Case WdStatistic.wdStatisticFarEastCharacters : Return t.Count(Function(c) AscW(c) >= &H2E80)
                 Case WdStatistic.wdStatisticParagraphs : Return Paragraphs.Cast(Of Paragraph)().Count(Function(p) p.Range.Text.Trim(ChrW(13), ChrW(7), " "c) <> "")
-                Case WdStatistic.wdStatisticLines : Return Paragraphs.Count + t.Count(Function(c) c = ChrW(11))
+                Case WdStatistic.wdStatisticLines
+                    Dim first = Layout(mStart), last = Layout(Math.Max(mStart, mEnd - 1))
+                    Return If(first.Page = last.Page, last.Line - first.Line + 1, last.Line + Paragraphs.Count)
                 Case WdStatistic.wdStatisticPages : Return Information(WdInformation.wdActiveEndPageNumber) - Document.Range(mStart, mStart).Information(WdInformation.wdActiveEndPageNumber) + 1
                 Case Else : Return Enumerable.Count(WordSpans(), Function(w) Not Char.IsWhiteSpace(mStory.Text(w.Item1)) AndAlso Not Char.IsPunctuation(mStory.Text(w.Item1)))
             End Select
