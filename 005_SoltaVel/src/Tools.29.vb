@@ -102,7 +102,7 @@ Partial Public Class Tools
                                 End If
 
                                 mRange = .Paragraphs(1).Range
-                                If WFS.Chk_éäºéå®åºå = True Then
+                                If WFS.Chk_限于选定区域 = True Then
                                     ' Hits are found moving forward, so the first one outside the
                                     ' chosen range ends this pass.
                                     If .InRange(WFS.C_选择区域.Rng_选择范围) = False Then
@@ -204,7 +204,7 @@ Partial Public Class Tools
                                 End If
 
                                 mRange = .Paragraphs(1).Range
-                                If WFS.Chk_éäºéå®åºå = True Then
+                                If WFS.Chk_限于选定区域 = True Then
                                     If .InRange(WFS.C_选择区域.Rng_选择范围) = False Then
                                         Exit Do
                                     End If
@@ -290,7 +290,7 @@ Partial Public Class Tools
                             End If
 
                             mRange = .Paragraphs(1).Range
-                            If WFS.Chk_éäºéå®åºå = True Then
+                            If WFS.Chk_限于选定区域 = True Then
                                 If .InRange(WFS.C_选择区域.Rng_选择范围) = False Then
                                     Exit Do
                                 End If
