@@ -12,8 +12,8 @@ Namespace Global.Background
         Sub 设置总完成量(ByVal text As String)
         Sub Completed(ByVal cancelled As Boolean)
         Sub Failed(ByVal ex As Exception)
-        ''' <summary>Each ListView call adds one row and counts it in 序号.</summary>
-        Sub 排版ListView(ByRef 序号 As Integer, ByVal 项目 As String, ByVal 页码 As Object, ByVal 内容 As String, ByVal 说明 As String, ByVal 结果 As String, ByVal 图标 As Integer, ByVal 颜色 As Color)
+        ''' <summary>Each ListView call adds one row and counts it in 序号 (排版ListView may leave out 结果).</summary>
+        Sub 排版ListView(ByRef 序号 As Integer, ByVal 项目 As String, ByVal 页码 As Object, ByVal 内容 As String, ByVal 说明 As String, Optional ByVal 结果 As String = "", Optional ByVal 图标 As Integer = 0, Optional ByVal 颜色 As Color = Nothing)
         Sub 段落ListView(ByRef 序号 As Integer, ByVal 项目 As String, ByVal 页码 As Object, ByVal 内容 As String, ByVal 说明 As String, ByVal 结果 As String, ByVal 颜色 As Color)
         Sub 表格ListView(ByRef 序号 As Integer, ByVal 项目 As String, ByVal 页码 As Object, ByVal 内容 As String, ByVal 说明 As String, ByVal 结果 As String, ByVal 图标 As Integer, ByVal 颜色 As Color)
         Sub ExcelListView(ByRef 序号 As Integer, ByVal 项目 As String, ByVal 位置 As Object, ByVal 图层 As String, ByVal 对象 As String, ByVal 结果 As String, ByVal 图标 As Integer, ByVal 颜色 As Color)
