@@ -62,11 +62,41 @@ Namespace Microsoft.Office.Interop.Word
         End Sub
     End Class
 
+    ''' <summary>Paragraphs; Format (and OutlineLevel, Alignment) read and set all of them at once.</summary>
     Partial Public Class Paragraphs
         Inherits WordList(Of Paragraph)
         Friend Sub New(items As IEnumerable(Of Paragraph))
             MyBase.New(items)
         End Sub
+
+        Public Property Format As ParagraphFormat
+            Get
+                If Items.Count = 0 Then Return New ParagraphFormat
+                Dim first = Items(0).Range
+                Return New ParagraphFormat(New Range(first.mStory, first.mStart, Items(Items.Count - 1).Range.mEnd))
+            End Get
+            Set(v As ParagraphFormat)
+                Format.CopyFrom(v)
+            End Set
+        End Property
+
+        Public Property OutlineLevel As WdOutlineLevel
+            Get
+                Return Format.OutlineLevel
+            End Get
+            Set(v As WdOutlineLevel)
+                Format.OutlineLevel = v
+            End Set
+        End Property
+
+        Public Property Alignment As WdParagraphAlignment
+            Get
+                Return Format.Alignment
+            End Get
+            Set(v As WdParagraphAlignment)
+                Format.Alignment = v
+            End Set
+        End Property
     End Class
 
     Partial Public Class ListParagraphs

@@ -340,6 +340,13 @@ Namespace Microsoft.Office.Interop.Word
             End Get
         End Property
 
+        ''' <summary>The page settings of the sections the range touches.</summary>
+        Public ReadOnly Property PageSetup As PageSetup
+            Get
+                Return Sections.PageSetup
+            End Get
+        End Property
+
         Public ReadOnly Property ShapeRange As ShapeRange
             Get
                 Return New ShapeRange(Document.ShapeList.Where(Function(s) s.Anchor IsNot Nothing AndAlso s.Anchor.mStory Is mStory AndAlso Overlaps(s.Anchor.mStart, s.Anchor.mEnd + 1)))
