@@ -190,7 +190,7 @@ Partial Public Class ClsStyle
     ''' Outline levels 1 to 3 lock the group and show three boxes as indeterminate. Other levels
     ''' load all six flags from the current format.
     ''' </summary>
-    Private Sub 特殊格式TabPage_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 特殊格式TabPage_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 特殊格式TabPage.Enter
         Select Case 大纲级别ComboBox.Text
             Case "第1级", "第2级", "第3级"
                 需要整段保留的局部特殊格式GroupBox.Enabled = False
@@ -209,7 +209,7 @@ Partial Public Class ClsStyle
         End Select
     End Sub
 
-    Private Sub 序号后空格类型ComboBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 序号后空格类型ComboBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 序号后空格类型ComboBox.SelectedIndexChanged
 
         If 序号后空格类型ComboBox.Text = "不要任何符号" Then
             序号后空格的数量NumericUpDown.Enabled = False
@@ -300,7 +300,7 @@ Partial Public Class ClsStyle
     ''' Button 1 writes preset slot 13. The slot's name and index are overwritten so it identifies
     ''' itself as 自定义13, and the flag marks the presets as changed.
     ''' </summary>
-    Private Sub 复制到自定义1Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 复制到自定义1Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 复制到自定义1Button.Click
         WFS.自定义13 = WFS.Public_当前使用的格式
         WFS.自定义13.Name = "自定义13"
 
@@ -315,7 +315,7 @@ Partial Public Class ClsStyle
     ''' <summary>
     ''' Button 2 writes preset slot 14 in the same way as slot 13.
     ''' </summary>
-    Private Sub 复制到自定义2Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 复制到自定义2Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 复制到自定义2Button.Click
         WFS.自定义14 = WFS.Public_当前使用的格式
         WFS.自定义14.Name = "自定义14"
         WFS.自定义14.Style_Index = E_StyleIndex.自定义14
@@ -328,7 +328,7 @@ Partial Public Class ClsStyle
     ''' <summary>
     ''' Button 3 writes preset slot 15 in the same way as slot 13.
     ''' </summary>
-    Private Sub 复制到自定义3Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 复制到自定义3Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 复制到自定义3Button.Click
         WFS.自定义15 = WFS.Public_当前使用的格式
         WFS.自定义15.Name = "自定义15"
         WFS.自定义15.Style_Index = E_StyleIndex.自定义15
@@ -343,7 +343,7 @@ Partial Public Class ClsStyle
     ''' restored after taking the preset. The style therefore keeps its identity and only takes the
     ''' preset's formatting.
     ''' </summary>
-    Private Sub 从自定义1提取Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 从自定义1提取Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 从自定义1导入Button.Click
         Dim 格式名 As String, 标号字符 As String, 序号 As E_StyleIndex
         With WFS
             格式名 = .Public_当前使用的格式.Name
@@ -364,7 +364,7 @@ Partial Public Class ClsStyle
     ''' <summary>
     ''' This works like 从自定义1提取, but from slot 14.
     ''' </summary>
-    Private Sub 从自定义2提取Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 从自定义2提取Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 从自定义2导入Button.Click
         Dim 格式名 As String, 标号字符 As String, 序号 As E_StyleIndex
         With WFS
             格式名 = .Public_当前使用的格式.Name

@@ -7,7 +7,7 @@ Partial Public Class ClsStyle
     '所选段落正文的默认特殊格式度量值
 
     '复制
-    Private Sub 从自定义3提取Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 从自定义3提取Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 从自定义3导入Button.Click
         ' Only the formatting comes from the preset. Name, feature string and style index identify
         ' the style being edited, so they are read before the assignment replaces them and written
         ' back after it.
@@ -33,7 +33,7 @@ Partial Public Class ClsStyle
     End Sub
 
     '复制
-    Private Sub 从正文文本导入Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 从正文文本导入Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 从正文文本导入Button.Click
         ' Same as the copy above but takes the body-text preset. The three identifying fields are
         ' saved first and restored afterwards.
         Dim B_M1 As String
@@ -57,7 +57,7 @@ Partial Public Class ClsStyle
     End Sub
 
     '自定义
-    Private Sub 修改特征字符Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 修改特征字符Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 修改特征字符Button.Click
         Dim sInput As String '暂存用户的输入值
         Me.WindowState = FormWindowState.Minimized
         ' The form is minimized while the input box is open and restored afterwards whatever the
@@ -124,7 +124,7 @@ Partial Public Class ClsStyle
     End Sub
 
     '自定义
-    Private Sub 序号中文字体FontPicker_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub 序号中文字体FontPicker_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles 序号中文字体FontPicker.ValueChanged
         ' Same size rewrite as the body Chinese font picker, applied to the numbering font. Keep
         ' the two in step.
         Dim tFont_temp As Font = CType(序号中文字体FontPicker.Value, Font)
@@ -182,7 +182,7 @@ Partial Public Class ClsStyle
     End Sub
 
     '自定义
-    Private Sub 首个编号前插入分节符号CheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 首个编号前插入分节符号CheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 首个编号前插入分节符号CheckBox.CheckedChanged
         '段前前和文档的首个编号前仅选其一
         If 首个编号前插入分节符号CheckBox.Checked Then
             If 段前前插入分节符号CheckBox.Checked Then
@@ -238,27 +238,27 @@ Partial Public Class ClsStyle
     End Sub
 
     '自定义
-    Private Sub 序号部份单独处理_CheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 序号部份单独处理_CheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 序号部份单独处理_CheckBox.CheckedChanged
         序号中文字体FontPicker.Enabled = 序号部份单独处理_CheckBox.Checked
         序号西文字体ComboBox.Enabled = 序号部份单独处理_CheckBox.Checked
     End Sub
 
     '自定义
-    Private Sub 序号中文字体Label_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 序号中文字体Label_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 序号中文字体Label.Click
         序号中文字体FontPicker.Text = 中文字体FontPicker.Text
     End Sub
 
     '自定义
-    Private Sub 序号西文字体Label_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 序号西文字体Label_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 序号西文字体Label.Click
         序号西文字体ComboBox.Text = 西文字体ComboBox.Text
     End Sub
 
-    Private Sub 自动修正序号后的空格CheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 自动修正序号后的空格CheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 自动修正序号后的空格CheckBox.CheckedChanged
         序号后空格类型ComboBox.Enabled = 自动修正序号后的空格CheckBox.Checked
         序号后空格的数量NumericUpDown.Enabled = 自动修正序号后的空格CheckBox.Checked
     End Sub
 
-    Private Sub 行距_ComboBox_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub 行距_ComboBox_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles 行距ComboBox.SelectedIndexChanged
         ' Minimum and Maximum are set before Value so the default always fits the new range. Point
         ' modes allow 0 to 1200, multiple modes 0.5 to 8. For example, going from 固定值 27 to 单倍行距
         ' first clamps 27 to 8, then sets 1. SelectedItem must not be Nothing here.
@@ -296,7 +296,7 @@ Partial Public Class ClsStyle
         End Select
     End Sub
 
-    Private Sub 保留加粗CheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 保留加粗CheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 保留加粗CheckBox.CheckedChanged
         ' Bold, underline and strikeout are kept or dropped together: checking either box checks
         ' all three, and clearing either clears all three.
         If 保留加粗CheckBox.Checked Then
@@ -308,7 +308,7 @@ Partial Public Class ClsStyle
         End If
     End Sub
 
-    Private Sub 保留下划线CheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 保留下划线CheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 保留下划线CheckBox.CheckedChanged
         If 保留下划线CheckBox.Checked Then
             保留加粗CheckBox.Checked = True
             保留删除线CheckBox.Checked = True
@@ -318,7 +318,7 @@ Partial Public Class ClsStyle
         End If
     End Sub
 
-    Private Sub 复制TabPage_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 复制TabPage_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 复制转移TabPage.Enter
         自定义13Button.Font = WFS.自定义13.Font_中文字体
         自定义13Button.ForeColor = WFS.自定义13.Color_颜色
         自定义14Button.Font = WFS.自定义14.Font_中文字体
@@ -434,7 +434,7 @@ Partial Public Class ClsStyle
         End Try
     End Function
 
-    Private Sub 自定义13Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 自定义13Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 自定义13Button.Click
         ' The nested dialog edits whatever Public_当前使用的格式 holds, so the preset is placed there
         ' first and the outer style is saved to be restored.
         Dim TempFormat As Struct_自定义格式 = WFS.Public_当前使用的格式
@@ -453,7 +453,7 @@ Partial Public Class ClsStyle
         WFS.Public_当前使用的格式 = TempFormat
     End Sub
 
-    Private Sub 自定义14Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 自定义14Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 自定义14Button.Click
         Dim TempFormat As Struct_自定义格式 = WFS.Public_当前使用的格式
 
         WFS.Public_当前使用的格式 = WFS.自定义14
@@ -468,7 +468,7 @@ Partial Public Class ClsStyle
         WFS.Public_当前使用的格式 = TempFormat
     End Sub
 
-    Private Sub 自定义15Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 自定义15Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 自定义15Button.Click
         Dim TempFormat As Struct_自定义格式 = WFS.Public_当前使用的格式
 
         WFS.Public_当前使用的格式 = WFS.自定义15
@@ -483,7 +483,7 @@ Partial Public Class ClsStyle
         WFS.Public_当前使用的格式 = TempFormat
     End Sub
 
-    Private Sub 正文文本Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 正文文本Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 正文文本Button.Click
         Dim TempFormat As Struct_自定义格式 = WFS.Public_当前使用的格式
 
         WFS.Public_当前使用的格式 = WFS.正文处理
