@@ -920,6 +920,7 @@ Partial Class ClsStyle
         Me.左缩进ComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.左缩进ComboBox.FormattingEnabled = True
         Me.左缩进ComboBox.Items.AddRange(New Object() {"左(字符)", "左(厘米)"})
+        Me.左缩进ComboBox.SelectedIndex = 0
         Me.左缩进ComboBox.Location = New System.Drawing.Point(12, 78)
         Me.左缩进ComboBox.Name = "左缩进ComboBox"
         Me.左缩进ComboBox.Size = New System.Drawing.Size(90, 22)
@@ -962,6 +963,7 @@ Partial Class ClsStyle
         Me.特殊格式缩进单位ComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.特殊格式缩进单位ComboBox.FormattingEnabled = True
         Me.特殊格式缩进单位ComboBox.Items.AddRange(New Object() {"缩进(字符)", "缩进(厘米)"})
+        Me.特殊格式缩进单位ComboBox.SelectedIndex = 0
         Me.特殊格式缩进单位ComboBox.Location = New System.Drawing.Point(432, 78)
         Me.特殊格式缩进单位ComboBox.Name = "特殊格式缩进单位ComboBox"
         Me.特殊格式缩进单位ComboBox.Size = New System.Drawing.Size(88, 22)
@@ -972,6 +974,7 @@ Partial Class ClsStyle
         Me.右缩进ComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.右缩进ComboBox.FormattingEnabled = True
         Me.右缩进ComboBox.Items.AddRange(New Object() {"右(字符)", "右(厘米)"})
+        Me.右缩进ComboBox.SelectedIndex = 0
         Me.右缩进ComboBox.Location = New System.Drawing.Point(12, 108)
         Me.右缩进ComboBox.Name = "右缩进ComboBox"
         Me.右缩进ComboBox.Size = New System.Drawing.Size(90, 22)
@@ -1010,6 +1013,7 @@ Partial Class ClsStyle
         Me.段前距ComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.段前距ComboBox.FormattingEnabled = True
         Me.段前距ComboBox.Items.AddRange(New Object() {"段前(行)", "段前(磅)", "段前自动"})
+        Me.段前距ComboBox.SelectedIndex = 0
         Me.段前距ComboBox.Location = New System.Drawing.Point(12, 200)
         Me.段前距ComboBox.Name = "段前距ComboBox"
         Me.段前距ComboBox.Size = New System.Drawing.Size(90, 22)
@@ -1048,6 +1052,7 @@ Partial Class ClsStyle
         Me.段后距ComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.段后距ComboBox.FormattingEnabled = True
         Me.段后距ComboBox.Items.AddRange(New Object() {"段后(行)", "段后(磅)", "段后自动"})
+        Me.段后距ComboBox.SelectedIndex = 0
         Me.段后距ComboBox.Location = New System.Drawing.Point(12, 230)
         Me.段后距ComboBox.Name = "段后距ComboBox"
         Me.段后距ComboBox.Size = New System.Drawing.Size(90, 22)
@@ -1870,8 +1875,7 @@ Partial Class ClsStyle
         'ClsStyle
         '
         Me.AcceptButton = Me.OK_Button
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.CancelButton = Me.Cancel_Button
         Me.ClientSize = New System.Drawing.Size(560, 496)
         Me.Controls.Add(Me.示例_Label)
