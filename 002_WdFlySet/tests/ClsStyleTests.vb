@@ -142,6 +142,32 @@ Public Class ClsStyleTests
         Assert.Equal("中文_一二三", WFS.Public_当前使用的格式.Name)
     End Sub
 
+    <Fact>
+    Public Sub OK_KeepsTheSeparatorAndTheKeepFlagsThatLevel1LocksOut()
+        Dim 格式 = WFS.中文_一二三
+        格式.Str_序号后空格 = ChrW(&H3000) & ChrW(&H3000)
+        格式.Word_Paragraphs.OutlineLevel = Word.WdOutlineLevel.wdOutlineLevel1
+        格式.Boolean_保留加粗 = False
+        格式.Boolean_保留下划线 = False
+        格式.Boolean_保留删除线 = False
+        WFS.Public_当前使用的格式 = 格式
+        Dim 界面 As String = ""
+        打开对话框(Sub(f)
+                  界面 = 控件(Of ComboBox)(f, "序号后空格类型ComboBox").Text & 控件(Of NumericUpDown)(f, "序号后空格的数量NumericUpDown").Value &
+                         "|" & 控件(Of CheckBox)(f, "保留加粗CheckBox").CheckState.ToString()
+                  控件(Of Button)(f, "OK_Button").PerformClick()
+              End Sub)
+
+        Assert.Equal("全角空格2|Indeterminate", 界面)
+        Assert.Equal(ChrW(&H3000) & ChrW(&H3000), WFS.中文_一二三.Str_序号后空格)
+        Assert.False(WFS.中文_一二三.Boolean_保留加粗 Or WFS.中文_一二三.Boolean_保留下划线 Or WFS.中文_一二三.Boolean_保留删除线)
+
+        ' A separator of mixed characters is no named kind: it is shown and stored as it stands.
+        WFS.Public_当前使用的格式.Str_序号后空格 = "．:"
+        打开对话框(Sub(f) 控件(Of Button)(f, "OK_Button").PerformClick())
+        Assert.Equal("．:", WFS.中文_一二三.Str_序号后空格)
+    End Sub
+
     ''' <summary>
     ''' Opens the dialog through 字体和段落格式 and runs 操作 once it is shown; a dialog left open is
     ''' closed, and a message box still open after 30 s is closed and fails the test.
