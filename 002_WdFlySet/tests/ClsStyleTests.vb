@@ -168,6 +168,37 @@ Public Class ClsStyleTests
         Assert.Equal("．:", WFS.中文_一二三.Str_序号后空格)
     End Sub
 
+    <Fact>
+    Public Sub ColourAndChoiceTabStopsAreTakenFromTheDocument()
+        With WFS.oWORD.Selection
+            .SetRange(0, 2)
+            .Font.Color = Word.WdColor.wdColorRed
+            .HighlightColorIndex = Word.WdColorIndex.wdBrightGreen
+            With .Sections(1).PageSetup
+                .PageWidth = WFS.oWORD.CentimetersToPoints(21)
+                .LeftMargin = WFS.oWORD.CentimetersToPoints(3)
+                .RightMargin = WFS.oWORD.CentimetersToPoints(3)
+            End With
+        End With
+        WFS.Public_当前使用的格式 = WFS.英文_ABC
+        Dim 颜色 As String = "", 制表位 As String = ""
+        打开对话框(Sub(f)
+                  Dim 颜色框 = 控件(Of LaMarvin.Windows.Forms.ColorPicker)(f, "颜色ColorPicker")
+                  颜色框.ContextMenuStrip.Items("字体颜色ToolStripMenuItem").PerformClick()
+                  颜色 = Hex(颜色框.Color.ToArgb())
+                  颜色框.ContextMenuStrip.Items("提取突出显示颜色ToolStripMenuItem").PerformClick()
+                  颜色 &= "|" & Hex(颜色框.Color.ToArgb())
+                  控件(Of ComboBox)(f, "选择题制表位统一ComboBox").SelectedItem = "2个制表位3等分ABC"
+                  控件(Of CheckBox)(f, "选择题制表位修正首行缩进2字符CheckBox").Checked = True
+                  制表位 = 控件(Of TextBox)(f, "选择题调整段落制表位TextBox").Text
+                  控件(Of Button)(f, "Cancel_Button").PerformClick()
+              End Sub)
+
+        Assert.Equal("FFFF0000|FF00FF00", 颜色)
+        ' A 15 cm text width in thirds, each moved right by the 2-character first-line indent (0.74 cm).
+        Assert.Equal("5.7,10.7", 制表位)
+    End Sub
+
     ''' <summary>
     ''' Opens the dialog through 字体和段落格式 and runs 操作 once it is shown; a dialog left open is
     ''' closed, and a message box still open after 30 s is closed and fails the test.
