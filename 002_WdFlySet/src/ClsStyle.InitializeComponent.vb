@@ -529,11 +529,11 @@ Partial Class ClsStyle
         '自定义字符TableLayoutPanel
         '
         Me.自定义字符TableLayoutPanel.ColumnCount = 5
-        Me.自定义字符TableLayoutPanel.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 90!))
-        Me.自定义字符TableLayoutPanel.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 150!))
-        Me.自定义字符TableLayoutPanel.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 120!))
+        Me.自定义字符TableLayoutPanel.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 80!))
+        Me.自定义字符TableLayoutPanel.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 130!))
+        Me.自定义字符TableLayoutPanel.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 160!))
         Me.自定义字符TableLayoutPanel.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 96!))
-        Me.自定义字符TableLayoutPanel.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 60!))
+        Me.自定义字符TableLayoutPanel.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 50!))
         Me.自定义字符TableLayoutPanel.Controls.Add(Me.自定义标签Label, 0, 0)
         Me.自定义字符TableLayoutPanel.Controls.Add(Me.自定义文本框TextBox, 1, 0)
         Me.自定义字符TableLayoutPanel.Controls.Add(Me.自定义字符首字ASCLabel, 2, 0)
