@@ -440,7 +440,7 @@ Partial Public Class ClsSet
                     Else
                         If Style_字段索引(15) > 0 Then
                             .LineSpacing = CSng(mytable.Rows(index).Item(Style_字段索引(15))) * 12
-                        Else : .LineSpacing = 1
+                        Else : .LineSpacing = 12
                         End If
                     End If
 

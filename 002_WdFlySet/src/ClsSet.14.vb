@@ -79,8 +79,8 @@ Partial Public Class ClsSet
             cmd.Parameters.Add("@行距规则", DbType.Int64).Value = .LineSpacingRule '行距规则
 
             '行距
-            If .LineSpacingRule = Microsoft.Office.Interop.Word.WdLineSpacing.wdLineSpaceExactly Or .LineSpacingRule = Microsoft.Office.Interop.Word.WdLineSpacing.wdLineSpaceMultiple Then
-                ' Exactly and multiple rules keep LineSpacing unchanged.
+            If .LineSpacingRule = Microsoft.Office.Interop.Word.WdLineSpacing.wdLineSpaceExactly Or .LineSpacingRule = Microsoft.Office.Interop.Word.WdLineSpacing.wdLineSpaceAtLeast Then
+                ' Exactly and at-least rules keep LineSpacing unchanged, as the Style readers take them.
                 cmd.Parameters.Add("@行距", DbType.[Single]).Value = .LineSpacing '行距
             Else
                 ' Every other rule stores LineSpacing divided by 12; for example, 18 points is

@@ -23,7 +23,6 @@ Public Class ClsStyleTests
         文档 = WFS.oWORD.Documents.Add()
         WFS.W0 = 文档
         WFS.DB3创建默认配置(配置文件)
-        WFS.最快DB3所有字体段落格式加载(配置文件)
         文档.Content.Text = "一、测试段落" & vbCr & "正文" & vbCr
     End Sub
 
@@ -39,23 +38,26 @@ Public Class ClsStyleTests
                               控件(Of Com.Windows.Forms.FontPicker)(f, "中文字体FontPicker").Value = New Font("WenQuanYi Micro Hei", 16, FontStyle.Bold)
                               控件(Of ComboBox)(f, "左缩进ComboBox").Text = "左(字符)"
                               控件(Of NumericUpDown)(f, "左缩进NumericUpDown").Value = 2
+                              控件(Of ComboBox)(f, "行距ComboBox").Text = "1.5倍行距"
                               控件(Of CheckBox)(f, "段前分页CheckBox").Checked = True
                               控件(Of Button)(f, "OK_Button").PerformClick()
                           End Sub)
 
         Assert.Equal(DialogResult.OK, 结果)
-        For Each 格式 In {WFS.Public_当前使用的格式, WFS.中文_一二三}
+        Assert.Equal(1.5, CDbl(读取样式行("中文_一二三")("行距")))
+        ' The preset in memory, its slot, and the slot as the next start loads it from the .db3.
+        Dim 重新加载 As New ClsSet With {.mController = New TestController}
+        重新加载.最快DB3所有字体段落格式加载(配置文件)
+        For Each 格式 In {WFS.Public_当前使用的格式, WFS.中文_一二三, 重新加载.中文_一二三}
             Assert.Equal("中文_一二三", 格式.Name)
             Assert.Equal(16.0F, 格式.Font_中文字体.Size)
             Assert.True(格式.Font_中文字体.Bold)
             Assert.Equal(2.0F, 格式.Word_Paragraphs.CharacterUnitLeftIndent)
+            Assert.Equal(Word.WdLineSpacing.wdLineSpaceMultiple, 格式.Word_Paragraphs.LineSpacingRule)
+            Assert.Equal(18.0F, 格式.Word_Paragraphs.LineSpacing)
             Assert.Equal(-1, 格式.Word_Paragraphs.PageBreakBefore)
             Assert.Equal(16.0F, 格式.Word_Font.Size)
         Next
-        Dim 行 = 读取样式行("中文_一二三")
-        Assert.Contains("16pt", CStr(行("Font_中文字体")))
-        Assert.Equal(2.0, CDbl(行("字符左缩进")))
-        Assert.NotEqual(0L, CLng(行("段前分页")))
     End Sub
 
     <Fact>
