@@ -1,5 +1,5 @@
 Imports Excel = Microsoft.Office.Interop.Excel
-Imports SeltaRoSet
+Imports WdFlySet
 Imports Microsoft.VisualBasic.Strings
 Imports System.Runtime.InteropServices
 Imports Autodesk.AutoCAD.Interop

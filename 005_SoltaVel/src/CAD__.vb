@@ -1,4 +1,4 @@
-Imports SeltaRoSet
+Imports WdFlySet
 Imports Microsoft.Office.Interop.Excel
 
 Partial Public Class CAD
@@ -14,7 +14,7 @@ Partial Public Class CAD
     ''' CAD_限于选定区域 chooses the selection or the whole sheet. WFS must be set first because every
     ''' export reads oXL and mController from it.
     ''' </summary>
-    Public Sub Init_Excel转CAD(ByVal WFS1 As SeltaRoSet.ClsSet)
+    Public Sub Init_Excel转CAD(ByVal WFS1 As WdFlySet.ClsSet)
         WFS = WFS1
         With My.Settings
             If .CAD_转化Excel表格 Then

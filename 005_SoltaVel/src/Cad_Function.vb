@@ -7,7 +7,7 @@ Imports Autodesk.AutoCAD.Interop.Common
 Imports LaMarvin.Windows.Forms
 Imports System.Windows.Forms
 Imports System.Drawing
-Imports SeltaRoSet
+Imports WdFlySet
 
 Partial Public Class CAD
 

@@ -127,7 +127,7 @@ Partial Public Class Form_CAD
     Private Sub 图形输出到CAD_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim lineOffset As Integer = 100
 
-        Me.Controls.Add(SeltaRoSet.Win32Api.addline(Me, lineOffset))
+        Me.Controls.Add(WdFlySet.Win32Api.addline(Me, lineOffset))
 
         Dim F设置 As My.MySettings = My.Settings
         ' The list holds only fonts installed on this machine. A saved font name from elsewhere

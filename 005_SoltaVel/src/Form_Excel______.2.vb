@@ -1,4 +1,4 @@
-Imports SeltaRoSet.Win32Api
+Imports WdFlySet.Win32Api
 Partial Public Class Form_Excel调整行高列宽
     Inherits System.Windows.Forms.Form
 
@@ -8,7 +8,7 @@ Partial Public Class Form_Excel调整行高列宽
         ' Any failure here, from Excel, the selection or the settings, shows the same message and
         ' closes the dialog with Cancel.
         Try
-            Me.Controls.Add(SeltaRoSet.Win32Api.addline(Me, 50))
+            Me.Controls.Add(WdFlySet.Win32Api.addline(Me, 50))
             刷新行范围()
             刷新列范围()
 

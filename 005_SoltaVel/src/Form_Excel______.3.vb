@@ -1,5 +1,5 @@
 Imports Microsoft.Office.Interop
-Imports SeltaRoSet.ClsSet
+Imports WdFlySet.ClsSet
 Partial Public Class Form_Excel调整行高列宽
     Inherits System.Windows.Forms.Form
     '调整行高列宽的窗体

@@ -1,7 +1,7 @@
 Imports System
 Imports Microsoft.Office.Interop
 Imports System.Math
-Imports SeltaRoSet.SetClass
+Imports WdFlySet.SetClass
 
 Partial Public Class Form_Excel调整行高列宽
     Inherits System.Windows.Forms.Form
@@ -75,7 +75,7 @@ Partial Public Class Form_Excel调整行高列宽
     ''' form shown with ShowDialog is not disposed when it closes, so it is disposed here after
     ''' ShowDialog returns.
     ''' </summary>
-    Public Sub 启动界面(ByVal WFS1 As SeltaRoSet.ClsSet)
+    Public Sub 启动界面(ByVal WFS1 As WdFlySet.ClsSet)
         WFS = WFS1
         Me.ShowDialog()
         Me.Dispose()

@@ -2,7 +2,7 @@ Imports Microsoft.Office.Core
 Imports Microsoft.Office.Interop
 Imports Microsoft.Office.Interop.Excel
 Imports VB = Microsoft.VisualBasic
-Imports SeltaRoSet
+Imports WdFlySet
 
 Partial Public Class Form_Excel合并单元批量处理
     Inherits System.Windows.Forms.Form

@@ -64,7 +64,7 @@ Partial Public Class Form_Excel合并单元批量处理
     ''' 识别文件为Ini文件，便于获取ini所在文件路径
     ''' </summary>
     ''' <remarks></remarks>
-    Dim WFS As SeltaRoSet.ClsSet
+    Dim WFS As WdFlySet.ClsSet
     ''' <summary>
     ''' 记录当前运行时处理的表格
     ''' </summary>

@@ -111,4 +111,15 @@ Partial Public Class Manual
         rng = Nothing
         lsRange = Nothing
     End Sub
+    ''' <summary>
+    ''' Auto mode: without clearing the selection's formatting first, each paragraph of the range in
+    ''' turn gets the font and paragraph format as the clearing mode sets them.
+    ''' </summary>
+    Private Sub 自动模式_单个段落格式设置(ByVal lsRange As Microsoft.Office.Interop.Word.Range, _
+                                 ByVal 段落格式 As Microsoft.Office.Interop.Word.ParagraphFormat, _
+                                 ByVal 字体格式 As Microsoft.Office.Interop.Word.Font)
+        For Each 段落 As Microsoft.Office.Interop.Word.Paragraph In lsRange.Paragraphs
+            清除模式_单个段落格式设置(段落.Range, 段落格式, 字体格式)
+        Next
+    End Sub
 End Class

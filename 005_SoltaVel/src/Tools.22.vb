@@ -18,6 +18,10 @@ Partial Public Class Tools
     '=================================================================================================================================
     Dim VS_颜色替换_原颜色 As Color '可能要改动
     Dim VS_颜色替换_新颜色 As Color '可能要改动
+    Dim VS_颜色替换_原目标为颜色 As Boolean
+    Dim VS_颜色替换_新目标为颜色 As Boolean
+    Dim VS_颜色替换_原突出显示 As Microsoft.Office.Interop.Word.WdColorIndex
+    Dim VS_颜色替换_新突出显示 As Microsoft.Office.Interop.Word.WdColorIndex
 
 
     Private Sub 颜色比较替换方式()

@@ -7,6 +7,9 @@ Partial Public Class Tools
 #Region "---序号工具---"
 
 #Region "编号平移"
+    Private VS_编号处理_开始平移 As String
+    Private VS_编号处理_终止平移 As String
+    Private VS_编号处理_平移量 As Integer
 
 #Region "当前节"
 

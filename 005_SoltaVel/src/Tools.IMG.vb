@@ -6,7 +6,7 @@ Partial Public Class Tools
     ''' <summary>
     ''' 浮动式图形转嵌入式图形
     ''' </summary>
-    Private Sub BAK浮动式图形转嵌入式图形()
+    Private Sub Tools_图形工具_浮动式图形转嵌入式图形()
         ' Converts floating shapes to inline ones. Groups, canvases, freeforms, text effects and
         ' text boxes stay floating. Each converted item is logged with its size in points and a
         ' warning when it exceeds the printable area.

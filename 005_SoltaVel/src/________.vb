@@ -1,8 +1,8 @@
 Imports Excel = Microsoft.Office.Interop.Excel
 Imports System.Runtime.InteropServices
-Imports SeltaRoSet.BaseModData
-Imports SeltaRoSet.CompareObjects
-Imports SeltaRoSet.ExcelObjects
+Imports WdFlySet.BaseModData
+Imports WdFlySet.CompareObjects
+Imports WdFlySet.ExcelObjects
 Imports System.Drawing.Drawing2D
 
 Partial Public Class Form_Excel合并单元批量处理
