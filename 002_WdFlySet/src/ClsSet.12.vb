@@ -57,7 +57,7 @@ Partial Public Class ClsSet
                     中文字体串 = mytable.Rows(index).Item(Style_字段索引(33)).ToString
                 Else : 中文字体串 = "宋体, 12pt"
                 End If
-                格式.Font_中文字体 = CType(conv.ConvertFromString(中文字体串), Font) '字段用逗号分隔
+                格式.Font_中文字体 = CType(conv.ConvertFromString(中文字体串), Drawing.Font) '字段用逗号分隔
                 ' The font string must be "name, size". Without a comma InStr gives 0, the length
                 ' becomes -1 and Mid throws, which ends in the outer Catch.
                 Dim 中文字体名 As String = Mid(中文字体串, 1, InStr(中文字体串, ",") - 1)
@@ -80,7 +80,7 @@ Partial Public Class ClsSet
                         Case Else
                             中文字体串 = 中文字体串.Replace(中文字体名, "宋体")
                     End Select
-                    格式.Font_中文字体 = CType(conv.ConvertFromString(中文字体串), Font) '一定放在这里，要动态变化，不要放到上面一起了
+                    格式.Font_中文字体 = CType(conv.ConvertFromString(中文字体串), Drawing.Font) '一定放在这里，要动态变化，不要放到上面一起了
                     格式.Word_Font = 读取Word字体格式(格式.Font_中文字体, 格式.Color_颜色, 格式.Str_Font_西文字体, 格式)
                 Else
                     'ST变量赋值到WORD变量上
@@ -92,7 +92,7 @@ Partial Public Class ClsSet
                     序号字体串 = mytable.Rows(index).Item(Style_字段索引(34)).ToString
                 Else : 序号字体串 = "宋体, 12pt"
                 End If
-                格式.Font_序号中文字体 = CType(conv.ConvertFromString(序号字体串), Font)
+                格式.Font_序号中文字体 = CType(conv.ConvertFromString(序号字体串), Drawing.Font)
                 Dim 序号字体名 As String = Mid(序号字体串, 1, InStr(序号字体串, ",") - 1)
                 ' Same substitution for the serial-number font, which is paired with its own
                 ' Western font.
@@ -110,7 +110,7 @@ Partial Public Class ClsSet
                             序号字体串 = 序号字体串.Replace(序号字体名, "宋体")
                     End Select
 
-                    格式.Font_序号中文字体 = CType(conv.ConvertFromString(序号字体串), Font)
+                    格式.Font_序号中文字体 = CType(conv.ConvertFromString(序号字体串), Drawing.Font)
 
                     格式.Word_序号Font = 读取Word字体格式(格式.Font_序号中文字体, 格式.Color_颜色, 格式.Str_Font_序号西文字体, 格式)
                 Else
@@ -585,14 +585,12 @@ Partial Public Class ClsSet
 
                 ' Safe mode is switched on when any of these is set: the keep-underline, keep-bold
                 ' or keep-strikethrough flag, or the colour, size or Chinese-font difference flag.
-                ' It is also switched on when the alignment holds 9999999. The alignment tested
-                ' belongs to the Word_Paragraphs passed in, because the new format is stored only
-                ' after this test. Moving that assignment above the test would change the result.
+                ' It is also switched on when the alignment just read holds 9999999.
+                格式.Word_Paragraphs = Temp_Word_Format
                 If 格式.Boolean_保留下划线 Or 格式.Boolean_保留加粗 Or 格式.Boolean_保留删除线 Or 格式.Boolean_颜色不同 Or 格式.Boolean_字号不同 Or 格式.Boolean_中文不同 Or CInt(格式.Word_Paragraphs.Alignment) = 9999999 Then
                     格式.Boolean_触发安全模式 = True
                 Else : 格式.Boolean_触发安全模式 = False
                 End If
-                格式.Word_Paragraphs = Temp_Word_Format
             Else
                 ' When no row exists for this name, the record is copied from 正文处理. It keeps its
                 ' own name as both name and feature string and is marked not to be processed.

@@ -25,6 +25,7 @@ Partial Public Class Tools
     Private VS_纠错工具_最高大纲级别 As Integer
     Private VS_纠错工具_最低大纲级别 As Integer
     Private Sub Tools_纠错工具_检查大纲编号()
+        WFS.初始化_纠错检查()
         Dim k As Integer
         ' Levels 1 to 9 match wdOutlineLevel1 to wdOutlineLevel9; 10 is body text and is kept
         ' out. The bounds may come in either order, but when they are equal neither branch
@@ -140,7 +141,7 @@ Partial Public Class Tools
                     ' Paragraphs(1) is the paragraph just matched.
                     Rng_定位点 = WFS.oWORD.Selection.Paragraphs(1).Range
                     With Rng_定位点
-                        If WFS.Chk_SelectRange = True Then
+                        If WFS.Chk_éäºéå®åºå = True Then
                             ' The search runs forward from the region's start point, so the
                             ' first hit outside the region ends the pass, including one
                             ' reached by wrapping.
@@ -280,7 +281,7 @@ Partial Public Class Tools
                 ' paragraph gives 3.
                 Rng_段落 = WFS.W0.Range(CInt(.Paragraphs(1).Range.Start) _
                                         , CInt(.End))
-                If WFS.Chk_SelectRange Then
+                If WFS.Chk_éäºéå®åºå Then
                     If .InRange(WFS.C_选择区域.Rng_选择范围) = False Then
                         Exit Do
                     End If
