@@ -22,7 +22,7 @@ Partial Public Class Tools
         Dim R_Temp As Range
         Try
             With WFS.C_选择区域.Rng_选择范围.Tables
-                If WFS.Chk_éäºéå®åºå Then
+                If WFS.Chk_限于选定区域 Then
                     With WFS
                         s1 = .C_选择区域.Rng_前部范围.Tables.Count
                         s2 = .C_选择区域.Rng_前部范围.Tables.Count + .C_选择区域.Rng_选择范围.Tables.Count

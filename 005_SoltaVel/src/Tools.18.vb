@@ -141,7 +141,7 @@ Partial Public Class Tools
                     ' Paragraphs(1) is the paragraph just matched.
                     Rng_定位点 = WFS.oWORD.Selection.Paragraphs(1).Range
                     With Rng_定位点
-                        If WFS.Chk_éäºéå®åºå = True Then
+                        If WFS.Chk_限于选定区域 = True Then
                             ' The search runs forward from the region's start point, so the
                             ' first hit outside the region ends the pass, including one
                             ' reached by wrapping.
@@ -281,7 +281,7 @@ Partial Public Class Tools
                 ' paragraph gives 3.
                 Rng_段落 = WFS.W0.Range(CInt(.Paragraphs(1).Range.Start) _
                                         , CInt(.End))
-                If WFS.Chk_éäºéå®åºå Then
+                If WFS.Chk_限于选定区域 Then
                     If .InRange(WFS.C_选择区域.Rng_选择范围) = False Then
                         Exit Do
                     End If

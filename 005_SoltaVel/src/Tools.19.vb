@@ -82,7 +82,7 @@ Partial Public Class Tools
 
                     Rng = .Paragraphs(1).Range
 
-                    If WFS.Chk_éäºéå®åºå Then
+                    If WFS.Chk_限于选定区域 Then
                         ' The first match outside the chosen range ends the whole search.
                         If .InRange(WFS.C_选择区域.Rng_选择范围) = False Then
                             Exit Do

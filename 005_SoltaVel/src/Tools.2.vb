@@ -51,7 +51,7 @@ Partial Public Class Tools
                     WFS.mController.Completed(True)
                     Exit Sub
                 End If
-                If WFS.Chk_éäºéå®åºå Then
+                If WFS.Chk_限于选定区域 Then
                     ' In selection mode, the first hit outside the chosen range ends the search.
                     If Pri_SelectRange.InRange(WFS.C_选择区域.Rng_选择范围) = False Then Exit Do
                 End If

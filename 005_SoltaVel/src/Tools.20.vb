@@ -91,7 +91,7 @@ Partial Public Class Tools
                         While .Find.Execute()
                             PSt = PSt + 1
                             Rng = .Paragraphs(1).Range
-                            If WFS.Chk_éäºéå®åºå Then
+                            If WFS.Chk_限于选定区域 Then
                                 ' In selection mode, the first hit outside the selection ends the
                                 ' search for this text.
                                 If .InRange(WFS.C_选择区域.Rng_选择范围) = False Then Exit While

@@ -65,7 +65,7 @@ Partial Public Class Tools
                         Exit Sub
                     End If
 
-                    If Me.WFS.Chk_éäºéå®åºå Then
+                    If Me.WFS.Chk_限于选定区域 Then
                         ' The search runs forward from the selection start, so the first hit
                         ' outside the chosen range ends the whole loop, not just this hit.
                         If .InRange(Me.WFS.C_选择区域.Rng_选择范围) = False Then Exit While

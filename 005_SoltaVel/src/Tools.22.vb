@@ -74,7 +74,7 @@ Partial Public Class Tools
                         Exit Sub
                     End If
 
-                    If WFS.Chk_éäºéå®åºå Then
+                    If WFS.Chk_限于选定区域 Then
                         外部字符_HaveValue = .InRange(WFS.C_选择区域.Rng_选择范围)
                         If 外部字符_HaveValue = False Then
                             Exit While

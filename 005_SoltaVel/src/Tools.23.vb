@@ -130,9 +130,9 @@ Partial Public Class Tools
             Catch
             End Try
 
-            ' Chk_éäºéå®åºå limits the pass to the current selection; otherwise it covers the
+            ' Chk_限于选定区域 limits the pass to the current selection; otherwise it covers the
             ' whole document.
-            If WFS.Chk_éäºéå®åºå = True Then
+            If WFS.Chk_限于选定区域 = True Then
                 InLineShapes = WFS.oWORD.Selection.Range.InlineShapes
             Else
                 InLineShapes = WFS.W0.Range.InlineShapes

@@ -105,7 +105,7 @@ Partial Public Class Tools
                                 End If
 
                                 mRange = .Paragraphs(1).Range
-                                If WFS.Chk_éäºéå®åºå = True Then
+                                If WFS.Chk_限于选定区域 = True Then
                                     ' Hits are found moving forward, so the first one outside the
                                     ' chosen range ends this pass.
                                     If .InRange(WFS.C_选择区域.Rng_选择范围) = False Then
@@ -207,7 +207,7 @@ Partial Public Class Tools
                                 End If
 
                                 mRange = .Paragraphs(1).Range
-                                If WFS.Chk_éäºéå®åºå = True Then
+                                If WFS.Chk_限于选定区域 = True Then
                                     If .InRange(WFS.C_选择区域.Rng_选择范围) = False Then
                                         Exit Do
                                     End If
@@ -293,7 +293,7 @@ Partial Public Class Tools
                             End If
 
                             mRange = .Paragraphs(1).Range
-                            If WFS.Chk_éäºéå®åºå = True Then
+                            If WFS.Chk_限于选定区域 = True Then
                                 If .InRange(WFS.C_选择区域.Rng_选择范围) = False Then
                                     Exit Do
                                 End If

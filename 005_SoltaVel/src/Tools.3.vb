@@ -55,7 +55,7 @@ Partial Public Class Tools
                 WFS.mController.Completed(True)
                 Exit Sub
             End If
-            If WFS.Chk_éäºéå®åºå Then
+            If WFS.Chk_限于选定区域 Then
                 ' When limited to the selection, stop at the first hit outside the chosen range.
                 If Pri_SelectRange.InRange(WFS.C_选择区域.Rng_选择范围) = False Then
                     Exit Do

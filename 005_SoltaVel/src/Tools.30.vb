@@ -23,7 +23,7 @@ Partial Public Class Tools
             Dim endi As Long
             ' Without a selection range, W0 is selected to take its bounds, and then the cursor
             ' goes to the start of the story.
-            If Not WFS.Chk_éäºéå®åºå Then
+            If Not WFS.Chk_限于选定区域 Then
                 WFS.W0.Select()
                 mi = WFS.oWORD.Selection.Start
                 ni = mi

@@ -78,7 +78,7 @@ Partial Public Class Tools
                         WFS.mController.Completed(True)
                         Exit Sub
                     End If
-                    If WFS.Chk_éäºéå®åºå Then '【选择区域替换】选中表示只在选择区域内执行此部分代码（不包括全局替换），不选中则全文执行
+                    If WFS.Chk_限于选定区域 Then '【选择区域替换】选中表示只在选择区域内执行此部分代码（不包括全局替换），不选中则全文执行
                         ' The first hit outside the selected range ends the walk.
                         If .InRange(WFS.C_选择区域.Rng_选择范围) = False Then Exit While
                     End If

@@ -65,7 +65,7 @@ Partial Public Class Tools
                     GoTo e2
                 End If
 
-                If WFS.Chk_éäºéå®åºå Then
+                If WFS.Chk_限于选定区域 Then
                     ' The search only moves forward, so once a hit falls outside the chosen range
                     ' no later hit can fall inside it.
                     If Pri_SelectRange.InRange(WFS.C_选择区域.Rng_选择范围) = False Then Exit While

@@ -41,7 +41,7 @@ Partial Public Class Tools
                     WFS.mController.Completed(True)
                     Exit Sub
                 End If
-                If WFS.Chk_éäºéå®åºå = True Then
+                If WFS.Chk_限于选定区域 = True Then
                     ' When a selection limits the run, the first match outside it ends the loop.
                     If .InRange(WFS.C_选择区域.Rng_选择范围) = False Then Exit Do
                 End If
@@ -135,7 +135,7 @@ Partial Public Class Tools
                     WFS.mController.Completed(True)
                     Exit Sub
                 End If
-                If WFS.Chk_éäºéå®åºå = True Then
+                If WFS.Chk_限于选定区域 = True Then
                     If .InRange(WFS.C_选择区域.Rng_选择范围) = False Then Exit Do
                 End If
                 WFS.mController.排版ListView(WFS.Cout_PB, "比对上下标", .Information(Word.WdInformation.wdActiveEndPageNumber).ToString, Pri_Rng.Text, 目标字符串, "", 37, WFS.Col_表格颜色)

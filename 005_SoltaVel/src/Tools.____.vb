@@ -134,7 +134,7 @@ Partial Public Class Tools
                                 Exit Sub
                             End If
 
-                            If WFS.Chk_éäºéå®åºå Then
+                            If WFS.Chk_限于选定区域 Then
                                 ' The search runs forward, so the first hit outside the chosen
                                 ' range ends the scan.
                                 If .InRange(WFS.C_选择区域.Rng_选择范围) = False Then Exit Do
@@ -209,7 +209,7 @@ Partial Public Class Tools
                                 Exit Sub
                             End If
 
-                            If WFS.Chk_éäºéå®åºå Then
+                            If WFS.Chk_限于选定区域 Then
                                 If .InRange(WFS.C_选择区域.Rng_选择范围) = False Then Exit Do
                             End If
 

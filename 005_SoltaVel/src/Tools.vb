@@ -76,7 +76,7 @@ Partial Public Class  Tools
                         WFS.mController.Completed(True)
                         Exit Sub
                     End If
-                    If WFS.Chk_éäºéå®åºå = True Then
+                    If WFS.Chk_限于选定区域 = True Then
                         ' Hits arrive in document order, so the first one outside Rng_选择范围 ends
                         ' the whole search.
                         If .InRange(WFS.C_选择区域.Rng_选择范围) = False Then

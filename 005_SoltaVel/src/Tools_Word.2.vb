@@ -35,7 +35,7 @@ Partial Public Class Tools
         End With
 
         '当前选择的文字和段落
-        If WFS.Chk_éäºéå®åºå = False Then
+        If WFS.Chk_限于选定区域 = False Then
             rTables = WFS.W0.Tables
         Else
             Rng = WFS.oWORD.Selection.Range
@@ -191,7 +191,7 @@ Partial Public Class Tools
             End Try
 
             '当前选择的文字和段落
-            If WFS.Chk_éäºéå®åºå = False Then
+            If WFS.Chk_限于选定区域 = False Then
                 Rng = WFS.W0.Tables
             Else
                 Dim R1 As Range
@@ -308,7 +308,7 @@ LEXIT0:
             End Try
 
             '当前选择的文字和段落
-            If WFS.Chk_éäºéå®åºå = False Then
+            If WFS.Chk_限于选定区域 = False Then
                 Rng = WFS.W0.Tables
             Else
                 Dim R1 As Range
