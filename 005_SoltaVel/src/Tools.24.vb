@@ -26,7 +26,7 @@ Partial Public Class Tools
         Dim lsValue As Integer
         Try
             Select Case E_新数字编号
-                Case E_数字编号互换.圆点2均无
+                Case E_数字编号互换.主123
                     i = 1
                     ' mF1 becomes True only when a closing ")" (code 41 or -23639) is met. A
                     ' paragraph without one is passed on with False.
@@ -71,7 +71,7 @@ Partial Public Class Tools
                     Catch ex As Exception
                     End Try
                     数字互换格式设置子函数(lsRange, mF1, WFS.数字_123, i, "1)2)3)→1 2 3")
-                Case E_数字编号互换.圆点2圆点
+                Case E_数字编号互换.主123点
                     i = 1
                     Dim mF1 As Boolean = False '不是编号
                     Try
@@ -101,7 +101,7 @@ Partial Public Class Tools
                     Catch ex As Exception
                     End Try
                     数字互换格式设置子函数(lsRange, mF1, WFS.数字_123, i, "1)2)3)→1.2.3.")
-                Case E_数字编号互换.圆点2顿号
+                Case E_数字编号互换.主123顿号
                     i = 1
                     Dim mF1 As Boolean = False '不是编号
                     Try
@@ -131,7 +131,7 @@ Partial Public Class Tools
                     Catch ex As Exception
                     End Try
                     数字互换格式设置子函数(lsRange, mF1, WFS.数字_123, i, "1)2)3)→1、2、3、")
-                Case E_数字编号互换.圆点2无圆点
+                Case E_数字编号互换.单括号123
                     i = 1
                     Dim mF1 As Boolean = False '不是编号
                     Try
@@ -162,7 +162,7 @@ Partial Public Class Tools
                     Catch ex As Exception
                     End Try
                     数字互换格式设置子函数(lsRange, mF1, WFS.数字_单圆括号123, i, "1)2)3)→123")
-                Case E_数字编号互换.圆点3圆括
+                Case E_数字编号互换.双括号123
                     i = 1
                     Dim mF1 As Boolean = False '不是编号
                     Try
@@ -195,7 +195,7 @@ Partial Public Class Tools
                     Catch ex As Exception
                     End Try
                     数字互换格式设置子函数(lsRange, mF1, WFS.数字_双圆括号123, i + 1, "1)2)3)→(1)(2)(3)")
-                Case E_数字编号互换.圆点3方括
+                Case E_数字编号互换.方括号123
                     i = 1
                     Dim mF1 As Boolean = False '不是编号
                     Try
@@ -231,7 +231,7 @@ Partial Public Class Tools
                     Catch ex As Exception
                     End Try
                     数字互换格式设置子函数(lsRange, mF1, WFS.数字_双方括号123, i + 1, "1)2)3)→[1][2][3]")
-                Case E_数字编号互换.圆点3圆范围
+                Case E_数字编号互换.圈字123
                     i = 1
                     Dim mF1 As Boolean = False '不是编号
                     Try
@@ -318,7 +318,7 @@ Partial Public Class Tools
                     Catch ex As Exception
                     End Try
                     数字互换格式设置子函数(lsRange, mF1, WFS.特殊字符_圈123, 1, "1)2)3)→①②③...⑩")
-                Case E_数字编号互换.圆点3圆范围带下一位
+                Case E_数字编号互换.集成方括号123
                     i = 1
                     Dim mF1 As Boolean = False '不是编号
                     Try

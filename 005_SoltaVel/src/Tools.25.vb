@@ -20,7 +20,7 @@ Partial Public Class Tools
 
         Try
             Select Case E_新数字编号
-            Case WdFlySet.E_数字编号互换.e_数字123
+            Case WdFlySet.E_数字编号互换.主123
                 ' blnStatus stays False unless a closing bracket is reached and converted. The
                 ' helper receives that flag together with i.
                 i = 1 : blnStatus = False
@@ -54,7 +54,7 @@ Partial Public Class Tools
                 Catch
                 End Try
                 数字互换格式设置子函数(lsRange, blnStatus, WFS.数字_123, i, "(1)(2)(3)→123")
-            Case WdFlySet.E_数字编号互换.e_数字123点
+            Case WdFlySet.E_数字编号互换.主123点
                 i = 1 : blnStatus = False
                 Try
                     Do
@@ -76,7 +76,7 @@ Partial Public Class Tools
                 Catch
                 End Try
                 数字互换格式设置子函数(lsRange, blnStatus, WFS.数字_123, i, "(1)(2)(3)→1.2.3.")
-            Case WdFlySet.E_数字编号互换.e_数字123顿
+            Case WdFlySet.E_数字编号互换.主123顿号
                 i = 1 : blnStatus = False
                 Try
                     Do
@@ -98,7 +98,7 @@ Partial Public Class Tools
                 Catch
                 End Try
                 数字互换格式设置子函数(lsRange, blnStatus, WFS.数字_123, i, "(1)(2)(3)→1、2、3、")
-            Case WdFlySet.E_数字编号互换.e_单圆括号123
+            Case WdFlySet.E_数字编号互换.单括号123
                 i = 1 : blnStatus = False
                 Try
                     Do
@@ -121,7 +121,7 @@ Partial Public Class Tools
                 Catch
                 End Try
                 数字互换格式设置子函数(lsRange, blnStatus, WFS.数字_单圆括号123, i, "(1)(2)(3)→1)2)3)")
-            Case WdFlySet.E_数字编号互换.e_双圆括号123
+            Case WdFlySet.E_数字编号互换.双括号123
                 i = 1 : blnStatus = False
                 Try
                     Do
@@ -147,7 +147,7 @@ Partial Public Class Tools
                 Catch
                 End Try
                 数字互换格式设置子函数(lsRange, blnStatus, WFS.数字_双圆括号123, i, "(1)(2)(3)→(1)(2)(3)")
-            Case WdFlySet.E_数字编号互换.e_双方括号123
+            Case WdFlySet.E_数字编号互换.方括号123
                 i = 1 : blnStatus = False
                 Try
                     Do
@@ -176,7 +176,7 @@ Partial Public Class Tools
                 Catch
                 End Try
                 数字互换格式设置子函数(lsRange, blnStatus, WFS.数字_双方括号123, i + 1, "(1)(2)(3)→[1][2][3]")
-            Case WdFlySet.E_数字编号互换.e_圈下方123
+            Case WdFlySet.E_数字编号互换.圈字123
                 i = 1 : blnStatus = False
                 Try
                     Do
@@ -235,7 +235,7 @@ Partial Public Class Tools
                 Catch
                 End Try
                 数字互换格式设置子函数(lsRange, blnStatus, WFS.特殊字符_圈123, i, "(1)(2)(3)→①②③...⑩")
-            Case WdFlySet.E_数字编号互换.e_圈下方双123
+            Case WdFlySet.E_数字编号互换.集成方括号123
                 i = 1 : blnStatus = False
                 Try
                     Do

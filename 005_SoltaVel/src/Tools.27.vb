@@ -16,7 +16,7 @@ Partial Public Class Tools
 
         Try
             Select Case E_新数字编号
-                Case E_数字编号互换.数字_圈123
+                Case E_数字编号互换.主123
 
                     ' Only the first character is tested, so the circled number must sit at the
                     ' very start of the range.
@@ -52,7 +52,7 @@ Partial Public Class Tools
 
                     数字互换格式设置子函数(lsRange, True, WFS.数字_123, i, "①②③→123")
 
-                Case E_数字编号互换.数字_123
+                Case E_数字编号互换.主123点
 
                     Select Case lsRange.Characters(1).Text
                         Case "①"
@@ -82,7 +82,7 @@ Partial Public Class Tools
 
                     数字互换格式设置子函数(lsRange, True, WFS.数字_123, i, "①②③→1.2.3.")
 
-                Case E_数字编号互换.数字_123点
+                Case E_数字编号互换.主123顿号
 
                     Select Case lsRange.Characters(1).Text
                         Case "①"
@@ -111,7 +111,7 @@ Partial Public Class Tools
                     End Select
                     数字互换格式设置子函数(lsRange, True, WFS.数字_123, i, "①②③→1、2、3、")
 
-                Case E_数字编号互换.数字_单圆括123
+                Case E_数字编号互换.单括号123
                     ' This is added before the match. A non-circled first character still exits
                     ' before the count is used.
                     i = i + 1
@@ -144,7 +144,7 @@ Partial Public Class Tools
 
                     数字互换格式设置子函数(lsRange, True, WFS.数字_单圆括号123, i, "①②③→1)2)3)")
 
-                Case E_数字编号互换.数字_双圆括号123
+                Case E_数字编号互换.双括号123
 
                     ' Both brackets of "（n）" are counted.
                     i = i + 2
@@ -176,7 +176,7 @@ Partial Public Class Tools
                     End Select
                     数字互换格式设置子函数(lsRange, True, WFS.数字_双圆括号123, i, "①②③→(1)(2)(3)")
 
-                Case E_数字编号互换.数字_双方括号123
+                Case E_数字编号互换.方括号123
 
                     i = i + 2
                     Select Case lsRange.Characters(1).Text
@@ -206,7 +206,7 @@ Partial Public Class Tools
                     End Select
                     数字互换格式设置子函数(lsRange, True, WFS.数字_双方括号123, i, "①②③→[1][2][3]")
 
-                Case E_数字编号互换.数字_全圆双123
+                Case E_数字编号互换.圈字123
 
                     i = i + 2
                     Select Case lsRange.Characters(1).Text
@@ -239,7 +239,7 @@ Partial Public Class Tools
 
                 ' The number stays circled. Only the characters that follow it are cleaned before
                 ' formatting.
-                Case E_数字编号互换.特殊字符_圈123
+                Case E_数字编号互换.集成方括号123
 
                     i = 1
                     ' This is passed as the second argument and is True only if at least one

@@ -37,7 +37,7 @@ Partial Public Class Tools
             Select Case E_新数字编号
                 ' Here i counts only the digits, so the trailing space is not formatted. "1 "
                 ' gives 1 and "12 " gives 2.
-                Case Is = WdFlySet.E_数字编号互换.数字123空格
+                Case Is = WdFlySet.E_数字编号互换.主123
                     Select Case lsRange.Characters(1).Text
                         Case "⑴" : lsRange.Characters(1).Text = "1" + " "
                         Case "⑵" : lsRange.Characters(1).Text = "2" + " "
@@ -66,7 +66,7 @@ Partial Public Class Tools
                         Case Else : Return
                     End Select
                     数字互换格式设置子函数(lsRange, True, WFS.数字_123, i, "⑴⑵⑶→1 2 3 ")
-                Case Is = WdFlySet.E_数字编号互换.数字123点
+                Case Is = WdFlySet.E_数字编号互换.主123点
                     '1.数字
                     i += 1
                     Select Case lsRange.Characters(1).Text
@@ -95,7 +95,7 @@ Partial Public Class Tools
                             Exit Sub
                     End Select
                     数字互换格式设置子函数(lsRange, True, WFS.数字_123, i, "⑴⑵⑶→1.2.3.")
-                Case Is = WdFlySet.E_数字编号互换.数字123顿号
+                Case Is = WdFlySet.E_数字编号互换.主123顿号
                     ' The enumeration comma is counted, so "1、" gives 2 and "12、" gives 3.
                     i += 1
                     Select Case lsRange.Characters(1).Text
@@ -124,7 +124,7 @@ Partial Public Class Tools
                             Exit Sub
                     End Select
                     数字互换格式设置子函数(lsRange, True, WFS.数字_123, i, "⑴⑵⑶→1、2、3、")
-                Case Is = WdFlySet.E_数字编号互换.数字123单括号
+                Case Is = WdFlySet.E_数字编号互换.单括号123
                     '1)数字1
                     i += 1
                     Select Case lsRange.Characters(1).Text
@@ -153,7 +153,7 @@ Partial Public Class Tools
                             Exit Sub
                     End Select
                     数字互换格式设置子函数(lsRange, True, WFS.数字_单圆括号123, i, "⑴⑵⑶→1)2)3)")
-                Case Is = WdFlySet.E_数字编号互换.数字123双括号
+                Case Is = WdFlySet.E_数字编号互换.双括号123
                     ' Both brackets are counted, so "（1）" gives 3 and "（12）" gives 4.
                     i += 2
                     Select Case lsRange.Characters(1).Text
@@ -182,7 +182,7 @@ Partial Public Class Tools
                     End Select
                     数字互换格式设置子函数(lsRange, True, WFS.数字_双圆括号123, i, "⑴⑵⑶→(1)(2)(3)")
 
-                Case Is = WdFlySet.E_数字编号互换.数字123方括号
+                Case Is = WdFlySet.E_数字编号互换.方括号123
                     ' Both brackets are counted, so "[1]" gives 3 and "[12]" gives 4.
                     i += 2
                     Select Case lsRange.Characters(1).Text
@@ -212,7 +212,7 @@ Partial Public Class Tools
                     数字互换格式设置子函数(lsRange, True, WFS.数字_双方括号123, i, "⑴⑵⑶→[1][2][3]")
                 ' Circled digits are a single character, so the formatter is always given a length
                 ' of 1. Only ⑴ to ⑽ are mapped; ⑾ and above exit unchanged.
-                Case Is = WdFlySet.E_数字编号互换.圈123
+                Case Is = WdFlySet.E_数字编号互换.圈字123
                     Select Case lsRange.Characters(1).Text
                         Case "⑴" : lsRange.Characters(1).Text = "①"
                         Case "⑵" : lsRange.Characters(1).Text = "②"
@@ -230,7 +230,7 @@ Partial Public Class Tools
                     数字互换格式设置子函数(lsRange, True, WFS.特殊字符_圈123, 1, "⑴⑵⑶→①②③")
                 ' Keeps the original parenthesised character and strips the separators that follow
                 ' it, so only the first character is formatted.
-                Case Is = WdFlySet.E_数字编号互换.原圆圈1234
+                Case Is = WdFlySet.E_数字编号互换.集成方括号123
                     '⑴数字->
                     i = 1
                     ' Records whether any character was removed; this flag goes to the formatter

@@ -322,16 +322,16 @@ Partial Public Class Tools
                         ' and unlogged.
                         If asc段首数字 >= 48 And asc段首数字 <= 57 Then
                             '处理数字为标号情形，开始处理
-                            If E_原数字编号 = WdFlySet.E_数字编号互换.I_无限定 Then 主123(myr)
-                            If E_原数字编号 = WdFlySet.E_数字编号互换.T_单括号123 Then 单括号123(myr)
+                            If E_原数字编号 = WdFlySet.E_数字编号互换.主123 Then 主123(myr)
+                            If E_原数字编号 = WdFlySet.E_数字编号互换.单括号123 Then 单括号123(myr)
                         ElseIf asc段首数字 = 40 Or asc段首数字 = -23640 Then
-                            If E_原数字编号 = WdFlySet.E_数字编号互换.S_双括号123 Then 双括号123(myr)
+                            If E_原数字编号 = WdFlySet.E_数字编号互换.双括号123 Then 双括号123(myr)
                         ElseIf asc段首数字 = 91 Or asc段首数字 = -24130 Then
-                            If E_原数字编号 = WdFlySet.E_数字编号互换.F_方括号123 Then 方括号123(myr)
+                            If E_原数字编号 = WdFlySet.E_数字编号互换.方括号123 Then 方括号123(myr)
                         ElseIf asc段首数字 >= -23847 And asc段首数字 <= -23838 Then
-                            If E_原数字编号 = WdFlySet.E_数字编号互换.Q_圈字123 Then 圈字123(myr)
+                            If E_原数字编号 = WdFlySet.E_数字编号互换.圈字123 Then 圈字123(myr)
                         ElseIf asc段首数字 >= -23867 And asc段首数字 <= -23848 Then
-                            If E_原数字编号 = WdFlySet.E_数字编号互换.J_集成方括号123 Then 集成方括号123(myr)
+                            If E_原数字编号 = WdFlySet.E_数字编号互换.集成方括号123 Then 集成方括号123(myr)
                         ElseIf asc段首数字 >= 2 And asc段首数字 <= 11 _
                             Or asc段首数字 >= 14 And asc段首数字 <= 32 _
                             Or asc段首数字 = 63 Or asc段首数字 = 255 Or asc段首数字 = -24156 Or asc段首数字 = -24159 Then

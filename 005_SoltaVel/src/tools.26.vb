@@ -18,7 +18,7 @@ Partial Public Class Tools
             Select Case E_新数字编号
                 ' The closing bracket becomes a space, and the marker is formatted with the
                 ' plain-number settings.
-                Case WdFlySet.E_数字编号互换.方括号123
+                Case WdFlySet.E_数字编号互换.主123
                     li_charcode = 1
                     端点 = False
                     ' Any error raised while reading or editing characters ends the scan silently.
@@ -68,7 +68,7 @@ Partial Public Class Tools
                     End Try
                     数字互换格式设置子函数(lsRange, 端点, WFS.数字_123, li_charcode, "[1][2][3]→123")
                 ' Same scan as the plain style, but the closing bracket becomes ".".
-                Case WdFlySet.E_数字编号互换.方括号123加点
+                Case WdFlySet.E_数字编号互换.主123点
                     li_charcode = 1
                     端点 = False
                     Try
@@ -101,7 +101,7 @@ Partial Public Class Tools
                     End Try
                     数字互换格式设置子函数(lsRange, 端点, WFS.数字_123, li_charcode, "[1][2][3]→1.2.3.")
                 ' Same scan as the plain style, but the closing bracket becomes "、".
-                Case WdFlySet.E_数字编号互换.方括号123加顿号
+                Case WdFlySet.E_数字编号互换.主123顿号
                     li_charcode = 1
                     端点 = False
                     Try
@@ -135,7 +135,7 @@ Partial Public Class Tools
                     数字互换格式设置子函数(lsRange, 端点, WFS.数字_123, li_charcode, "[1][2][3]→1、2、3、")
                 ' The closing bracket becomes a full-width "）", and the single-parenthesis
                 ' settings are passed on.
-                Case WdFlySet.E_数字编号互换.方括号123加全角右括号
+                Case WdFlySet.E_数字编号互换.单括号123
                     li_charcode = 1
                     端点 = False
                     Try
@@ -170,7 +170,7 @@ Partial Public Class Tools
 
                     End Try
                     数字互换格式设置子函数(lsRange, 端点, WFS.数字_单圆括号123, li_charcode, "[1][2][3]→1)2)3)")
-                Case WdFlySet.E_数字编号互换.方括号123加括号
+                Case WdFlySet.E_数字编号互换.双括号123
                     li_charcode = 1
                     端点 = False
                     Try
@@ -207,7 +207,7 @@ Partial Public Class Tools
 
                     End Try
                     数字互换格式设置子函数(lsRange, 端点, WFS.数字_双圆括号123, li_charcode + 1, "[1][2][3]→(1)(2)(3)")
-                Case WdFlySet.E_数字编号互换.方括号123加中括号
+                Case WdFlySet.E_数字编号互换.方括号123
                     li_charcode = 1
                     端点 = False
                     Try
@@ -248,7 +248,7 @@ Partial Public Class Tools
 
                     End Try
                     数字互换格式设置子函数(lsRange, 端点, WFS.数字_双方括号123, li_charcode + 1, "[1][2][3]→[1][2][3]")
-                Case WdFlySet.E_数字编号互换.方括号123加圈
+                Case WdFlySet.E_数字编号互换.圈字123
                     li_charcode = 1
                     端点 = False
                     Try
@@ -335,7 +335,7 @@ Partial Public Class Tools
 
                     End Try
                     数字互换格式设置子函数(lsRange, 端点, WFS.特殊字符_圈123, li_charcode, "[1][2][3]→①②③...⑩")
-                Case WdFlySet.E_数字编号互换.方括号12打3加全角右括号
+                Case WdFlySet.E_数字编号互换.集成方括号123
                     li_charcode = 1
                     端点 = False
                     Try

@@ -218,6 +218,14 @@ Namespace LaMarvin.Windows.Forms
 
         Public Event ColorChanged As EventHandler
 
+        Public Enum ColorPickerAppearance
+            Flat
+            Rectangular
+        End Enum
+
+        ''' <summary>How the box is drawn; kept for the forms that set it (the box is drawn one way here).</summary>
+        Public Property Appearance As ColorPickerAppearance = ColorPickerAppearance.Rectangular
+
         Public Sub New()
             Size = New Size(100, 21)
             SetStyle(ControlStyles.OptimizedDoubleBuffer Or ControlStyles.ResizeRedraw, True)

@@ -607,6 +607,7 @@ Namespace Microsoft.Office.Interop.Word
         End Function
 
         Public Sub Execute()
+            ExecuteToolDialog()
         End Sub
     End Class
 

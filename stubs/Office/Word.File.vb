@@ -180,6 +180,7 @@ Namespace Microsoft.Office.Interop.Word
             For Each h In d.HyperlinkList : w.AppendLine($"hyperlink [{h.Range.mStart}-{h.Range.mEnd}] {h.Address}") : Next
             For Each f In d.FootnoteList : w.AppendLine($"footnote at {f.Reference.mStart} ""{Visible(f.Range.Text)}""") : Next
             For Each f In d.EndnoteList : w.AppendLine($"endnote at {f.Reference.mStart} ""{Visible(f.Range.Text)}""") : Next
+            DumpToolState(d, w)
             File.WriteAllText(DumpPath(d), w.ToString(), New UTF8Encoding(False))
         End Sub
 

@@ -889,7 +889,7 @@ Namespace My
 
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("I_无限定")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("主123")>  _
         Public Property E_原数字编号() As Global.WdFlySet.E_数字编号互换
             Get
                 Return CType(Me("E_原数字编号"), Global.WdFlySet.E_数字编号互换)
@@ -901,7 +901,7 @@ Namespace My
 
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("数字123点")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("主123点")>  _
         Public Property E_新数字编号() As Global.WdFlySet.E_数字编号互换
             Get
                 Return CType(Me("E_新数字编号"), Global.WdFlySet.E_数字编号互换)
