@@ -15,12 +15,34 @@ Partial Public Class Tools
         VS_批量替换_颜色 = My.Settings.VS_批量替换_颜色
     End Sub
 
+    ''' <summary>
+    ''' The region the jobs work in (WFS.C_选择区域): the selection of the locked document when the
+    ''' options limit the job to it and something is selected, else the whole document; with its
+    ''' start and end points and the part before it. Set after the option dialog, which may change
+    ''' Chk_限于选定区域.
+    ''' </summary>
+    Private Sub 子程序_设置选择区域()
+        If WFS.W0 Is Nothing Then Exit Sub
+        With WFS.C_选择区域
+            Dim 选择 As Microsoft.Office.Interop.Word.Selection = WFS.oWORD.Selection
+            If WFS.Chk_限于选定区域 AndAlso 选择.Start < 选择.End Then
+                .Rng_选择范围 = WFS.W0.Range(选择.Start, 选择.End)
+            Else
+                .Rng_选择范围 = WFS.W0.Range
+            End If
+            .Rng_前部范围 = WFS.W0.Range(0, .Rng_选择范围.Start)
+            .Rng_开始点 = WFS.W0.Range(.Rng_选择范围.Start, .Rng_选择范围.Start)
+            .Rng_结束点 = WFS.W0.Range(.Rng_选择范围.End, .Rng_选择范围.End)
+        End With
+    End Sub
+
 #Region "专用工具"
     Public Sub INIT_Tools_专用工具_单字符批量替换(ByVal WFS1 As ClsSet)
         子程序_工具初始化(WFS1)
         Dim 界面 As New 辅助工具_字符批量替换
         界面.启动界面(WFS)
         If 界面.DialogResult <> DialogResult.OK Then Exit Sub
+        子程序_设置选择区域()
         子程序_批量替换()
     End Sub
 
@@ -33,6 +55,7 @@ Partial Public Class Tools
         Dim 界面 As New 辅助工具_字符批量替换
         界面.启动界面(WFS)
         If 界面.DialogResult <> DialogResult.OK Then Exit Sub
+        子程序_设置选择区域()
         批量替换_一次性处理(My.Settings.VS_批量替换_原字符串, "批量列表替换")
     End Sub
 
@@ -72,6 +95,7 @@ Partial Public Class Tools
         Dim 界面 As New 辅助工具_上下标字符
         界面.启动界面(WFS, My.Application.Info.DirectoryPath)
         If 界面.DialogResult <> DialogResult.OK Then Exit Sub
+        子程序_设置选择区域()
         Tools_专用工具_上下标处理()
     End Sub
 
@@ -85,6 +109,7 @@ Partial Public Class Tools
             VS_圈字修复_特殊字符 = .VS_圈字修复_特殊字符
             VS_圈字修复_使用格式 = .VS_圈字修复_使用格式
         End With
+        子程序_设置选择区域()
         Tools_专用工具_圈字修复()
     End Sub
 #End Region
@@ -92,11 +117,13 @@ Partial Public Class Tools
 #Region "表格工具"
     Public Sub INIT_Tools_表格工具_旋转当前表格(ByVal WFS1 As ClsSet)
         子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
         Tools_表格工具_旋转当前表格()
     End Sub
 
     Public Sub INIT_Tools_表格工具_行列转换当前表格(ByVal WFS1 As ClsSet)
         子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
         Tools_表格工具_行列转换当前表格()
     End Sub
 
@@ -105,6 +132,7 @@ Partial Public Class Tools
         Dim 界面 As New 表格工具_选中表格或周边段落
         界面.启动界面(WFS)
         If 界面.DialogResult <> DialogResult.OK Then Exit Sub
+        子程序_设置选择区域()
         Tools_表格工具_选中表格或周边段落()
     End Sub
 #End Region
@@ -113,6 +141,7 @@ Partial Public Class Tools
     Public Sub INIT_Tools_纠错工具_检查所有编号顺序(ByVal WFS1 As ClsSet)
         子程序_工具初始化(WFS1)
         VS_编号检查_自动修正 = My.Settings.VS_编号检查_自动修正
+        子程序_设置选择区域()
         Tools_纠错工具_检查所有编号()
     End Sub
 
@@ -120,16 +149,19 @@ Partial Public Class Tools
         子程序_工具初始化(WFS1)
         VS_纠错工具_最高大纲级别 = My.Settings.VS_纠错工具_最高大纲级别
         VS_纠错工具_最低大纲级别 = My.Settings.VS_纠错工具_最低大纲级别
+        子程序_设置选择区域()
         Tools_纠错工具_检查大纲编号()
     End Sub
 
     Public Sub INIT_Tools_纠错工具_检查重复段落或字符(ByVal WFS1 As ClsSet)
         子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
         Tools_纠错工具_检查重复段落或字符()
     End Sub
 
     Public Sub INIT_Tools_纠错工具_修正半角全角符号(ByVal WFS1 As ClsSet)
         子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
         Tools_纠错工具_修正半角全角符号()
     End Sub
 #End Region
@@ -144,6 +176,7 @@ Partial Public Class Tools
             VS_修复符号_ASCW字符串 = .VS_修复符号_ASCW字符串
             VS_修复符号_西文字体 = .VS_修复符号_西文字体
         End With
+        子程序_设置选择区域()
         Tools_序号工具_修复特定字体的符号()
     End Sub
 
@@ -154,6 +187,7 @@ Partial Public Class Tools
             VS_编号处理_终止平移 = .VS_编号处理_终止平移
             VS_编号处理_平移量 = .VS_编号处理_平移量
         End With
+        子程序_设置选择区域()
         Tools_序号工具_编号平移()
     End Sub
 
@@ -164,6 +198,7 @@ Partial Public Class Tools
             E_新数字编号 = .E_新数字编号
             VS_数字编号互换同时使用格式 = .VS_数字编号互换同时使用格式
         End With
+        子程序_设置选择区域()
         Tools_序号工具_数字编号互换()
     End Sub
 
@@ -174,6 +209,7 @@ Partial Public Class Tools
             VS_中石化早期编号转化_三级 = .VS_中石化早期编号转化_三级
             VS_中石化早期编号转化_四级 = .VS_中石化早期编号转化_四级
         End With
+        子程序_设置选择区域()
         BAKTools_序号工具_中石化早期编号转化()
     End Sub
 #End Region
@@ -189,6 +225,7 @@ Partial Public Class Tools
             VS_颜色替换_原突出显示 = CType(.VS_颜色替换_原突出显示, Microsoft.Office.Interop.Word.WdColorIndex)
             VS_颜色替换_新突出显示 = CType(.VS_颜色替换_新突出显示, Microsoft.Office.Interop.Word.WdColorIndex)
         End With
+        子程序_设置选择区域()
         Tools_颜色工具_颜色替换()
     End Sub
 #End Region
@@ -199,16 +236,19 @@ Partial Public Class Tools
         Dim 界面 As New 图形工具_图形统一修正
         界面.启动界面(WFS, WFS.Pub_Path_ConfigDB3)
         If 界面.DialogResult <> DialogResult.OK Then Exit Sub
+        子程序_设置选择区域()
         Tools_图形工具_图形统一修正()
     End Sub
 
     Public Sub INIT_Tools_图形工具_浮动式图形转嵌入式图形(ByVal WFS1 As ClsSet)
         子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
         Tools_图形工具_浮动式图形转嵌入式图形()
     End Sub
 
     Public Sub INIT_Tools_图形工具_嵌入式图形转浮动式图形(ByVal WFS1 As ClsSet)
         子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
         Tools_图形工具_嵌入式图形转浮动式图形()
     End Sub
 
@@ -217,6 +257,7 @@ Partial Public Class Tools
         Dim 界面 As New 图形工具_选中嵌入式图形或周边段落
         界面.启动界面(WFS)
         If 界面.DialogResult <> DialogResult.OK Then Exit Sub
+        子程序_设置选择区域()
         Tools_图形工具_选中嵌入式图形或周边段落()
     End Sub
 #End Region
@@ -227,11 +268,13 @@ Partial Public Class Tools
         Dim 界面 As New 书签工具_分析或处理书签
         界面.启动界面(WFS)
         If 界面.DialogResult <> DialogResult.OK Then Exit Sub
+        子程序_设置选择区域()
         Tools_书签工具_处理与分析书签(WFS)
     End Sub
 
     Public Sub INIT_Tools_书签工具_书签与特定格式(ByVal WFS1 As ClsSet)
         子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
         Tools_书签工具_书签与特定格式()
     End Sub
 #End Region
@@ -239,16 +282,19 @@ Partial Public Class Tools
 #Region "批量处理"
     Public Sub INIT_Tools_批量处理_批量存为PDF(ByVal WFS1 As ClsSet)
         子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
         Tools_批量处理_批量存为PDF()
     End Sub
 
     Public Sub INIT_Tools_批量处理_合并多个文档(ByVal WFS1 As ClsSet)
         子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
         Tools_批量处理_合并多个文档()
     End Sub
 
     Public Sub INIT_Tools_批量处理_Word模式替换多个文档(ByVal WFS1 As ClsSet)
         子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
         Tools_批量处理_Word模式替换多个文档()
     End Sub
 
@@ -259,27 +305,32 @@ Partial Public Class Tools
         VS_批量处理_文本模式替换区分半全角 = 区分半全角
         VS_批量处理_文本模式替换原字符 = 原字符
         VS_批量处理_文本模式替换新字符 = 新字符
+        子程序_设置选择区域()
         Tools_批量处理_文本模式替换多个文档()
     End Sub
 
     Public Sub INIT_Tools_批量处理_打印(ByVal WFS1 As ClsSet, ByVal 打印份数 As Integer)
         子程序_工具初始化(WFS1)
         VS_批量处理_打印份数 = 打印份数
+        子程序_设置选择区域()
         Tools_批量处理_打印()
     End Sub
 
     Public Sub INIT_Tools_批量处理_签名(ByVal WFS1 As ClsSet)
         子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
         Tools_批量处理_签名()
     End Sub
 
     Public Sub INIT_Tools_批量处理_加密(ByVal WFS1 As ClsSet)
         子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
         Tools_批量处理_加密()
     End Sub
 
     Public Sub INIT_Tools_批量处理_解密(ByVal WFS1 As ClsSet, ByVal 密码 As String)
         子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
         Tools_批量处理_解密(密码)
     End Sub
 #End Region
