@@ -99,3 +99,16 @@ Public MustInherit Class 工具测试
         End Try
     End Sub
 End Class
+
+''' <summary>A tool test whose settings are the program's defaults, loaded from a config .db3 made as the program makes it.</summary>
+Public MustInherit Class 带配置的工具测试
+    Inherits 工具测试
+
+    Protected Sub New()
+        Dim 配置 = Path.Combine(目录, "config.db3")
+        WFS.DB3创建默认配置(配置)
+        WFS.DB3读取参数_章与节(配置, WFS)
+        WFS.最快DB3所有字体段落格式加载(配置)
+        WFS.Pub_Path_ConfigDB3 = 配置
+    End Sub
+End Class
