@@ -53,6 +53,8 @@ Public MustInherit Class 工具测试
     Protected ReadOnly WFS As New WdFlySet.ClsSet
     Friend ReadOnly 记录 As New 记录控制器
     Protected ReadOnly 工具 As New SoltaVel.Tools
+    ''' <summary>SoltaVel's own settings (My.Settings), as the option dialogs leave them.</summary>
+    Protected Shared ReadOnly 设置 As Configuration.ApplicationSettingsBase = CType(GetType(SoltaVel.Tools).Assembly.GetType("SoltaVel.My.MySettings").GetProperty("Default").GetValue(Nothing), Configuration.ApplicationSettingsBase)
 
     Protected Sub New()
         Dim 中文 As New Globalization.CultureInfo("zh-CN")
