@@ -65,6 +65,7 @@ Public MustInherit Class 工具测试
         WFS.oWORD = New Word.Application
         WFS.mController = 记录
         WFS.Chk_限于选定区域 = False
+        WFS.Chk_Run = True
     End Sub
 
     ''' <summary>Writes a document file (one paragraph per line) into the test folder.</summary>

@@ -190,11 +190,14 @@ Namespace Microsoft.Office.Interop.Word
                 Return Duplicate
             End Get
             Set(v As Range)
-                Dim chars = v.mStory.Chars.GetRange(v.mStart, v.mEnd - v.mStart).Select(Function(c) c.CopyFormat()).ToList()
+                Dim chars = v.mStory.Chars.GetRange(v.mStart, v.mEnd - v.mStart).ToList()
                 Replace(v.Text)
                 For i = 0 To chars.Count - 1
                     mStory.Chars(mStart + i).Font = chars(i).Font
                     mStory.Chars(mStart + i).Para = chars(i).Para
+                    ' A picture goes with its character.
+                    Dim picture = TryCast(chars(i).Tag, InlineShape)
+                    If picture IsNot Nothing Then mStory.Chars(mStart + i).Tag = picture : picture.Story = mStory
                 Next
             End Set
         End Property
@@ -493,6 +496,11 @@ Namespace Microsoft.Office.Interop.Word
                         y = If(count > 0, cr.mEnd, cr.mStart)
                     Case Else
                         y = x + Math.Sign(count)
+                        ' A field (its result shown) is passed over as one character, as in Word.
+                        If unit = WdUnits.wdCharacter AndAlso Document IsNot Nothing AndAlso x < t.Length AndAlso x > 0 AndAlso t(If(count > 0, x, x - 1)) = If(count > 0, ChrW(19), ChrW(21)) Then
+                            Dim f = Document.FieldsIn(mStory).FirstOrDefault(Function(g) If(count > 0, g.mStart = x, g.mEnd = x))
+                            If f IsNot Nothing Then y = If(count > 0, f.mEnd, f.mStart)
+                        End If
                 End Select
                 y = Clamp(y)
                 If y = x Then Exit For
@@ -636,7 +644,7 @@ Namespace Microsoft.Office.Interop.Word
         Friend Function FormattedCopy() As Range
             Dim s As New Story(Document, mStory.Kind, "")
             s.Text.Append(Text)
-            s.Chars.AddRange(mStory.Chars.GetRange(mStart, mEnd - mStart).Select(Function(c) c.CopyFormat()))
+            s.Chars.AddRange(mStory.Chars.GetRange(mStart, mEnd - mStart).Select(Function(c) New CharInfo With {.Font = c.Font, .Para = c.Para, .Cell = c.Cell, .Tag = TryCast(c.Tag, InlineShape)}))
             Return New Range(s, 0, s.Length)
         End Function
     End Class
@@ -688,14 +696,26 @@ Namespace Microsoft.Office.Interop.Word
             SetRange(0, mStory.Length)
         End Sub
 
+        ''' <summary>Whether the start is the end that moved when the selection was last extended (Word's active end).</summary>
+        Private ActiveAtStart As Boolean, LastExtended As Tuple(Of Integer, Integer)
+
         Private Function KeyMove(x As Integer, unit As Object, count As Integer, extend As Object) As Integer
             Dim moved As Integer, anchor = If(count > 0, mStart, mEnd)
+            If CInt(If(extend, 0)) = WdMovementType.wdExtend AndAlso mStart <> mEnd Then
+                If Not Tuple.Create(mStart, mEnd).Equals(LastExtended) Then ActiveAtStart = False
+                anchor = If(ActiveAtStart, mEnd, mStart) : x = If(ActiveAtStart, mStart, mEnd)
+            End If
             If CInt(If(extend, 0)) = WdMovementType.wdMove AndAlso mStart <> mEnd AndAlso (CInt(unit) = WdUnits.wdCharacter) Then
                 x = If(count > 0, mEnd, mStart) : count -= Math.Sign(count) : moved = 1
             End If
             Dim n As Integer
             Dim y = Step1(x, CInt(unit), count, n)
-            If CInt(If(extend, 0)) = WdMovementType.wdExtend Then SetRange(Math.Min(anchor, y), Math.Max(anchor, y)) Else SetRange(y, y)
+            If CInt(If(extend, 0)) = WdMovementType.wdExtend Then
+                SetRange(Math.Min(anchor, y), Math.Max(anchor, y))
+                ActiveAtStart = y < anchor : LastExtended = Tuple.Create(mStart, mEnd)
+            Else
+                SetRange(y, y)
+            End If
             Return moved + n
         End Function
 
