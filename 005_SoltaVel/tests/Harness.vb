@@ -1,5 +1,7 @@
 Imports Word = Microsoft.Office.Interop.Word
 
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' What the program's progress sink receives: each list-view line (项目, 内容, 说明) and whether a run
 ''' was completed or failed. Running stays True, as while the worker runs a command.

@@ -57,31 +57,38 @@ Public Class 文字工具测试
     End Sub
 
     <Fact>
-    Public Sub 编号处理_单括号编号换成数字加点()
+    Public Sub 编号处理_括号编号换成数字加点()
         打开("(1)第一项", "(2)第二项")
-        设置("E_原数字编号") = WdFlySet.E_数字编号互换.单括号123
+        设置("E_原数字编号") = WdFlySet.E_数字编号互换.双括号123
         设置("E_新数字编号") = WdFlySet.E_数字编号互换.主123点
         工具.INIT_Tools_段落工具_编号处理(WFS)
         Assert.Equal("1.第一项" & vbCr & "2.第二项" & vbCr, 正文)
     End Sub
 
     <Fact>
-    Public Sub 旋转和行列转换当前表格_结果放在新文档()
+    Public Sub 行列转换当前表格_转置表放在新文档()
         Dim 文档 = 打开("|甲|乙|", "|丙|丁|", "表后")
         文档.Range(1, 1).Select()
         工具.INIT_Tools_表格工具_行列转换当前表格(WFS)
         Dim 新 = WFS.oWORD.ActiveDocument
         Assert.NotSame(文档, 新)
         Assert.Equal("丙" & vbCr & ChrW(7), 新.Tables(1).Cell(1, 2).Range.Text)
+    End Sub
+
+    <Fact>
+    Public Sub 旋转当前表格_转过的表放在新文档()
+        Dim 文档 = 打开("|甲|乙|", "|丙|丁|", "表后")
         文档.Range(1, 1).Select()
         工具.INIT_Tools_表格工具_旋转当前表格(WFS)
-        Assert.Equal(2, WFS.oWORD.ActiveDocument.Tables(1).Rows.Count)
+        Dim 新 = WFS.oWORD.ActiveDocument
+        Assert.NotSame(文档, 新)
+        Assert.Equal("乙" & vbCr & ChrW(7), 新.Tables(1).Cell(1, 1).Range.Text)
     End Sub
 
     <Fact>
     Public Sub 书签与特定格式_给上标文字定义书签()
         Dim 文档 = 打开("面积m2")
-        文档.Range(5, 6).Font.Superscript = True
+        文档.Range(3, 4).Font.Superscript = True
         For Each 项 In {"上标", "下标", "斜体", "加粗", "下划线", "居中对齐", "右对齐", "字体", "字号", "大纲", "颜色", "突出显示"}
             设置("VS_书签与格式_" & 项) = (项 = "上标")
         Next

@@ -212,7 +212,9 @@ Namespace Microsoft.Office.Interop.Word
 
         Public ReadOnly Property Characters As Characters
             Get
-                Return New Characters(Enumerable.Range(mStart, mEnd - mStart).Select(Function(i) New Range(mStory, i, i + 1)))
+                ' A collapsed range (an insertion point) has the character after it, as in Word.
+                Dim b = If(mStart = mEnd AndAlso mEnd < mStory.Length, mEnd + 1, mEnd)
+                Return New Characters(Enumerable.Range(mStart, b - mStart).Select(Function(i) New Range(mStory, i, i + 1)))
             End Get
         End Property
 
@@ -714,6 +716,8 @@ Namespace Microsoft.Office.Interop.Word
                 SetRange(Math.Min(anchor, y), Math.Max(anchor, y))
                 ActiveAtStart = y < anchor : LastExtended = Tuple.Create(mStart, mEnd)
             Else
+                ' An insertion point stays before the story's last paragraph mark, as in Word.
+                y = Math.Min(y, Math.Max(0, mStory.Length - 1))
                 SetRange(y, y)
             End If
             Return moved + n
