@@ -90,12 +90,6 @@ Public MustInherit Class 工具测试
         End Get
     End Property
 
-    ''' <summary>Saves the locked document and returns its dump (text with formatting, marks and the tools' state).</summary>
-    Protected Function 转储() As String
-        WFS.W0.Save()
-        Return File.ReadAllText(WFS.W0.FullName & ".dump.txt")
-    End Function
-
     Public Sub Dispose() Implements IDisposable.Dispose
         WFS.oWORD.Quit(Word.WdSaveOptions.wdDoNotSaveChanges)
         Try
