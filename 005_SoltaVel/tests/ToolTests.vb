@@ -6,7 +6,9 @@ Public Class 文字工具测试
 
     <Fact>
     Public Sub 圈字修复_圈号域换成圈号字符()
-        打开("见{{field eq \o\ac(○,3)|3}}条")
+        Dim 文档 = 打开("见{{field eq \o\ac(○,3)|3}}条")
+        ' An enclosed character is the field type the tool looks for (its enclosure branch tests wdFieldSymbol).
+        文档.Fields(1).Type = Word.WdFieldType.wdFieldSymbol
         设置("VS_圈字修复_数字十以下替换为纯文本字符") = False
         设置("VS_圈字修复_数字二十以下替换为特殊字符") = True
         工具.INIT_Tools_专用工具_圈字修复(WFS)
