@@ -206,7 +206,7 @@ Partial Public Class Tools
                     End Select
                     数字互换格式设置子函数(lsRange, True, WFS.数字_双方括号123, i, "①②③→[1][2][3]")
 
-                Case E_数字编号互换.圈字123
+                Case E_数字编号互换.集成方括号123
 
                     i = i + 2
                     Select Case lsRange.Characters(1).Text
@@ -239,7 +239,7 @@ Partial Public Class Tools
 
                 ' The number stays circled. Only the characters that follow it are cleaned before
                 ' formatting.
-                Case E_数字编号互换.集成方括号123
+                Case E_数字编号互换.圈字123
 
                     i = 1
                     ' This is passed as the second argument and is True only if at least one

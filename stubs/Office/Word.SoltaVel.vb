@@ -170,32 +170,6 @@ Namespace Microsoft.Office.Interop.Word
         End Sub
     End Class
 
-    Partial Public Class Paragraphs
-        Private Function Formats() As IEnumerable(Of ParagraphFormat)
-            Return Items.Select(Function(p) p.Range.ParagraphFormat)
-        End Function
-
-        Public Property OutlineLevel As WdOutlineLevel
-            Get
-                Dim v = Formats().Select(Function(f) f.OutlineLevel).Distinct().ToList()
-                Return If(v.Count = 1, v(0), CType(WdConstants.wdUndefined, WdOutlineLevel))
-            End Get
-            Set(v As WdOutlineLevel)
-                For Each f In Formats() : f.OutlineLevel = v : Next
-            End Set
-        End Property
-
-        Public Property Alignment As WdParagraphAlignment
-            Get
-                Dim v = Formats().Select(Function(f) f.Alignment).Distinct().ToList()
-                Return If(v.Count = 1, v(0), CType(WdConstants.wdUndefined, WdParagraphAlignment))
-            End Get
-            Set(v As WdParagraphAlignment)
-                For Each f In Formats() : f.Alignment = v : Next
-            End Set
-        End Property
-    End Class
-
     Partial Public Class Shape
         ''' <summary>A shape here is a drawing, no embedded object: its ProgID is empty.</summary>
         Public ReadOnly Property OLEFormat As OLEFormat
