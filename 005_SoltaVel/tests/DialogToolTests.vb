@@ -30,6 +30,19 @@ Public Class 选项对话框工具测试
     End Sub
 
     <Fact>
+    Public Sub 单字符批量列表替换_每个字符换成对应的字符()
+        打开("甲(1),乙(2)")
+        Dim 应答 As New 对话框应答(Sub(f)
+                                  选(f, "替换模式RadioButton") : 选(f, "字符串逐个处理RadioButton") : 选(f, "依次处理RadioButton")
+                                  勾(f, "前1字符限制条件CheckBox", False) : 勾(f, "后1字符限制条件CheckBox", False)
+                                  对话框应答.控件(Of ComboBox)(f, "原字符串ComboBox").Text = "(),"
+                                  对话框应答.控件(Of ComboBox)(f, "替换字符串ComboBox").Text = "（），"
+                              End Sub)
+        工具.INIT_Tools_专用工具_单字符批量列表替换(WFS)
+        Assert.Equal("甲（1），乙（2）" & vbCr, 正文)
+    End Sub
+
+    <Fact>
     Public Sub 单字符批量替换_正反引号()
         打开("他说""你好""。")
         Dim 应答 As New 对话框应答(Sub(f)
