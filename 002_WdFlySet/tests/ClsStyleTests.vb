@@ -3,6 +3,10 @@ Imports System.Data.SQLite
 Imports System.Globalization
 Imports System.Threading
 
+' Mono's WinForms and its font cache are not thread-safe: the test classes that open forms or make fonts
+' must not run side by side (run in parallel, the test host crashed in Pango or lost SQLite's native library).
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' The font and paragraph format dialog (job S2), driven through its controls once it is shown by
 ''' 字体和段落格式, on settings made by DB3创建默认配置 and a Word stand-in document.
