@@ -293,6 +293,19 @@ Namespace Com.Windows.Forms
             End Set
         End Property
 
+        ''' <summary>The caption names the font; setting it to another picker's caption picks that font.</summary>
+        Public Overrides Property Text As String
+            Get
+                Return MyBase.Text
+            End Get
+            Set(v As String)
+                MyBase.Text = v
+                Dim parts = If(v, "").Split(","c), size As Single
+                If parts.Length = 2 AndAlso v <> Describe(mValue) AndAlso Single.TryParse(parts(1).Replace("pt", ""),
+                    Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, size) Then Value = New Font(parts(0).Trim(), size)
+            End Set
+        End Property
+
         Protected Overrides Sub OnClick(e As EventArgs)
             MyBase.OnClick(e)
             Using d As New FontDialog With {.Font = mValue, .ShowColor = False}
