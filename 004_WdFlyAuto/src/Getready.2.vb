@@ -45,7 +45,7 @@ Partial Public Class Getready
                             WFS.mController.Completed(True)
                             Exit Sub
                         End If
-                        If WFS.Chk_éäºéå®åºå Then
+                        If WFS.Chk_限于选定区域 Then
                             If .InRange(WFS.C_选择区域.Rng_选择范围) = False Then Exit Do
                         End If
                         Dim NowEnd As Integer, NowAsc As Integer, NowChar As String
@@ -177,7 +177,7 @@ Partial Public Class Getready
                             WFS.mController.Completed(True)
                             Exit Sub
                         End If
-                        If WFS.Chk_éäºéå®åºå Then
+                        If WFS.Chk_限于选定区域 Then
                             If .InRange(WFS.C_选择区域.Rng_选择范围) = False Then Exit Do
                         End If
                         With WFS.oWORD.Selection

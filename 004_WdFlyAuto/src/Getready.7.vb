@@ -77,7 +77,7 @@ Partial Public Class Getready
             WFS.mController.设置总完成量("请最小化Word以提高速度")
             Dim rlt As Frames = WFS.C_选择区域.Rng_选择范围.Frames
             Dim myx, lo As Integer
-            If WFS.Chk_éäºéå®åºå Then
+            If WFS.Chk_限于选定区域 Then
                 ' Numbering starts after the frames in front of the selection, so with 2 before
                 ' and 3 selected the rows read 3, 4 and 5 of 5.
                 lo = WFS.C_选择区域.Rng_前部范围.Frames.Count

@@ -64,7 +64,7 @@ Partial Public Class Getready
                     Exit Sub
                 End If
 
-                If WFS.Chk_éäºéå®åºå Then
+                If WFS.Chk_限于选定区域 Then
                     If Var_结尾.InRange(WFS.C_选择区域.Rng_选择范围) = False Then Exit While '选择不能被选择区域全包括
                 End If
 

@@ -245,7 +245,7 @@ Partial Public Class OneKey
         ' in the selection. If the sum exceeds the document's table count, the total is capped and
         ' the start is lowered by one. Example: front 3, selection 4, document 6 gives total 6 and
         ' start 2, so 4 tables are reported.
-        If WFS.Chk_éäºéå®åºå = True Or WFS.Chk_一键处理 = True Then
+        If WFS.Chk_限于选定区域 = True Or WFS.Chk_一键处理 = True Then
             全部表体数 = WFS.C_选择区域.Rng_前部范围.Tables.Count + WFS.C_选择区域.Rng_选择范围.Tables.Count
             When_表格被分割成两部分 = WFS.C_选择区域.Rng_前部范围.Tables.Count
             If 全部表体数 > WFS.W0.Range.Tables.Count Then

@@ -25,7 +25,7 @@ Partial Public Class OneKey
         WFS.PreviousObj.intTableLastRow_Title = 0
         '判断选择区域，设置处理范围
         mTables = WFS.C_选择区域.Rng_选择范围.Tables
-        If (WFS.Chk_éäºéå®åºå Or WFS.Chk_一键处理) Then '选择区域处理（含整篇处理）
+        If (WFS.Chk_限于选定区域 Or WFS.Chk_一键处理) Then '选择区域处理（含整篇处理）
             I = WFS.C_选择区域.Rng_前部范围.Tables.Count
             tCount_表格 = WFS.C_选择区域.Rng_前部范围.Tables.Count + WFS.C_选择区域.Rng_选择范围.Tables.Count
             '注意数量修正

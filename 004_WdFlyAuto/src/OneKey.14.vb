@@ -317,7 +317,7 @@ Partial Public Class OneKey
     Private Sub Auto_表格工具_表格自动分页()
         Dim tab表格处理 As Word.Table
         Dim i, intAllTableNumber, intAllTableNumberFormer As Integer
-        If WFS.Chk_éäºéå®åºå = True Or WFS.Chk_一键处理 Then
+        If WFS.Chk_限于选定区域 = True Or WFS.Chk_一键处理 Then
             intAllTableNumberFormer = WFS.C_选择区域.Rng_前部范围.Tables.Count
             intAllTableNumber = WFS.C_选择区域.Rng_前部范围.Tables.Count + WFS.C_选择区域.Rng_选择范围.Tables.Count
             '一定要！前部范围有表格 前部范围可能文档有表格  所选选定区域不一定有表格（但前部范围的表格化零为整也要处理）

@@ -9,7 +9,7 @@ Partial Public Class OneKey
         Dim SprersCount As Integer
         Try
             Dim 开始查找的位置 As Integer = -1
-            If WFS.Chk_éäºéå®åºå = True Then
+            If WFS.Chk_限于选定区域 = True Then
                 SprersCount = WFS.C_选择区域.Rng_前部范围.Tables.Count
             Else
                 SprersCount = 0
@@ -200,7 +200,7 @@ Partial Public Class OneKey
                     End If
                     ' Leaving the selected range ends the pass only when a selection range is in
                     ' use; otherwise the whole document is searched.
-                    If WFS.Chk_éäºéå®åºå = True AndAlso myS.InRange(WFS.C_选择区域.Rng_选择范围) = False Then
+                    If WFS.Chk_限于选定区域 = True AndAlso myS.InRange(WFS.C_选择区域.Rng_选择范围) = False Then
                         Exit While
                     End If
                     MyRangeStart = myS.Start
@@ -283,7 +283,7 @@ Partial Public Class OneKey
                         WFS.mController.Completed(True)
                         Exit Sub
                     End If
-                    If WFS.Chk_éäºéå®åºå = True AndAlso myFind.InRange(WFS.C_选择区域.Rng_选择范围) = False Then '20111027添加-节范围
+                    If WFS.Chk_限于选定区域 = True AndAlso myFind.InRange(WFS.C_选择区域.Rng_选择范围) = False Then '20111027添加-节范围
                         Exit Do
                     End If
                     ' The match ends with the paragraph mark, so its last paragraph is the one

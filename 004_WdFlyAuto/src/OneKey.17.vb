@@ -76,7 +76,7 @@ Partial Public Class OneKey
         Dim lngend As Integer
         Dim x As Integer
         Try
-            If WFS.Chk_éäºéå®åºå = False Then
+            If WFS.Chk_限于选定区域 = False Then
                 WFS.W0.Select()
                 lngStart = WFS.oWORD.Selection.Start
                 x = lngStart

@@ -60,7 +60,7 @@ Partial Public Class OneKey
                 ' .Sections calls below describe the hit itself.
                 Do While .Find.Execute
                     Try
-                        If WFS.Chk_éäºéå®åºå Then
+                        If WFS.Chk_限于选定区域 Then
                             If .InRange(WFS.C_选择区域.Rng_选择范围) = False Then
                                 Exit Do
                             End If

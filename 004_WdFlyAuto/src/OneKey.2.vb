@@ -26,7 +26,7 @@ Partial Public Class OneKey
             End With
             Dim PreRng As Integer = -1
             Dim TableIndex As Integer
-            If WFS.Chk_éäºéå®åºå Then
+            If WFS.Chk_限于选定区域 Then
                 ' Counting starts from the tables before the selection, so reported table numbers
                 ' match their order in the whole document.
                 TableIndex = WFS.C_选择区域.Rng_前部范围.Tables.Count
@@ -407,7 +407,7 @@ Partial Public Class OneKey
                     End If
                 End If
                 WFS.PreviousObj.intStart = .Start  '非标题羡慕冲突问题的图片位置才会转变为基准点
-                WFS.PreviousObj.Styleä½¿ç¨æ ¼å¼ = WFS.嵌入式图形  '记录最新格式作为后段序号冲突判断基础
+                WFS.PreviousObj.Style使用格式 = WFS.嵌入式图形  '记录最新格式作为后段序号冲突判断基础
                 ' Duplicate keeps a separate Range, so later changes to lsRange do not move the
                 ' recorded position.
                 WFS.PreviousObj.Rng歧义编号范围 = lsRange.Duplicate '记录最新位置，用于二步处理

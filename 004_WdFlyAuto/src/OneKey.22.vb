@@ -125,7 +125,7 @@ Partial Public Class OneKey
                 End If
                 ' When the run is limited to a selection, the first match outside it ends the
                 ' search.
-                If WFS.Chk_éäºéå®åºå Then If Pri_SelectRange.InRange(WFS.C_选择区域.Rng_选择范围) = False Then Exit Do
+                If WFS.Chk_限于选定区域 Then If Pri_SelectRange.InRange(WFS.C_选择区域.Rng_选择范围) = False Then Exit Do
                 Dim myrange As Range = WFS.oWORD.Selection.Paragraphs.Last.Range
                 If Not Pri_SelectRange.Information(WdInformation.wdWithInTable) And VS_任意序号处理_范围_包括正文 Then
                     If InStr(Me.VS_任意序号处理_首字符, myrange.Characters.First.Text) > 0 Then

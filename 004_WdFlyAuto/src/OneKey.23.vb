@@ -26,7 +26,7 @@ Partial Public Class OneKey
             vPos = 0
             vBackspaceslength = 0
             vEndPostion = WFS.C_选择区域.Rng_选择范围.End
-            If WFS.Chk_éäºéå®åºå = True Then
+            If WFS.Chk_限于选定区域 = True Then
                 vSelRangeTableCount = WFS.C_选择区域.Rng_前部范围.Tables.Count
             Else
                 vSelRangeTableCount = 0
@@ -179,7 +179,7 @@ Partial Public Class OneKey
             vPos = 0
             bTemp1 = 0
             vEndPostion = WFS.C_选择区域.Rng_选择范围.End
-            If WFS.Chk_éäºéå®åºå = True Then
+            If WFS.Chk_限于选定区域 = True Then
                 vSelRangeTableCount = WFS.C_选择区域.Rng_前部范围.Tables.Count
             Else
                 vSelRangeTableCount = 0

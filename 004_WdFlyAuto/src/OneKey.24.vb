@@ -43,7 +43,7 @@ Partial Public Class OneKey
             TempAil = Asc(WFS.C_R3.Str_第)
             ' When only a selection is processed, table numbering continues from the tables in
             ' Rng_前部范围, so logged table numbers count those first.
-            If WFS.Chk_éäºéå®åºå Then
+            If WFS.Chk_限于选定区域 Then
                 mCount = WFS.C_选择区域.Rng_前部范围.Tables.Count
             Else
                 mCount = 0

@@ -65,7 +65,7 @@ Partial Public Class OneKey
                             End If
                             ' In selection mode, the first hit outside the chosen range ends the
                             ' pass.
-                            If WFS.Chk_éäºéå®åºå Then
+                            If WFS.Chk_限于选定区域 Then
                                 If .InRange(WFS.C_选择区域.Rng_选择范围) = False Then
                                     Exit While
                                 End If
@@ -121,7 +121,7 @@ Partial Public Class OneKey
                                 WFS.mController.Completed(True)
                                 Exit Sub
                             End If
-                            If WFS.Chk_éäºéå®åºå Then
+                            If WFS.Chk_限于选定区域 Then
                                 If .InRange(WFS.C_选择区域.Rng_选择范围) = False Then
                                     Exit While
                                 End If

@@ -412,7 +412,7 @@ Partial Public Class OneKey
                             '---------20140920---------------
                             '为了处理 首行+复杂样式问题，添加 以下：
                             If lsStr = WFS.C_R3.Str_图 Then
-                                If (WFS.PreviousObj.intStart = lsrngPR1.Paragraphs(1).Previous.Range.Start) And (WFS.PreviousObj.Styleä½¿ç¨æ ¼å¼.Name = "嵌入式图形") Then
+                                If (WFS.PreviousObj.intStart = lsrngPR1.Paragraphs(1).Previous.Range.Start) And (WFS.PreviousObj.Style使用格式.Name = "嵌入式图形") Then
                                     WFS.PreviousObj.Rng歧义编号范围.ParagraphFormat.KeepWithNext = True
                                 End If
                             End If
@@ -514,7 +514,7 @@ Partial Public Class OneKey
 
                     If WFS.PreviousObj.intStart = lsrngPR1.Start Then
 
-                        If WFS.PreviousObj.Styleä½¿ç¨æ ¼å¼.Name = "中文_表标题" Or WFS.PreviousObj.Styleä½¿ç¨æ ¼å¼.Name = "表格_副标题栏2" Or WFS.PreviousObj.Styleä½¿ç¨æ ¼å¼.Name = "表格_副标题栏1" Then
+                        If WFS.PreviousObj.Style使用格式.Name = "中文_表标题" Or WFS.PreviousObj.Style使用格式.Name = "表格_副标题栏2" Or WFS.PreviousObj.Style使用格式.Name = "表格_副标题栏1" Then
 
                             If 使用格式.Name = "中文_表标题" Or 使用格式.Name = "表格_副标题栏2" Or 使用格式.Name = "表格_副标题栏1" Then
                                 If lsrngPR1.Characters(.Characters.Count - 1).Text = "表" And WFS.C_表格与图形处理.主标题以表结尾时强制居中 Then
@@ -522,7 +522,7 @@ Partial Public Class OneKey
                                 End If
                             End If
 
-                        ElseIf WFS.PreviousObj.Styleä½¿ç¨æ ¼å¼.Name = "中文_图标题" Then
+                        ElseIf WFS.PreviousObj.Style使用格式.Name = "中文_图标题" Then
                             If lsrngPR1.Characters(.Characters.Count - 1).Text = "图" And WFS.C_表格与图形处理.主标题以图结尾时强制居中 Then
                                 lsrngPR1.ParagraphFormat.Alignment = WdParagraphAlignment.wdAlignParagraphCenter
                             End If

@@ -328,7 +328,7 @@ Partial Public Class OneKey
                 ' path.
                 If WFS.PreviousObj.intStart < .Start Then
                     Style_设置字体和段落格式(lsRange, WFS.数字_5Ji)
-                    WFS.PreviousObj.Styleä½¿ç¨æ ¼å¼ = 使用格式
+                    WFS.PreviousObj.Style使用格式 = 使用格式
                     WFS.PreviousObj.intStart = .Start
                 End If
 
@@ -422,7 +422,7 @@ Partial Public Class OneKey
                 If WFS.PreviousObj.intStart < .Start Then
                     .Font.Size = WFS.数字_5Ji.Word_Font.Size  '20090429
                     Style_设置字体和段落格式(lsRange, WFS.数字_5Ji)
-                    WFS.PreviousObj.Styleä½¿ç¨æ ¼å¼ = WFS.数字_5Ji
+                    WFS.PreviousObj.Style使用格式 = WFS.数字_5Ji
                     WFS.PreviousObj.intStart = .Start
                 End If
 

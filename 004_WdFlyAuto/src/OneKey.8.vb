@@ -91,7 +91,7 @@ Partial Public Class OneKey
                 ' style, so the following paragraph can be checked against it.
                 If 找到中文量词 Then '可能是序列编号，将段落结尾处记录，方便紧接着的段落检测排除
                     WFS.PreviousObj.intStart = .Start
-                    WFS.PreviousObj.Styleä½¿ç¨æ ¼å¼ = WFS.数字_5Ji
+                    WFS.PreviousObj.Style使用格式 = WFS.数字_5Ji
                 End If
             Catch ex As Exception
                 ' Errors are written to the list with the page number and are not rethrown.
@@ -192,7 +192,7 @@ Partial Public Class OneKey
                 Next
                 If 找到中文量词 Then '可能是序列编号，将段落结尾处记录，方便紧接着的段落检测排除
                     WFS.PreviousObj.intStart = .Start
-                    WFS.PreviousObj.Styleä½¿ç¨æ ¼å¼ = WFS.数字_5Ji
+                    WFS.PreviousObj.Style使用格式 = WFS.数字_5Ji
                 End If
             Catch ex As Exception
                 WFS.mController.排版ListView(WFS.Cout_PB, "未知错误", .Information(WdInformation.wdActiveEndPageNumber).ToString, .Text, "PX111 中出现错误：" & ex.Message, "", 7, WFS.Col_警告颜色)
@@ -255,12 +255,12 @@ Partial Public Class OneKey
                 End If
                 If 找到中文量词 Then '可能是序列编号，将段落结尾处记录，方便紧接着的段落检测排除
                     WFS.PreviousObj.intStart = .Start
-                    WFS.PreviousObj.Styleä½¿ç¨æ ¼å¼ = WFS.数字_5Ji
+                    WFS.PreviousObj.Style使用格式 = WFS.数字_5Ji
                 ElseIf WFS.PreviousObj.intStart < .Start Then
                     Style_设置字体和段落格式(lsRange, WFS.数字_5Ji)
                     WFS.mController.排版ListView(WFS.Cout_PB, 使用格式.Str_特征字符串 & "{异常}", .Information(WdInformation.wdActiveEndPageNumber).ToString, .Text, "该段落包含歧义编号，修正为正文，可以：①手工检查，②歧义编号参数中关闭：1、2、3", "", 4, WFS.Col_未处理颜色)
                     WFS.PreviousObj.intStart = .Start
-                    WFS.PreviousObj.Styleä½¿ç¨æ ¼å¼ = 使用格式
+                    WFS.PreviousObj.Style使用格式 = 使用格式
                 End If
             Catch ex As Exception
                 WFS.mController.排版ListView(WFS.Cout_PB, "未知错误", .Information(WdInformation.wdActiveEndPageNumber).ToString, .Text, "P123 中出现错误：" & ex.Message, "", 7, WFS.Col_警告颜色)

@@ -131,7 +131,7 @@ Partial Public Class OneKey
                     ' it, is logged as a continued number set to body text. It skips the length
                     ' check. This is not applied while outline repair is on.
                     If 使用格式.Boolean_序号在段落中连续时设为正文 And Not WFS.Chk_大纲修复 _
-                    AndAlso WFS.PreviousObj.Styleä½¿ç¨æ ¼å¼.Str_特征字符串 = 使用格式.Str_特征字符串 Then
+                    AndAlso WFS.PreviousObj.Style使用格式.Str_特征字符串 = 使用格式.Str_特征字符串 Then
                         '续前面段落，在序号文中连续统一设定为正文
                         If .Paragraphs(1).Previous.Range.Start = WFS.PreviousObj.intStart Then
 
@@ -225,7 +225,7 @@ Partial Public Class OneKey
             End Try
             ' Must come after the checks. The continuity test on the next paragraph reads these
             ' values, and updating first would compare a paragraph with itself.
-            WFS.PreviousObj.Styleä½¿ç¨æ ¼å¼ = 使用格式
+            WFS.PreviousObj.Style使用格式 = 使用格式
             WFS.PreviousObj.intStart = .Start
             ' Only clears the local ByVal copy; the caller's reference is unchanged.
             lsRange = Nothing

@@ -7,7 +7,7 @@ Partial Public Class OneKey
 
     Private Sub Auto_段落排版主程序()
         Try
-            If WFS.Chk_段落排版使用样式 = True And WFS.Chk_éäºéå®åºå = False Then
+            If WFS.Chk_段落排版使用样式 = True And WFS.Chk_限于选定区域 = False Then
                 Auto_样式工具_文档中新建所有格式()
             End If
             '操作菜单一键处理中增加选项，处理前清空所有标题的大纲级别。 ，避免各种标题格式设置Bug。
@@ -21,7 +21,7 @@ Partial Public Class OneKey
                 ' does not carry into this one.
                 .PreviousObj.BolTableLastRow_IsDo = False
                 .PreviousObj.intTableLastRow_Title = 0
-                .PreviousObj.Styleä½¿ç¨æ ¼å¼ = WFS.数字_5Ji
+                .PreviousObj.Style使用格式 = WFS.数字_5Ji
             End With
             WFS.mController.后台控制主窗口(10000, False, String.Empty, String.Empty, 15000)
             ' All three process flags must be set and Fus_C and Fus_D clear, and And evaluates

@@ -20,7 +20,7 @@ Partial Public Class OneKey
             '参数初始化▼----------------------------------- 
             Dim EndPoint As Integer = WFS.C_选择区域.Rng_选择范围.End
             Dim ShapeCount As Integer
-            If WFS.Chk_éäºéå®åºå Then ShapeCount = WFS.C_选择区域.Rng_前部范围.Tables.Count Else ShapeCount = 0
+            If WFS.Chk_限于选定区域 Then ShapeCount = WFS.C_选择区域.Rng_前部范围.Tables.Count Else ShapeCount = 0
             '参数初始化▲-----------------------------------
             '选区开始
             With WFS

@@ -21,7 +21,7 @@ Partial Public Class OneKey
 
             Dim IntCout As Integer
             Dim IntCount As Integer
-            If WFS.Chk_éäºéå®åºå = True Then
+            If WFS.Chk_限于选定区域 = True Then
                 IntCout = WFS.C_选择区域.Rng_前部范围.ShapeRange.Count '初始浮动式图形计数，为前部文档中的浮动式图形数
                 IntCount = WFS.C_选择区域.Rng_前部范围.ShapeRange.Count + WFS.C_选择区域.Rng_选择范围.ShapeRange.Count
                 If IntCount > WFS.W0.Range.ShapeRange.Count Then
@@ -108,7 +108,7 @@ Partial Public Class OneKey
 
             Dim IntCout As Integer
             Dim IntCount As Integer
-            If WFS.Chk_éäºéå®åºå = True Then
+            If WFS.Chk_限于选定区域 = True Then
                 IntCout = WFS.C_选择区域.Rng_前部范围.InlineShapes.Count '初始嵌入式图形计数，为前部文档中的嵌入式图形数
                 IntCount = WFS.C_选择区域.Rng_前部范围.InlineShapes.Count + WFS.C_选择区域.Rng_选择范围.InlineShapes.Count
                 If IntCount > WFS.W0.Range.InlineShapes.Count Then

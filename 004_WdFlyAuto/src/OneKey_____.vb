@@ -29,7 +29,7 @@ Partial Public Class OneKey
             ' counted in both parts; the total is then capped at the document count and the start
             ' moved back one. Example: 3 tables before, 2 selected and 4 in the document give
             ' IntCount 4 and IntCout 2, so the two tables report as 3 and 4.
-            If .Chk_éäºéå®åºå = True Or .Chk_一键处理 = True Then
+            If .Chk_限于选定区域 = True Or .Chk_一键处理 = True Then
                 IntCout = .C_选择区域.Rng_前部范围.Tables.Count '初始表格计数，为前部文档中的表格数
                 IntCount = .C_选择区域.Rng_前部范围.Tables.Count + .C_选择区域.Rng_选择范围.Tables.Count
                 If IntCount > .W0.Range.Tables.Count Then
@@ -186,7 +186,7 @@ Partial Public Class OneKey
 
         ' Unlike the heading-row pass, only the selection option starts numbering after the tables
         ' before the range.
-        If WFS.Chk_éäºéå®åºå = True Then
+        If WFS.Chk_限于选定区域 = True Then
             IntCout = WFS.C_选择区域.Rng_前部范围.Tables.Count '初始表格计数，为前部文档中的表格数
             IntCount = WFS.C_选择区域.Rng_前部范围.Tables.Count + WFS.C_选择区域.Rng_选择范围.Tables.Count
             If IntCount > WFS.W0.Range.Tables.Count Then
