@@ -2,7 +2,6 @@ Imports WdFlySet.ClsSet
 Imports Microsoft.Office.Interop.Word
 Imports WdFlySet
 Imports System.Math
-Imports Background.IController
 
 Partial Public Class Getready
 

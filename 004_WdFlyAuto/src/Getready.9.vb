@@ -174,7 +174,7 @@ Partial Public Class Getready
                         WFS.mController.Completed(True)
                         Exit Sub
                     End If
-                    If WFS.Chk_SelectRange Then
+                    If WFS.Chk_限于选定区域 Then
                         If .InRange(WFS.C_选择区域.Rng_选择范围) = False Then Exit Do
                     End If
                     ' Without a paragraph mark in the hit, the text after the break stands for the

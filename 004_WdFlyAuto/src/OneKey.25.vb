@@ -14,8 +14,8 @@ Partial Public Class OneKey
                 If .Fields.Count > 0 And 使用格式.Boolean_是否检查域 Then
                     WFS.mController.排版ListView(WFS.Cout_PB, 使用格式.Str_特征字符串 & "{包含域}", .Information(WdInformation.wdActiveEndPageNumber).ToString, .Text, "未处理，段落包含域(目录,公式...)，可以：①手工检查，②参数中关闭{ " & 使用格式.Str_特征字符串 & " }的域识别！", "", 6, WFS.Col_未处理颜色)
                 ElseIf 使用格式.Boolean_序号在段落中连续时设为正文 And Not WFS.Chk_大纲修复 _
-                    AndAlso WFS.PreviousObj.PrevStyle.Str_特征字符串 = 使用格式.Str_特征字符串 _
-                    AndAlso .Paragraphs(1).Previous IsNot Nothing AndAlso .Paragraphs(1).Previous.Range.Start = WFS.PreviousObj.PrevRangStart Then
+                    AndAlso WFS.PreviousObj.Style使用格式.Str_特征字符串 = 使用格式.Str_特征字符串 _
+                    AndAlso .Paragraphs(1).Previous IsNot Nothing AndAlso .Paragraphs(1).Previous.Range.Start = WFS.PreviousObj.intStart Then
                     '续前面段落，在序号文中连续统一设定为正文
                     Style_设置字体和段落格式(lsRange, WFS.数字_5Ji)
                     WFS.mController.排版ListView(WFS.Cout_PB, "{连续编号}", .Information(WdInformation.wdActiveEndPageNumber).ToString, .Text, "连续编号设置为正文，可以：①手工检查，②关闭{ " & 使用格式.Str_特征字符串 & " }连续编号识别为正文！", "", 4, WFS.Col_警告颜色)
@@ -31,8 +31,8 @@ Partial Public Class OneKey
             Catch ex As Exception
                 WFS.mController.排版ListView(WFS.Cout_PB, "未知错误", .Information(WdInformation.wdActiveEndPageNumber).ToString, .Text, "段落设置错误：" & ex.Message, "", 7, WFS.Col_警告颜色)
             End Try
-            WFS.PreviousObj.PrevStyle = 使用格式
-            WFS.PreviousObj.PrevRangStart = .Start
+            WFS.PreviousObj.Style使用格式 = 使用格式
+            WFS.PreviousObj.intStart = .Start
         End With
     End Sub
 
