@@ -20,10 +20,13 @@ Partial Public Class OneKey
         End Get
     End Property
 
-    Private ReadOnly Property Cout_PB As Integer
+    Private Property Cout_PB As Integer
         Get
             Return WFS.Cout_PB
         End Get
+        Set(value As Integer)
+            WFS.Cout_PB = value
+        End Set
     End Property
 
     Private ReadOnly Property oWORD As Word.Application

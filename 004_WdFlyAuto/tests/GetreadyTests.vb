@@ -1,0 +1,58 @@
+Imports WdFlyAuto
+Imports Word = Microsoft.Office.Interop.Word
+
+''' <summary>W5, the preparation steps of the one-click run, through the public steps the worker calls.</summary>
+Public Class GetreadyTests
+
+    <Fact>
+    Public Sub W5_comments_revisions_fields_empty_paragraphs()
+        Dim settings = TestDocument.Attach("第{{field PAGE|1}}页", "", "", "见{{field HYPERLINK ""http://a""|链接}}", "", "末段")
+        Dim doc = settings.W0
+        doc.Comments.Add(doc.Paragraphs(1).Range, "批注")
+        doc.TrackRevisions = True
+        settings.C_企业化设置.一键处理_接受修订 = True
+        settings.C_预处理.域_Page = True
+        Dim steps As New Getready
+
+        steps.ClearComments(settings, True)
+        steps.AcceptRevisions(settings, True)
+        steps.FieldsToText(settings, True)
+        TestDocument.Region(settings)
+        steps.RemoveEmptyParagraphs(settings, True)
+
+        Assert.Equal(0, doc.Comments.Count)
+        Assert.False(doc.TrackRevisions)
+        Assert.Equal(1, doc.Fields.Count)
+        Assert.Equal(Word.WdFieldType.wdFieldHyperlink, doc.Fields(1).Type)
+        Assert.Equal("第1页" & vbCr, doc.Paragraphs(1).Range.Text)
+        Assert.StartsWith("见", doc.Paragraphs(2).Range.Text)
+        Assert.Equal("末段" & vbCr, doc.Paragraphs(3).Range.Text)
+    End Sub
+
+    <Fact>
+    Public Sub W5_hidden_and_white_text_found_and_deleted()
+        Dim settings = TestDocument.Attach("可见隐藏可见", "白字在此")
+        Dim doc = settings.W0
+        doc.Range(2, 4).Font.Hidden = True
+        doc.Range(7, 9).Font.Color = Word.WdColor.wdColorWhite
+        Dim steps As New Getready
+
+        Assert.True(steps.GetReady_预处理_隐藏文字浏览或删除(settings, False, True))
+        Assert.True(steps.GetReady_预处理_白色文字浏览或删除(settings, False, True))
+        Assert.False(steps.GetReady_预处理_隐藏文字浏览或删除(settings, False, True))
+
+        Assert.Equal("可见可见" & vbCr & "在此" & vbCr, doc.Content.Text)
+    End Sub
+
+    <Fact>
+    Public Sub W5_leading_and_trailing_spaces_trimmed()
+        Dim settings = TestDocument.Attach("首段", "  甲段  ", "中段", "　乙段" & vbTab)
+        settings.C_企业化设置.清除空格_包括制表符 = True
+        settings.C_企业化设置.清除空格_包括段落尾部 = True
+
+        Call New Getready().TrimParagraphSpaces(settings)
+
+        Assert.Equal("首段" & vbCr & "甲段" & vbCr & "中段" & vbCr & "乙段" & vbCr, settings.W0.Content.Text)
+    End Sub
+
+End Class
