@@ -207,9 +207,11 @@ Namespace Microsoft.Office.Interop.Word
             End Get
         End Property
 
+        ''' <summary>The characters of the range; a collapsed range has one, the character after it, as in Word.</summary>
         Public ReadOnly Property Characters As Characters
             Get
-                Return New Characters(Enumerable.Range(mStart, mEnd - mStart).Select(Function(i) New Range(mStory, i, i + 1)))
+                Dim e = If(mEnd = mStart, Math.Min(mStart + 1, mStory.Length), mEnd)
+                Return New Characters(Enumerable.Range(mStart, e - mStart).Select(Function(i) New Range(mStory, i, i + 1)))
             End Get
         End Property
 
