@@ -21,4 +21,38 @@ Public Class OneKeyTests
         Assert.Contains(TestDocument.Log(settings), Function(row) row.StartsWith("清除分页符^m") And row.Contains("已清除"))
     End Sub
 
+    <Fact>
+    Public Sub W2_table_title_fonts_and_borders()
+        Dim settings = TestDocument.Attach("说明文字。", "表1 测试数据", "|项目|数值|", "|甲|1|", "制表：某某")
+        Dim table = settings.W0.Tables(1)
+        table.Borders(Word.WdBorderType.wdBorderTop).LineStyle = Word.WdLineStyle.wdLineStyleSingle
+        settings.表格_首行 = TestDocument.Preset("表格_首行", "黑体", 10.5, Word.WdParagraphAlignment.wdAlignParagraphCenter)
+        settings.表格_内容 = TestDocument.Preset("表格_内容", "仿宋", 10.5, Word.WdParagraphAlignment.wdAlignParagraphLeft)
+        settings.中文_表标题 = TestDocument.Preset("中文_表标题", "楷体", 12, Word.WdParagraphAlignment.wdAlignParagraphCenter)
+        With settings.C_表格与图形处理
+            .表格处理模式_字体 = True
+            .表格处理模式_段落 = True
+            .表格边框处理方式 = "三线边框"
+            .Word_表格外边框线型 = Word.WdLineStyle.wdLineStyleDouble
+            .Word_表格外边框粗细 = Word.WdLineWidth.wdLineWidth150pt
+            .Word_表格内边框线型 = Word.WdLineStyle.wdLineStyleSingle
+            .Word_表格内边框粗细 = Word.WdLineWidth.wdLineWidth050pt
+            .表格标题智能识别 = True
+            .Bol_表格主标题处理 = True
+        End With
+
+        Call New OneKey().FormatTables(settings)
+
+        table = settings.W0.Tables(1)
+        Assert.Equal(Word.WdLineStyle.wdLineStyleDouble, table.Borders(Word.WdBorderType.wdBorderTop).LineStyle)
+        Assert.Equal(Word.WdLineStyle.wdLineStyleNone, table.Borders(Word.WdBorderType.wdBorderLeft).LineStyle)
+        Assert.Equal(Word.WdLineStyle.wdLineStyleSingle, table.Borders(Word.WdBorderType.wdBorderHorizontal).LineStyle)
+        Assert.Equal("黑体", table.Cell(1, 1).Range.Font.Name)
+        Assert.Equal("仿宋", table.Cell(2, 2).Range.Font.Name)
+        Dim title = settings.W0.Paragraphs(2).Range
+        Assert.StartsWith("表1", title.Text)
+        Assert.Equal("楷体", title.Font.NameFarEast)
+        Assert.Equal(Word.WdParagraphAlignment.wdAlignParagraphCenter, title.ParagraphFormat.Alignment)
+    End Sub
+
 End Class
