@@ -22,6 +22,24 @@ Public Class OneKeyTests
     End Sub
 
     <Fact>
+    Public Sub W3_equation_number_aligned()
+        Dim settings = TestDocument.Attach("正文。", "E=mc2 (1)", "正文。")
+        Dim doc = settings.W0
+        doc.Range.OMaths.Add(doc.Range(4, 9))
+        settings.中文_公式 = TestDocument.Preset("中文_公式", "宋体", 12, Word.WdParagraphAlignment.wdAlignParagraphCenter)
+        settings.C_表格与图形处理.公式_对齐方式 = "整行对齐"
+
+        Call New OneKey().FormatEquations(settings, False, True, True)
+
+        Dim equation = doc.Paragraphs(2).Range
+        Assert.Equal(Word.WdParagraphAlignment.wdAlignParagraphRight, equation.ParagraphFormat.Alignment)
+        Assert.Matches("^E=mc2 {2,}\(1\)\r$", equation.Text)
+        Dim numberAt = equation.Start + equation.Text.IndexOf("(")
+        Assert.Equal(equation.Characters.First.Information(Word.WdInformation.wdFirstCharacterLineNumber), doc.Range(numberAt, numberAt + 1).Information(Word.WdInformation.wdFirstCharacterLineNumber))
+        Assert.Equal("Cambria Math", doc.Range(4, 9).Font.Name)
+    End Sub
+
+    <Fact>
     Public Sub W2_table_title_fonts_and_borders()
         Dim settings = TestDocument.Attach("说明文字。", "表1 测试数据", "|项目|数值|", "|甲|1|", "制表：某某")
         Dim table = settings.W0.Tables(1)
