@@ -4,6 +4,50 @@ Imports Word = Microsoft.Office.Interop.Word
 ''' <summary>W1–W4, the layout jobs, through the public steps the worker calls.</summary>
 Public Class OneKeyTests
 
+    ''' <summary>Answers the paragraph rule request on the rule server's address (App.config hostIp) with the rules.</summary>
+    Private Shared Function RuleServer(rules As String) As Net.HttpListener
+        Dim listener As New Net.HttpListener
+        listener.Prefixes.Add("http://" & Configuration.ConfigurationManager.AppSettings("hostIp") & "/client/")
+        listener.Start()
+        Threading.Tasks.Task.Run(Sub()
+                                     While listener.IsListening
+                                         Try
+                                             Dim context = listener.GetContext()
+                                             Dim answer = New Web.Script.Serialization.JavaScriptSerializer().Serialize(New Dictionary(Of String, Object) From {{"status", True}, {"extra", New Dictionary(Of String, Object) From {{"result", rules}}}})
+                                             Dim bytes = Text.Encoding.UTF8.GetBytes(answer)
+                                             context.Response.OutputStream.Write(bytes, 0, bytes.Length)
+                                             context.Response.Close()
+                                         Catch
+                                             Exit While
+                                         End Try
+                                     End While
+                                 End Sub)
+        Return listener
+    End Function
+
+    Private Shared Function HeadingDocument() As WdFlySet.ClsSet
+        Dim settings = TestDocument.Attach("(1)测试标题", "这是正文内容。")
+        settings.数字_5Ji = TestDocument.Preset("数字_5Ji", "宋体", 12, Word.WdParagraphAlignment.wdAlignParagraphJustify)
+        settings.数字_双圆括号123 = TestDocument.Preset("数字_双圆括号123", "黑体", 14, Word.WdParagraphAlignment.wdAlignParagraphLeft)
+        Return settings
+    End Function
+
+    <Fact>
+    Public Sub W1_paragraph_layout_classifies_headings_from_the_rules()
+        Dim settings = HeadingDocument()
+        settings.C_用户.UserType = 2
+        Using server = RuleServer(vbCr & "1|⊕(1)(2)(3)|3||(1)测试标" & vbCr)
+            Call New OneKey().FormatParagraphs(settings)
+        End Using
+
+        Dim heading = settings.W0.Paragraphs(1).Range, body = settings.W0.Paragraphs(2).Range
+        Assert.Equal("黑体", heading.Font.NameFarEast)
+        Assert.Equal(14.0F, heading.Font.Size)
+        Assert.Equal(Word.WdParagraphAlignment.wdAlignParagraphLeft, heading.ParagraphFormat.Alignment)
+        Assert.Equal("宋体", body.Font.NameFarEast)
+        Assert.Equal(12.0F, body.Font.Size)
+    End Sub
+
     <Fact>
     Public Sub W4_separators_found_then_cleared()
         Dim settings = TestDocument.Attach("第一段正文", "<page>", "第二段正文")
