@@ -82,18 +82,18 @@ Partial Public Class OneKey
                             Page末行 = Rng末行首单元格.Information(WdInformation.wdActiveEndPageNumber)
 
 
-                            ' Only modes 12, 13 and 14 act. Any other value leaves the table
+                            ' Only the three heading-row modes act. Any other value leaves the table
                             ' unchanged and adds no list entry.
                             Select Case WFS.C_表格与图形处理.表格浏览模式
 
-                                Case 13 '普通模式
+                                Case WdFlySet.E_表格浏览或调整模式.清除所有表格标题行重复 '普通模式
                                     oTable.Select()
                                     ' The whole table is selected, so heading repeat is cleared on
                                     ' every row, not just the first.
                                     WFS.oWORD.Selection.Rows.HeadingFormat = False
                                     WFS.mController.表格ListView(WFS.Cout_PB, Page首行.ToString, oTable.Rows.Count.ToString, oTable.Columns.Count.ToString, "╳清除标题行重复", "", 24, WFS.Col_忽略颜色)
 
-                                Case 12 '页面模式
+                                Case WdFlySet.E_表格浏览或调整模式.设置所有表格首行为标题并重复 '页面模式
                                     ' In page mode the first row is marked as a heading on every
                                     ' table, whether or not it spans pages.
                                     .Cell(1, 1).Select()
@@ -107,7 +107,7 @@ Partial Public Class OneKey
                                     WFS.mController.表格ListView(WFS.Cout_PB, Page首行.ToString, oTable.Rows.Count.ToString, oTable.Columns.Count.ToString, "√设置标题行重复", "", 24, WFS.表格_首行.Color_颜色)
 
 
-                                Case 14
+                                Case WdFlySet.E_表格浏览或调整模式.设置所有跨页表格首行为标题并重复
                                     ' Heading repeat is only added when the last row lies on a
                                     ' later page than the first.
                                     If Page末行 > Page首行 Then

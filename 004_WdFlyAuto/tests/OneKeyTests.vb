@@ -84,6 +84,20 @@ Public Class OneKeyTests
     End Sub
 
     <Fact>
+    Public Sub W2_repeat_header_row_of_a_table_across_pages()
+        Dim settings = TestDocument.Attach("正文。", "|项目|数值|", "|甲|1|", "|乙|2|", "正文。")
+        Dim table = settings.W0.Tables(1)
+        table.Borders(Word.WdBorderType.wdBorderTop).LineStyle = Word.WdLineStyle.wdLineStyleSingle
+        table.Rows(3).Range.ParagraphFormat.PageBreakBefore = True
+        settings.C_表格与图形处理.表格浏览模式 = WdFlySet.E_表格浏览或调整模式.设置所有跨页表格首行为标题并重复
+
+        Call New OneKey().RepeatTableHeaders(settings)
+
+        Assert.NotEqual(0, settings.W0.Tables(1).Rows(1).HeadingFormat)
+        Assert.Equal(0, settings.W0.Tables(1).Rows(2).HeadingFormat)
+    End Sub
+
+    <Fact>
     Public Sub W2_table_title_fonts_and_borders()
         Dim settings = TestDocument.Attach("说明文字。", "表1 测试数据", "|项目|数值|", "|甲|1|", "制表：某某")
         Dim table = settings.W0.Tables(1)
