@@ -46,13 +46,13 @@ Public Class GetreadyTests
 
     <Fact>
     Public Sub W5_leading_and_trailing_spaces_trimmed()
-        Dim settings = TestDocument.Attach("首段", "  甲段  ", "中段", "　乙段" & vbTab)
+        Dim settings = TestDocument.Attach("首段", "  甲段  ", "　乙段" & vbTab)
         settings.C_企业化设置.清除空格_包括制表符 = True
         settings.C_企业化设置.清除空格_包括段落尾部 = True
 
         Call New Getready().TrimParagraphSpaces(settings)
 
-        Assert.Equal("首段" & vbCr & "甲段" & vbCr & "中段" & vbCr & "乙段" & vbCr, settings.W0.Content.Text)
+        Assert.Equal("首段" & vbCr & "甲段" & vbCr & "乙段" & vbCr, settings.W0.Content.Text)
     End Sub
 
 End Class

@@ -66,6 +66,19 @@ Public Class OneKeyTests
     End Sub
 
     <Fact>
+    Public Sub W1_arbitrary_numbering_tool_formats_numbered_paragraphs()
+        Dim settings = TestDocument.Attach("前言。", "甲、总则", "乙、内容如下。", "正文。")
+        settings.中文_段落 = TestDocument.Preset("中文_段落", "黑体", 14, Word.WdParagraphAlignment.wdAlignParagraphLeft)
+        settings.中文_段落.Str_段尾标点 = "。；"
+
+        Call New OneKey().Init_Auto_段落工具_任意序号处理主程序(settings, True, False, False, True, False, False, False, 1, 1, 0, "甲乙丙", "、", "")
+
+        Assert.Equal("黑体", settings.W0.Paragraphs(2).Range.Font.NameFarEast)
+        Assert.NotEqual("黑体", settings.W0.Paragraphs(3).Range.Font.NameFarEast)
+        Assert.NotEqual("黑体", settings.W0.Paragraphs(4).Range.Font.NameFarEast)
+    End Sub
+
+    <Fact>
     Public Sub W3_equation_number_aligned()
         Dim settings = TestDocument.Attach("正文。", "E=mc2 (1)", "正文。")
         Dim doc = settings.W0

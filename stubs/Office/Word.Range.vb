@@ -692,7 +692,10 @@ Namespace Microsoft.Office.Interop.Word
 
         Private Function KeyMove(x As Integer, unit As Object, count As Integer, extend As Object) As Integer
             Dim moved As Integer, anchor = If(count > 0, mStart, mEnd)
-            If CInt(If(extend, 0)) = WdMovementType.wdMove AndAlso mStart <> mEnd AndAlso (CInt(unit) = WdUnits.wdCharacter) Then
+            ' Collapsing a selection counts as one move: by character, and by paragraph down from a selection that ends
+            ' after a paragraph mark (it lands on the start of the next paragraph, as Word's does).
+            If CInt(If(extend, 0)) = WdMovementType.wdMove AndAlso mStart <> mEnd AndAlso (CInt(unit) = WdUnits.wdCharacter OrElse
+                (CInt(unit) = WdUnits.wdParagraph AndAlso count > 0 AndAlso mStory.ParagraphStart(mEnd) = mEnd)) Then
                 x = If(count > 0, mEnd, mStart) : count -= Math.Sign(count) : moved = 1
             End If
             Dim n As Integer
