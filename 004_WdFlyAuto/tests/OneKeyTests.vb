@@ -97,6 +97,25 @@ Public Class OneKeyTests
     End Sub
 
     <Fact>
+    Public Sub W3_inline_picture_paragraph_laid_out()
+        Dim settings = TestDocument.Attach("正文。", "{{pic 120 80}}", "图1 示意")
+        settings.W0.Paragraphs(2).Range.ParagraphFormat.LineSpacingRule = Word.WdLineSpacing.wdLineSpaceExactly
+        settings.嵌入式图形 = TestDocument.Preset("嵌入式图形", "宋体", 10.5, Word.WdParagraphAlignment.wdAlignParagraphLeft)
+        With settings.C_表格与图形处理
+            .嵌入式图形_非表格区域 = True
+            .嵌入式图形_所在段落为固定行距时调整为自动行距 = True
+            .嵌入式图形_段落文本对齐方式修正为居中 = True
+        End With
+
+        Call New OneKey().FormatInlineShapes(settings)
+
+        Dim picture = settings.W0.Paragraphs(2).Range
+        Assert.Equal(Word.WdParagraphAlignment.wdAlignParagraphCenter, picture.ParagraphFormat.Alignment)
+        Assert.Equal(Word.WdLineSpacing.wdLineSpaceSingle, picture.ParagraphFormat.LineSpacingRule)
+        Assert.Equal(Word.WdParagraphAlignment.wdAlignParagraphJustify, settings.W0.Paragraphs(1).Range.ParagraphFormat.Alignment)
+    End Sub
+
+    <Fact>
     Public Sub W2_repeat_header_row_of_a_table_across_pages()
         Dim settings = TestDocument.Attach("正文。", "|项目|数值|", "|甲|1|", "|乙|2|", "正文。")
         Dim table = settings.W0.Tables(1)
