@@ -27,6 +27,7 @@ Public Class GetreadyTests
         Assert.Equal("第1页" & vbCr, doc.Paragraphs(1).Range.Text)
         Assert.StartsWith("见", doc.Paragraphs(2).Range.Text)
         Assert.Equal("末段" & vbCr, doc.Paragraphs(3).Range.Text)
+        Assert.Equal(3, doc.Paragraphs.Count)
     End Sub
 
     <Fact>

@@ -82,11 +82,14 @@ Namespace Microsoft.Office.Interop.Word
         Friend Sub Replace(s As String, Optional basis As CharInfo = Nothing)
             Dim a = mStart, b = Math.Min(mEnd, mStory.Length - 1)
             If b < a Then b = a
+            ' The story's last paragraph mark stays: a replacement of it that ends in a mark keeps it instead of adding one.
+            Dim keepsMark = mEnd > b AndAlso s IsNot Nothing AndAlso s.EndsWith(vbCr)
+            If keepsMark Then s = s.Substring(0, s.Length - 1)
             If basis Is Nothing AndAlso b > a Then basis = mStory.Chars(a).CopyFormat()
             mStory.Remove(a, b)
             mStory.Insert(a, If(s, ""), basis)
             mStart = a
-            mEnd = a + If(s, "").Length
+            mEnd = a + If(s, "").Length + If(keepsMark, 1, 0)
         End Sub
 
         Public Overrides Function ToString() As String
