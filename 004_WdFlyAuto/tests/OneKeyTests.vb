@@ -163,4 +163,18 @@ Public Class OneKeyTests
         Assert.Equal(Word.WdParagraphAlignment.wdAlignParagraphCenter, title.ParagraphFormat.Alignment)
     End Sub
 
+    <Fact>
+    Public Sub W4_section_break_before_a_chapter_heading_is_kept()
+        Dim settings = TestDocument.Attach("正文一", "<section>", "第二章 总则", "<section>", "正文二")
+        settings.C_企业化设置.分隔符处理_分节符 = True
+        settings.C_企业化设置.分隔符处理_不清除标题前合理的分隔符 = True
+        settings.数字_5Ji = TestDocument.Preset("数字_5Ji", "宋体", 12, Word.WdParagraphAlignment.wdAlignParagraphJustify)
+
+        Call New OneKey().ClearSeparators(settings, True)
+
+        Dim text = settings.W0.Content.Text
+        Assert.Equal(1, text.Count(Function(c) c = ChrW(12)))
+        Assert.Contains(ChrW(12) & "第二章", text.Replace(vbCr, ""))
+    End Sub
+
 End Class
