@@ -66,6 +66,28 @@ Public Class OneKeyTests
     End Sub
 
     <Fact>
+    Public Sub W1_one_click_paragraph_layout_also_lays_out_tables()
+        Dim settings = HeadingDocument()
+        settings.W0.Range(settings.W0.Range.End - 1, settings.W0.Range.End - 1).InsertAfter(vbCr & "表尾正文。")
+        settings.W0.Tables.Add(settings.W0.Paragraphs(3).Range, 2, 2)
+        settings.W0.Tables(1).Borders(Word.WdBorderType.wdBorderTop).LineStyle = Word.WdLineStyle.wdLineStyleSingle
+        TestDocument.Region(settings)
+        settings.表格_首行 = TestDocument.Preset("表格_首行", "黑体", 10.5, Word.WdParagraphAlignment.wdAlignParagraphCenter)
+        settings.表格_内容 = TestDocument.Preset("表格_内容", "仿宋", 10.5, Word.WdParagraphAlignment.wdAlignParagraphLeft)
+        settings.C_表格与图形处理.表格处理模式_字体 = True
+        settings.Chk_一键处理 = True
+        settings.C_企业化设置.一键处理_表格排版 = True
+        settings.C_用户.UserType = 2
+        Using server = RuleServer(vbCr & "1|⊕(1)(2)(3)|3||(1)测试标" & vbCr)
+            Call New OneKey().FormatParagraphs(settings)
+        End Using
+
+        Assert.Equal("黑体", settings.W0.Paragraphs(1).Range.Font.NameFarEast)
+        Assert.Equal("仿宋", settings.W0.Tables(1).Cell(2, 1).Range.Font.Name)
+        Assert.Equal("宋体", settings.W0.Paragraphs(settings.W0.Paragraphs.Count).Range.Font.NameFarEast)
+    End Sub
+
+    <Fact>
     Public Sub W1_arbitrary_numbering_tool_formats_numbered_paragraphs()
         Dim settings = TestDocument.Attach("前言。", "甲、总则", "乙、内容如下。", "正文。")
         settings.中文_段落 = TestDocument.Preset("中文_段落", "黑体", 14, Word.WdParagraphAlignment.wdAlignParagraphLeft)
