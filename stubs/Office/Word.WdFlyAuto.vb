@@ -228,8 +228,6 @@ Namespace Microsoft.Office.Interop.Word
     End Class
 
     Partial Public Class Frames
-        Private Document As Document
-
         ''' <summary>Puts a frame around the range.</summary>
         Public Function Add(Range As Range) As Frame
             Dim d = Range.Document
