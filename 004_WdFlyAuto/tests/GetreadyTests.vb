@@ -31,6 +31,19 @@ Public Class GetreadyTests
     End Sub
 
     <Fact>
+    Public Sub W5_empty_paragraphs_found_without_removing()
+        Dim settings = TestDocument.Attach("甲段", "", "", "乙段", "", "丙段")
+
+        Call New Getready().RemoveEmptyParagraphs(settings, False)
+
+        Assert.Equal(6, settings.W0.Paragraphs.Count)
+        Dim found = TestDocument.Log(settings).Where(Function(row) row.StartsWith("查找空段落|")).ToList()
+        Assert.Equal(2, found.Count)
+        Assert.EndsWith("|2段落|", found(0))
+        Assert.EndsWith("|1段落|", found(1))
+    End Sub
+
+    <Fact>
     Public Sub W5_hidden_and_white_text_found_and_deleted()
         Dim settings = TestDocument.Attach("可见隐藏可见", "白字在此")
         Dim doc = settings.W0

@@ -705,7 +705,8 @@ Namespace Microsoft.Office.Interop.Word
             End If
             Dim n As Integer
             Dim y = Step1(x, CInt(unit), count, n)
-            If CInt(If(extend, 0)) = WdMovementType.wdExtend Then SetRange(Math.Min(anchor, y), Math.Max(anchor, y)) Else SetRange(y, y)
+            ' An insertion point goes no further than the story's last paragraph mark, as in Word.
+            If CInt(If(extend, 0)) = WdMovementType.wdExtend Then SetRange(Math.Min(anchor, y), Math.Max(anchor, y)) Else SetRange(Math.Min(y, mStory.Length - 1), Math.Min(y, mStory.Length - 1))
             Return moved + n
         End Function
 
