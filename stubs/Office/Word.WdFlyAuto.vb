@@ -75,18 +75,6 @@ Namespace Microsoft.Office.Interop.Word
         End Property
     End Class
 
-    Partial Public Class Paragraphs
-        Public Property OutlineLevel As WdOutlineLevel
-            Get
-                Dim levels = Items.Select(Function(p) p.OutlineLevel).Distinct().ToList()
-                Return If(levels.Count = 1, levels(0), CType(WdConstants.wdUndefined, WdOutlineLevel))
-            End Get
-            Set(v As WdOutlineLevel)
-                For Each p In Items : p.OutlineLevel = v : Next
-            End Set
-        End Property
-    End Class
-
     ''' <summary>The format values of several cells at once: reads their common value, sets each.</summary>
     Friend NotInheritable Class CellGroupFormat
         Inherits FormatBag
@@ -127,40 +115,6 @@ Namespace Microsoft.Office.Interop.Word
     End Class
 
     Partial Public Class Selection
-        ''' <summary>The cells of the column chosen by SelectColumn, while the selection still spans them.</summary>
-        Private ColumnCells As List(Of Cell)
-        Private ColumnSpan As Tuple(Of Integer, Integer)
-
-        Public Shadows ReadOnly Property Cells As Cells
-            Get
-                If ColumnCells IsNot Nothing AndAlso ColumnSpan.Item1 = mStart AndAlso ColumnSpan.Item2 = mEnd Then Return New Cells(ColumnCells)
-                Return MyBase.Cells
-            End Get
-        End Property
-
-        ''' <summary>Extends the selection over the whole rows it touches.</summary>
-        Public Sub SelectRow()
-            Dim rows = MyBase.Rows
-            If rows.Count = 0 Then Throw New InvalidOperationException("The selection is not in a table.")
-            SetRange(rows.First.Range.Start, rows.Last.Range.End)
-        End Sub
-
-        ''' <summary>Selects the column of the first cell: the span from its top to its bottom cell.</summary>
-        Public Sub SelectColumn()
-            Dim first = MyBase.Cells
-            If first.Count = 0 Then Throw New InvalidOperationException("The selection is not in a table.")
-            Dim c = first(1)
-            ColumnCells = c.Table.Range.Cells.Items.Where(Function(x) x.ColumnIndex = c.ColumnIndex).ToList()
-            SetRange(ColumnCells.First().Range.Start, ColumnCells.Last().Range.End)
-            ColumnSpan = Tuple.Create(mStart, mEnd)
-        End Sub
-
-        ''' <summary>Removes the character and paragraph formatting of the selection.</summary>
-        Public Sub ClearFormatting()
-            Font.Reset()
-            ParagraphFormat.Reset()
-        End Sub
-
         Public ReadOnly Property PageSetup As PageSetup
             Get
                 Return Sections(1).PageSetup
@@ -260,6 +214,58 @@ Namespace Microsoft.Office.Interop.Word
         Friend Sub New(items As IEnumerable(Of Shape))
             MyBase.New(items)
         End Sub
+    End Class
+
+    ' ---- Also added, with the same names, by the tools part (Word.SoltaVel.vb, branch tools): when both are in one
+    ' build keep one copy of each. This SelectColumn also records the column, so that Selection.Cells gives that
+    ' column's cells (004's 表格边框和填充 fills the first column through it). ----
+
+    Partial Public Class Selection
+        ''' <summary>The cells of the column chosen by SelectColumn, while the selection still spans them.</summary>
+        Private ColumnCells As List(Of Cell)
+        Private ColumnSpan As Tuple(Of Integer, Integer)
+
+        Public Shadows ReadOnly Property Cells As Cells
+            Get
+                If ColumnCells IsNot Nothing AndAlso ColumnSpan.Item1 = mStart AndAlso ColumnSpan.Item2 = mEnd Then Return New Cells(ColumnCells)
+                Return MyBase.Cells
+            End Get
+        End Property
+
+        ''' <summary>Extends the selection over the whole rows it touches.</summary>
+        Public Sub SelectRow()
+            Dim rows = MyBase.Rows
+            If rows.Count = 0 Then Throw New InvalidOperationException("The selection is not in a table.")
+            SetRange(rows.First.Range.Start, rows.Last.Range.End)
+        End Sub
+
+        ''' <summary>Selects the column of the first cell: the span from its top to its bottom cell.</summary>
+        Public Sub SelectColumn()
+            Dim first = MyBase.Cells
+            If first.Count = 0 Then Throw New InvalidOperationException("The selection is not in a table.")
+            Dim c = first(1)
+            ColumnCells = c.Table.Range.Cells.Items.Where(Function(x) x.ColumnIndex = c.ColumnIndex).ToList()
+            SetRange(ColumnCells.First().Range.Start, ColumnCells.Last().Range.End)
+            ColumnSpan = Tuple.Create(mStart, mEnd)
+        End Sub
+
+        ''' <summary>Removes the character and paragraph formatting of the selection.</summary>
+        Public Sub ClearFormatting()
+            Font.Reset()
+            ParagraphFormat.Reset()
+        End Sub
+    End Class
+
+    Partial Public Class Paragraphs
+        Public Property OutlineLevel As WdOutlineLevel
+            Get
+                Dim levels = Items.Select(Function(p) p.OutlineLevel).Distinct().ToList()
+                Return If(levels.Count = 1, levels(0), CType(WdConstants.wdUndefined, WdOutlineLevel))
+            End Get
+            Set(v As WdOutlineLevel)
+                For Each p In Items : p.OutlineLevel = v : Next
+            End Set
+        End Property
     End Class
 
 End Namespace
