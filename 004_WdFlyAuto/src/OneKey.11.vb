@@ -16,7 +16,7 @@ Partial Public Class OneKey
                 End With
             End If
         Catch ex As Exception
-            WFS.mController.排版ListView(WFS.Cout_PB, "未知错误", lsRange.Information(WdInformation.wdActiveEndPageNumber).ToString, lsRange.Text, "序号单独处理错误：" & ex.Message, "", 7, WFS.Col_警告颜色)
+            WFS.mController.排版ListView(WFS.Cout_PB, "未知错误", lsRange.Information(WdInformation.wdActiveEndPageNumber).ToString, lsRange.Text, "序号单独处理错误：" & ex.Message, , 7, WFS.Col_警告颜色)
         End Try
     End Sub
 
@@ -67,7 +67,7 @@ Partial Public Class OneKey
                 lsRange.ParagraphFormat.OutlineLevel = 使用格式.Word_Paragraphs.OutlineLevel
             End If
         Catch ex As Exception
-            WFS.mController.排版ListView(WFS.Cout_PB, "未知错误", lsRange.Information(WdInformation.wdActiveEndPageNumber).ToString, lsRange.Text, "样式_设置段落正文 中出现错误：" & ex.Message, "", 7, WFS.Col_警告颜色)
+            WFS.mController.排版ListView(WFS.Cout_PB, "未知错误", lsRange.Information(WdInformation.wdActiveEndPageNumber).ToString, lsRange.Text, "样式_设置段落正文 中出现错误：" & ex.Message, , 7, WFS.Col_警告颜色)
         End Try
     End Sub
 
@@ -103,7 +103,7 @@ Partial Public Class OneKey
                                     ' level 2 or higher, or underlined is taken as a cover or
                                     ' title and is only logged.
                                     If lsRange.Characters.Count > 2 And (.Alignment = WdParagraphAlignment.wdAlignParagraphCenter Or .Alignment = WdParagraphAlignment.wdAlignParagraphRight Or .OutlineLevel <= 2 Or lsRange.Font.Underline <> WdUnderline.wdUnderlineNone) Then
-                                        WFS.mController.排版ListView(WFS.Cout_PB, "{封面/标题}", lsRange.Information(WdInformation.wdActiveEndPageNumber).ToString, lsRange.Text, "未处理，可能为封面或标题，可以：①手工检查，②关闭{一键处理}编号开始前不做处理！", "", 4, WFS.Col_警告颜色)
+                                        WFS.mController.排版ListView(WFS.Cout_PB, "{封面/标题}", lsRange.Information(WdInformation.wdActiveEndPageNumber).ToString, lsRange.Text, "未处理，可能为封面或标题，可以：①手工检查，②关闭{一键处理}编号开始前不做处理！", , 4, WFS.Col_警告颜色)
                                     Else
                                         Select Case VS_格式_段落处理方式
                                             Case = 1 '段落先清除格式再设置
@@ -143,7 +143,7 @@ Partial Public Class OneKey
                 lsRange.ParagraphFormat.OutlineLevel = 使用格式.Word_Paragraphs.OutlineLevel
             End If
         Catch ex As Exception
-            WFS.mController.排版ListView(WFS.Cout_PB, "未知错误", lsRange.Information(WdInformation.wdActiveEndPageNumber).ToString, lsRange.Text, "样式_设置段落正文 中出现错误：" & ex.Message, "", 7, WFS.Col_警告颜色)
+            WFS.mController.排版ListView(WFS.Cout_PB, "未知错误", lsRange.Information(WdInformation.wdActiveEndPageNumber).ToString, lsRange.Text, "样式_设置段落正文 中出现错误：" & ex.Message, , 7, WFS.Col_警告颜色)
         End Try
     End Sub
 
@@ -153,9 +153,9 @@ Partial Public Class OneKey
             ' The size check skips only when the paragraph is at least half a point smaller. With
             ' a configured size of 12, a paragraph at 11.5 is skipped and one at 12 is processed.
             If 使用格式.Boolean_段落小于等于设定字号不处理 = True And .Font.Size <= 使用格式.Word_Font.Size - 0.5 Then
-                WFS.mController.排版ListView(WFS.Cout_PB, 使用格式.Str_特征字符串 & "{异常}", .Information(WdInformation.wdActiveEndPageNumber).ToString, .Text, "未处理，段落字体小于设定字号，可以：①手工检查，②参数中关闭：段落小于设定字号不处理！", "", 4, WFS.Col_未处理颜色)
+                WFS.mController.排版ListView(WFS.Cout_PB, 使用格式.Str_特征字符串 & "{异常}", .Information(WdInformation.wdActiveEndPageNumber).ToString, .Text, "未处理，段落字体小于设定字号，可以：①手工检查，②参数中关闭：段落小于设定字号不处理！", , 4, WFS.Col_未处理颜色)
             ElseIf 使用格式.Boolean_段落右对齐不处理 = True And .ParagraphFormat.Alignment = WdParagraphAlignment.wdAlignParagraphRight Then
-                WFS.mController.排版ListView(WFS.Cout_PB, 使用格式.Str_特征字符串 & "{异常}", .Information(WdInformation.wdActiveEndPageNumber).ToString, .Text, "未处理，段落为右对齐，可以：①手工检查，②参数中关闭：段落右对齐不处理！", "", 4, WFS.Col_未处理颜色)
+                WFS.mController.排版ListView(WFS.Cout_PB, 使用格式.Str_特征字符串 & "{异常}", .Information(WdInformation.wdActiveEndPageNumber).ToString, .Text, "未处理，段落为右对齐，可以：①手工检查，②参数中关闭：段落右对齐不处理！", , 4, WFS.Col_未处理颜色)
             Else
 
                 '设置段落
@@ -201,7 +201,7 @@ Partial Public Class OneKey
         With lsRange
             .Font = WFS.中文_目录.Word_Font
             .ParagraphFormat = WFS.中文_目录.Word_Paragraphs
-            WFS.mController.排版ListView(WFS.Cout_PB, "目录", .Information(WdInformation.wdActiveEndPageNumber).ToString, .Text, "√，如果要避免本身进入目录中，则目录不应设置较高大纲级别", "", 111, WFS.中文_第X章.Color_颜色)
+            WFS.mController.排版ListView(WFS.Cout_PB, "目录", .Information(WdInformation.wdActiveEndPageNumber).ToString, .Text, "√，如果要避免本身进入目录中，则目录不应设置较高大纲级别", , 111, WFS.中文_第X章.Color_颜色)
         End With
     End Sub
 
@@ -216,7 +216,7 @@ Partial Public Class OneKey
                 .Font = WFS.数字_5Ji.Word_Font
                 .ParagraphFormat = WFS.数字_5Ji.Word_Paragraphs
                 If WFS.mController.Running = True Then
-                    WFS.mController.排版ListView(WFS.Cout_PB, "X.1.1.1.1?{正文}", .Information(WdInformation.wdActiveEndPageNumber).ToString, Left(.Text, 15), "", "", 111, WFS.Col_默认颜色)
+                    WFS.mController.排版ListView(WFS.Cout_PB, "X.1.1.1.1?{正文}", .Information(WdInformation.wdActiveEndPageNumber).ToString, Left(.Text, 15), "", , 111, WFS.Col_默认颜色)
                 Else
                     WFS.mController.Completed(True)
                     Exit Sub
@@ -298,7 +298,7 @@ Partial Public Class OneKey
                             .Range.Characters.First.Select()
                             单个虚边框表格处理(myTab, When_表格被分割成两部分, WFS.表格_首行, WFS.表格_内容)
                         Else
-                            WFS.mController.排版ListView(WFS.Cout_PB, "表格", When_表格被分割成两部分.ToString, "行{" & .Rows.Count & "}×列{" & .Columns.Count & "}", "未处理，因为是虛边框表格，可以：在表格设置参数中开始对虚边框表格的处理。", "", 5, WFS.Col_未处理颜色)
+                            WFS.mController.排版ListView(WFS.Cout_PB, "表格", When_表格被分割成两部分.ToString, "行{" & .Rows.Count & "}×列{" & .Columns.Count & "}", "未处理，因为是虛边框表格，可以：在表格设置参数中开始对虚边框表格的处理。", , 5, WFS.Col_未处理颜色)
                         End If
 
                     Else
@@ -309,7 +309,7 @@ Partial Public Class OneKey
                     End If
                 End With
             Catch ex As Exception
-                WFS.mController.排版ListView(WFS.Cout_PB, "未知错误", When_表格被分割成两部分.ToString, "发生在表格排版中：", ex.Message, "", 7, WFS.Col_警告颜色)
+                WFS.mController.排版ListView(WFS.Cout_PB, "未知错误", When_表格被分割成两部分.ToString, "发生在表格排版中：", ex.Message, , 7, WFS.Col_警告颜色)
             End Try
         Next
 

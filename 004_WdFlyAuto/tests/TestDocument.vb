@@ -20,7 +20,7 @@ Public Class RecordingController
     Public Sub Failed(ex As Exception) Implements Background.IController.Failed
         Rows.Add("Failed|" & ex.Message)
     End Sub
-    Public Sub 排版ListView(ByRef 序号 As Integer, 项目 As String, 页码 As Object, 内容 As String, 说明 As String, 结果 As String, 图标 As Integer, 颜色 As Color) Implements Background.IController.排版ListView
+    Public Sub 排版ListView(ByRef 序号 As Integer, 项目 As String, 页码 As Object, 内容 As String, 说明 As String, Optional 结果 As String = "", Optional 图标 As Integer = 0, Optional 颜色 As Color = Nothing) Implements Background.IController.排版ListView
         序号 += 1
         Rows.Add(项目 & "|" & 内容 & "|" & 说明 & "|" & 结果)
     End Sub

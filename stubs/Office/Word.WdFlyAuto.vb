@@ -1,7 +1,7 @@
 ' Stand-in for Microsoft Word (Microsoft.Office.Interop.Word): the members the layout library (004_WdFlyAuto) calls
 ' beyond the model of the other files, as Partial classes on the same state: row and column selection, cells' borders
-' and shading, GoTo an equation, the next revision, lists, list values, equations (OMaths), frames, group items and
-' outline levels of paragraph sets.
+' and shading, GoTo an equation, the next revision, lists, list values, equations (OMaths), frames, group items and a
+' paragraph's outline level.
 
 Namespace Microsoft.Office.Interop.Word
 
@@ -115,12 +115,6 @@ Namespace Microsoft.Office.Interop.Word
     End Class
 
     Partial Public Class Selection
-        Public ReadOnly Property PageSetup As PageSetup
-            Get
-                Return Sections(1).PageSetup
-            End Get
-        End Property
-
         ''' <summary>Moves to the next (or previous) equation: an EQ or embedded equation field, or an OMath. Stays where it is
         ''' when there is none.</summary>
         Public Function [GoTo](Optional What As Object = Nothing, Optional Which As Object = Nothing, Optional Count As Object = Nothing, Optional Name As Object = Nothing) As Range
@@ -254,18 +248,6 @@ Namespace Microsoft.Office.Interop.Word
             Font.Reset()
             ParagraphFormat.Reset()
         End Sub
-    End Class
-
-    Partial Public Class Paragraphs
-        Public Property OutlineLevel As WdOutlineLevel
-            Get
-                Dim levels = Items.Select(Function(p) p.OutlineLevel).Distinct().ToList()
-                Return If(levels.Count = 1, levels(0), CType(WdConstants.wdUndefined, WdOutlineLevel))
-            End Get
-            Set(v As WdOutlineLevel)
-                For Each p In Items : p.OutlineLevel = v : Next
-            End Set
-        End Property
     End Class
 
 End Namespace
