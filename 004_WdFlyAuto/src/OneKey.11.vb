@@ -216,7 +216,7 @@ Partial Public Class OneKey
                 .Font = WFS.数字_5Ji.Word_Font
                 .ParagraphFormat = WFS.数字_5Ji.Word_Paragraphs
                 If WFS.mController.Running = True Then
-                    WFS.mController.排版ListView(WFS.Cout_PB, "X.1.1.1.1?{正文}", .Information(WdInformation.wdActiveEndPageNumber).ToString, Left(.Text, 15), , , 111, WFS.Col_默认颜色)
+                    WFS.mController.排版ListView(WFS.Cout_PB, "X.1.1.1.1?{正文}", .Information(WdInformation.wdActiveEndPageNumber).ToString, Left(.Text, 15), "", , 111, WFS.Col_默认颜色)
                 Else
                     WFS.mController.Completed(True)
                     Exit Sub

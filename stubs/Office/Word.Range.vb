@@ -82,11 +82,14 @@ Namespace Microsoft.Office.Interop.Word
         Friend Sub Replace(s As String, Optional basis As CharInfo = Nothing)
             Dim a = mStart, b = Math.Min(mEnd, mStory.Length - 1)
             If b < a Then b = a
+            ' The story's last paragraph mark stays: a replacement of it that ends in a mark keeps it instead of adding one.
+            Dim keepsMark = mEnd > b AndAlso s IsNot Nothing AndAlso s.EndsWith(vbCr)
+            If keepsMark Then s = s.Substring(0, s.Length - 1)
             If basis Is Nothing AndAlso b > a Then basis = mStory.Chars(a).CopyFormat()
             mStory.Remove(a, b)
             mStory.Insert(a, If(s, ""), basis)
             mStart = a
-            mEnd = a + If(s, "").Length
+            mEnd = a + If(s, "").Length + If(keepsMark, 1, 0)
         End Sub
 
         Public Overrides Function ToString() As String
@@ -210,9 +213,9 @@ Namespace Microsoft.Office.Interop.Word
             End Get
         End Property
 
+        ''' <summary>The characters of the range; a collapsed range has one, the character after it, as in Word.</summary>
         Public ReadOnly Property Characters As Characters
             Get
-                ' A collapsed range (an insertion point) has the character after it, as in Word.
                 Dim b = If(mStart = mEnd AndAlso mEnd < mStory.Length, mEnd + 1, mEnd)
                 Return New Characters(Enumerable.Range(mStart, b - mStart).Select(Function(i) New Range(mStory, i, i + 1)))
             End Get
@@ -716,7 +719,10 @@ Namespace Microsoft.Office.Interop.Word
                 If Not Tuple.Create(mStart, mEnd).Equals(LastExtended) Then ActiveAtStart = False
                 anchor = If(ActiveAtStart, mEnd, mStart) : x = If(ActiveAtStart, mStart, mEnd)
             End If
-            If CInt(If(extend, 0)) = WdMovementType.wdMove AndAlso mStart <> mEnd AndAlso (CInt(unit) = WdUnits.wdCharacter) Then
+            ' Collapsing a selection counts as one move: by character, and by paragraph down from a selection that ends
+            ' after a paragraph mark (it lands on the start of the next paragraph, as Word's does).
+            If CInt(If(extend, 0)) = WdMovementType.wdMove AndAlso mStart <> mEnd AndAlso (CInt(unit) = WdUnits.wdCharacter OrElse
+                (CInt(unit) = WdUnits.wdParagraph AndAlso count > 0 AndAlso mStory.ParagraphStart(mEnd) = mEnd)) Then
                 x = If(count > 0, mEnd, mStart) : count -= Math.Sign(count) : moved = 1
             End If
             Dim n As Integer
