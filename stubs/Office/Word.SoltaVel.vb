@@ -142,15 +142,6 @@ Namespace Microsoft.Office.Interop.Word
             SetRange(row.Range.mStart, row.Range.mEnd)
         End Sub
 
-        ''' <summary>The cells of the column: the selection spans the column's first to last cell.</summary>
-        Public Sub SelectColumn()
-            Dim c = CellHere()
-            Dim rows = c.Table.RowList()
-            Dim col = rows.First(Function(r) r.CellList.Contains(c)).CellList.IndexOf(c)
-            Dim cells = rows.Where(Function(r) col < r.CellList.Count).Select(Function(r) r.CellList(col).Range).ToList()
-            SetRange(cells.First().mStart, cells.Last().mEnd)
-        End Sub
-
         Public Sub InsertRowsBelow(Optional NumRows As Object = 1)
             Dim c = CellHere()
             Dim row = c.Table.RowList().First(Function(r) r.CellList.Contains(c) OrElse r.RowEnd Is c)

@@ -210,10 +210,6 @@ Namespace Microsoft.Office.Interop.Word
         End Sub
     End Class
 
-    ' ---- Also added, with the same names, by the tools part (Word.SoltaVel.vb, branch tools): when both are in one
-    ' build keep one copy of each. This SelectColumn also records the column, so that Selection.Cells gives that
-    ' column's cells (004's 表格边框和填充 fills the first column through it). ----
-
     Partial Public Class Selection
         ''' <summary>The cells of the column chosen by SelectColumn, while the selection still spans them.</summary>
         Private ColumnCells As List(Of Cell)
@@ -226,27 +222,12 @@ Namespace Microsoft.Office.Interop.Word
             End Get
         End Property
 
-        ''' <summary>Extends the selection over the whole rows it touches.</summary>
-        Public Sub SelectRow()
-            Dim rows = MyBase.Rows
-            If rows.Count = 0 Then Throw New InvalidOperationException("The selection is not in a table.")
-            SetRange(rows.First.Range.Start, rows.Last.Range.End)
-        End Sub
-
         ''' <summary>Selects the column of the first cell: the span from its top to its bottom cell.</summary>
         Public Sub SelectColumn()
-            Dim first = MyBase.Cells
-            If first.Count = 0 Then Throw New InvalidOperationException("The selection is not in a table.")
-            Dim c = first(1)
+            Dim c = CellHere()
             ColumnCells = c.Table.Range.Cells.Items.Where(Function(x) x.ColumnIndex = c.ColumnIndex).ToList()
             SetRange(ColumnCells.First().Range.Start, ColumnCells.Last().Range.End)
             ColumnSpan = Tuple.Create(mStart, mEnd)
-        End Sub
-
-        ''' <summary>Removes the character and paragraph formatting of the selection.</summary>
-        Public Sub ClearFormatting()
-            Font.Reset()
-            ParagraphFormat.Reset()
         End Sub
     End Class
 
