@@ -8,7 +8,7 @@ Partial Public Class Worker
     Implements Background.IWorker
 
 
-    Private Sub RunOneClickProcessing()
+    Private Sub RunOneClickProcessing() Implements Background.IWorker.RunOneClickProcessing
 
 
         ' When this flag is off, nothing at all happens: no steps, no view change and no

@@ -14,13 +14,13 @@ Partial Public Class Worker
     ''' </summary>
     Private Sub RunArbitraryNumbering() Implements Background.IWorker.Tools_任意序号处理
         With My.Settings
-            ' This is the only command routed to AutoTools rather than ToolBox. The thirteen
+            ' This is the only command routed to OneKeyAction rather than ToolBox. The thirteen
             ' settings are passed by position, so their order must match the parameter list of
             ' Init_Auto_段落工具_任意序号处理主程序. Adding, removing or swapping one shifts every later
             ' argument, and settings of the same type would still compile. The values are read
             ' from My.Settings at the moment the command runs, so changes the user made since the
             ' last run are picked up.
-            App.Workspace.SharedState.AutoTools.Init_Auto_段落工具_任意序号处理主程序(App.Workspace.SharedState.ClassSettings, .VS_任意序号处理_限制_段尾无标点, .VS_任意序号处理_分割字自定义通配符, .VS_任意序号处理_范围_包括表格, .VS_任意序号处理_范围_包括正文, .VS_任意序号处理_首字符完全匹配, .VS_任意序号处理_限制_首字符长度, .VS_任意序号处理_限制_分隔字符长度, .VS_任意序号处理_数值_首字符长度, .VS_任意序号处理_数值_分隔字符长度, .VS_任意序号处理_数值_特征字符长度, .VS_任意序号处理_首字符, .VS_任意序号处理_分割字符, .VS_任意序号处理_特征字符)
+            App.Workspace.SharedState.OneKeyAction.Init_Auto_段落工具_任意序号处理主程序(App.Workspace.SharedState.ClassSettings, .VS_任意序号处理_限制_段尾无标点, .VS_任意序号处理_分割字自定义通配符, .VS_任意序号处理_范围_包括表格, .VS_任意序号处理_范围_包括正文, .VS_任意序号处理_首字符完全匹配, .VS_任意序号处理_限制_首字符长度, .VS_任意序号处理_限制_分隔字符长度, .VS_任意序号处理_数值_首字符长度, .VS_任意序号处理_数值_分隔字符长度, .VS_任意序号处理_数值_特征字符长度, .VS_任意序号处理_首字符, .VS_任意序号处理_分割字符, .VS_任意序号处理_特征字符)
         End With
     End Sub
 
