@@ -16,28 +16,33 @@ Partial Public Class Worker
         "项目符号1", "项目符号2", "项目符号3", "项目符号4", "项目符号5", "项目符号6", "中文_关键字", "中文_参考文献", "中文_附录", "中文_附件", "中文_注注释", "中文_例示例",
         "中文_作者", "中文_资料数据", "英文_Contents", "英文_Chapter", "英文_Abstract", "英文_KeyWords", "英文_Appendix"}
 
-    ''' <summary>The page setup of the first section into its block of C_页面设置 (A4/A3, 竖向/横向).</summary>
+    ''' <summary>The page setup of the first section into its block of C_页面设置 (A4/A3, 竖向/横向), in millimetres.</summary>
     Private Sub 页面设置()
         With SharedState.ClassSettings
             Dim 页面 As Word.PageSetup = .ActiveDocument2.Sections(1).PageSetup
             Dim 块 As String = 页面设置块(页面)
-            页面设置项(块, "纸张宽度") = 页面.PageWidth
-            页面设置项(块, "纸张高度") = 页面.PageHeight
-            页面设置项(块, "页面上边距") = 页面.TopMargin
-            页面设置项(块, "页面下边距") = 页面.BottomMargin
-            页面设置项(块, "页面左边距") = 页面.LeftMargin
-            页面设置项(块, "页面右边距") = 页面.RightMargin
-            页面设置项(块, "页眉边距") = 页面.HeaderDistance
-            页面设置项(块, "页脚边距") = 页面.FooterDistance
-            页面设置项(块, "装订线边距") = 页面.Gutter
-            页面设置项(块, "版心宽度") = 页面.PageWidth - 页面.LeftMargin - 页面.RightMargin - 页面.Gutter
-            页面设置项(块, "版心高度") = 页面.PageHeight - 页面.TopMargin - 页面.BottomMargin
+            页面设置项(块, "纸张宽度") = 毫米(页面.PageWidth)
+            页面设置项(块, "纸张高度") = 毫米(页面.PageHeight)
+            页面设置项(块, "页面上边距") = 毫米(页面.TopMargin)
+            页面设置项(块, "页面下边距") = 毫米(页面.BottomMargin)
+            页面设置项(块, "页面左边距") = 毫米(页面.LeftMargin)
+            页面设置项(块, "页面右边距") = 毫米(页面.RightMargin)
+            页面设置项(块, "页眉边距") = 毫米(页面.HeaderDistance)
+            页面设置项(块, "页脚边距") = 毫米(页面.FooterDistance)
+            页面设置项(块, "装订线边距") = 毫米(页面.Gutter)
+            页面设置项(块, "版心宽度") = 毫米(页面.PageWidth - 页面.LeftMargin - 页面.RightMargin - 页面.Gutter)
+            页面设置项(块, "版心高度") = 毫米(页面.PageHeight - 页面.TopMargin - 页面.BottomMargin)
             页面设置项(块, "文档行网格") = CInt(页面.LinesPage)
             页面设置项(块, "文档字符网格") = CInt(页面.CharsLine)
             页面设置项(块, "使用页面设置") = True
             .mController.排版ListView(.Cout_PB, "文中提取", "1", 块, "页面设置", "", 1, .Col_默认颜色)
         End With
     End Sub
+
+    ''' <summary>Points in millimetres (C_页面设置 holds millimetres), to a tenth.</summary>
+    Private Function 毫米(ByVal 磅 As Single) As Single
+        Return Math.Round(SharedState.ClassSettings.oWORD.PointsToCentimeters(磅) * 10, 1)
+    End Function
 
     ''' <summary>The contents lines (styles 目录 1–3 / TOC 1–3, 图表目录) into 目录_主目录1级…3级 and 目录_图表目录1级.</summary>
     Private Sub 目录的设置()
@@ -191,8 +196,14 @@ Partial Public Class Worker
         Return Nothing
     End Function
 
-    ''' <summary>Takes the font (and, when 段落格式, the paragraph format) of 段落 into the preset and turns it on.</summary>
+    ''' <summary>
+    ''' Takes the format of 段落 into the preset as the format dialog's 文中提取 does (font, western font,
+    ''' colour and, when 段落格式, the paragraph format; the Word font for at once) and turns it on.
+    ''' </summary>
     Private Sub 提取格式(ByRef 格式 As Struct_自定义格式, ByVal 段落 As Word.Range, ByVal 段落格式 As Boolean)
+        格式.Font_中文字体 = Win32Api.WordFont转系统Font(段落.Font)
+        格式.Str_Font_西文字体 = 段落.Font.NameAscii
+        格式.Color_颜色 = ColorTranslator.FromWin32(段落.Font.Color)
         格式.Word_Font = 段落.Font.Duplicate
         If 段落格式 Then 格式.Word_Paragraphs = 段落.ParagraphFormat.Duplicate
         格式.Boolean_是否处理 = True

@@ -101,7 +101,8 @@ Partial Public Class Worker
 
     ''' <summary>
     ''' The page setup of each section from C_页面设置: the block of the section's paper (A4 or A3) and
-    ''' orientation, when that block's 使用页面设置 is on: paper size, margins, gutter, header and footer distances.
+    ''' orientation, when that block's 使用页面设置 is on: paper size, margins, gutter, header and footer distances
+    ''' (C_页面设置 holds millimetres).
     ''' </summary>
     Private Sub ApplyPageSetup()
         With SharedState.ClassSettings
@@ -109,15 +110,15 @@ Partial Public Class Worker
                 Dim 块 As String = 页面设置块(s.PageSetup)
                 If 页面设置项(块, "使用页面设置") Then
                     With s.PageSetup
-                        .PageWidth = 页面设置项(块, "纸张宽度")
-                        .PageHeight = 页面设置项(块, "纸张高度")
-                        .TopMargin = 页面设置项(块, "页面上边距")
-                        .BottomMargin = 页面设置项(块, "页面下边距")
-                        .LeftMargin = 页面设置项(块, "页面左边距")
-                        .RightMargin = 页面设置项(块, "页面右边距")
-                        .Gutter = 页面设置项(块, "装订线边距")
-                        .HeaderDistance = 页面设置项(块, "页眉边距")
-                        .FooterDistance = 页面设置项(块, "页脚边距")
+                        .PageWidth = SharedState.ClassSettings.oWORD.MillimetersToPoints(页面设置项(块, "纸张宽度"))
+                        .PageHeight = SharedState.ClassSettings.oWORD.MillimetersToPoints(页面设置项(块, "纸张高度"))
+                        .TopMargin = SharedState.ClassSettings.oWORD.MillimetersToPoints(页面设置项(块, "页面上边距"))
+                        .BottomMargin = SharedState.ClassSettings.oWORD.MillimetersToPoints(页面设置项(块, "页面下边距"))
+                        .LeftMargin = SharedState.ClassSettings.oWORD.MillimetersToPoints(页面设置项(块, "页面左边距"))
+                        .RightMargin = SharedState.ClassSettings.oWORD.MillimetersToPoints(页面设置项(块, "页面右边距"))
+                        .Gutter = SharedState.ClassSettings.oWORD.MillimetersToPoints(页面设置项(块, "装订线边距"))
+                        .HeaderDistance = SharedState.ClassSettings.oWORD.MillimetersToPoints(页面设置项(块, "页眉边距"))
+                        .FooterDistance = SharedState.ClassSettings.oWORD.MillimetersToPoints(页面设置项(块, "页脚边距"))
                     End With
                     .mController.排版ListView(.Cout_PB, "页面设置", s.Index.ToString, 块, "纸张与页边距", "", 1, .Col_默认颜色)
                 End If
@@ -134,7 +135,7 @@ Partial Public Class Worker
                     With s.PageSetup
                         If 页面设置项(块, "使用文档行网格") Then .LinesPage = 页面设置项(块, "文档行网格")
                         If 页面设置项(块, "使用文档字符网格") Then .CharsLine = 页面设置项(块, "文档字符网格")
-                        If 页面设置项(块, "使用分栏间距") And .TextColumns.Count > 1 Then .TextColumns.Spacing = 页面设置项(块, "分栏间距")
+                        If 页面设置项(块, "使用分栏间距") And .TextColumns.Count > 1 Then .TextColumns.Spacing = SharedState.ClassSettings.oWORD.MillimetersToPoints(页面设置项(块, "分栏间距"))
                     End With
                     .mController.排版ListView(.Cout_PB, "页面设置", s.Index.ToString, 块, "网格与分栏", "", 1, .Col_默认颜色)
                 End If
@@ -209,7 +210,7 @@ Partial Public Class Worker
             Return GetType(Struct_页面设置).GetField(块 & "_" & 项).GetValue(SharedState.ClassSettings.C_页面设置)
         End Get
         Set(ByVal value As Object)
-            Dim 设置 As Object = SharedState.ClassSettings.C_页面设置
+            Dim 设置 As ValueType = SharedState.ClassSettings.C_页面设置 ' ValueType, not Object: VB would copy a boxed Object before SetValue
             Dim f = GetType(Struct_页面设置).GetField(块 & "_" & 项)
             f.SetValue(设置, Convert.ChangeType(value, f.FieldType))
             SharedState.ClassSettings.C_页面设置 = DirectCast(设置, Struct_页面设置)
