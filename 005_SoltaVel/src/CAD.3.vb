@@ -47,8 +47,8 @@ Partial Public Class CAD
             Solid_Color = Drawing.Color.FromArgb(单个图形.Fill.ForeColor.RGB)
             .TrueColor = 返回CAD颜色(Solid_Color)
             '加入图层
-            If .CAD_文本框_图层开启 Then
-                .Layer = .CAD_文本框_图层名称
+            If My.Settings.CAD_文本框_图层开启 Then
+                .Layer = My.Settings.CAD_文本框_图层名称
             End If
             ' Excel keeps red in the low byte of RGB, so FromArgb(Integer) puts red into B and
             ' blue into R, with alpha 0. Rebuilding the colour from (B, G, R) gives the list view

@@ -1088,7 +1088,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Function
 
         Public Function AddShape(Type As Core.MsoAutoShapeType, Left As Single, Top As Single, Width As Single, Height As Single) As Shape
-            Dim s As New Shape With {.Type = Core.MsoShapeType.msoAutoShape, .Left = Left, .Top = Top, .Width = Width, .Height = Height, .Sheet = Sheet}
+            Dim s As New Shape With {.Type = Core.MsoShapeType.msoAutoShape, .AutoShapeType = Type, .Left = Left, .Top = Top, .Width = Width, .Height = Height, .Sheet = Sheet}
             s.Name = "Shape " & (Sheet.ShapeList.Count + 1)
             Sheet.ShapeList.Add(s)
             Return s
