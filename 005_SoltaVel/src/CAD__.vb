@@ -21,6 +21,7 @@ Partial Public Class CAD
                 '转化Excel表格
                 If .CAD_限于选定区域 Then
                     '输出选定表格
+                    WFS.xlRang = WFS.oXL.Selection
                     选中表格输出到CAD()
                 Else
                     '输出所有表格

@@ -150,7 +150,7 @@ Namespace Autodesk.AutoCAD.Interop
             w.AppendLine($"display background={Ole(display.GraphicsWinModelBackgrndColor)} crosshair={Ole(display.ModelCrosshairColor)} lineweightdisplay={Preferences.LineWeightDisplay} textframedisplay={Preferences.TextFrameDisplay}")
             For Each t In Linetypes.List : w.AppendLine($"linetype {t.Name} ""{t.Description}""") : Next
             For Each s In TextStyles.List : w.AppendLine($"textstyle {s.Name} font=""{s.Typeface}"" bold={s.Bold} italic={s.Italic} charset={s.Charset}" & If(s Is ActiveTextStyle, " active", "")) : Next
-            For Each l In Layers.List : w.AppendLine($"layer {l.Name} linetype={l.Linetype} lineweight={l.Lineweight}") : Next
+            For Each l In Layers.List : w.AppendLine($"layer {l.Name} linetype={l.Linetype} lineweight={CInt(l.Lineweight)}") : Next
             For Each e In Entities : w.AppendLine(e.Describe()) : Next
             File.WriteAllText(OutputPath, w.ToString(), New UTF8Encoding(False))
         End Sub

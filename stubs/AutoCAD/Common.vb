@@ -309,14 +309,16 @@ Namespace Autodesk.AutoCAD.Interop.Common
     End Class
 
     ''' <summary>
-    ''' Multiline text. Its box is computed: a character from U+2E80 up is Height wide, any other half of it; lines wrap
-    ''' at Width (0: no wrapping) and lie 5/3 Height apart; the attachment point says which point of the box is the
-    ''' insertion point.
+    ''' Multiline text. Its layout is computed: a character from U+2E80 up is Height wide, any other half of it; lines wrap
+    ''' at Width (0: no wrapping) and lie 5/3 Height apart. The frame is Width wide (the text's width when Width is 0)
+    ''' and as high as the text; the attachment point names the point of the frame that is the insertion point, and the
+    ''' text is justified in the frame (left, centre, right). Setting the attachment point keeps the frame where it is
+    ''' and moves the insertion point. The bounding box is the text's.
     ''' </summary>
     Public Class AcadMText
         Inherits AcadEntity
         Friend InsertionPoint As Double()
-        Private mStyle As String
+        Private mStyle As String, mAttachment As AcAttachmentPoint = AcAttachmentPoint.acAttachmentPointTopLeft
 
         Friend Sub New(doc As AcadDocument, point As Double(), width As Double, text As String)
             MyBase.New(doc)
@@ -328,8 +330,19 @@ Namespace Autodesk.AutoCAD.Interop.Common
         Public Property TextString As String
         Public Property Width As Double
         Public Property Height As Double = 2.5
-        Public Property AttachmentPoint As AcAttachmentPoint = AcAttachmentPoint.acAttachmentPointTopLeft
         Public Property DrawingDirection As AcDrawingDirection = AcDrawingDirection.acLeftToRight
+
+        Public Property AttachmentPoint As AcAttachmentPoint
+            Get
+                Return mAttachment
+            End Get
+            Set(v As AcAttachmentPoint)
+                Dim f = Frame()
+                mAttachment = v
+                Dim col = (CInt(v) - 1) Mod 3, row = (CInt(v) - 1) \ 3
+                InsertionPoint = {f(0) + f(2) * col / 2, f(1) - f(3) * row / 2, 0}
+            End Set
+        End Property
 
         ''' <summary>A text style of the drawing (an unknown name is refused).</summary>
         Public Property StyleName As String
@@ -356,14 +369,20 @@ Namespace Autodesk.AutoCAD.Interop.Common
             Return result
         End Function
 
-        Public Sub GetBoundingBox(ByRef MinPoint As Object, ByRef MaxPoint As Object)
+        ''' <summary>The frame as {left, top, width, height}.</summary>
+        Private Function Frame() As Double()
             Dim ls = Lines()
-            Dim w = ls.Max(), h = Height + (ls.Count - 1) * Height * 5 / 3
-            Dim col = (CInt(AttachmentPoint) - 1) Mod 3, row = (CInt(AttachmentPoint) - 1) \ 3
-            Dim left = InsertionPoint(0) - w * col / 2
-            Dim top = InsertionPoint(1) + h * row / 2
-            MinPoint = New Double() {left, top - h, 0}
-            MaxPoint = New Double() {left + w, top, 0}
+            Dim w = If(Width > 0, Width, ls.Max()), h = Height + (ls.Count - 1) * Height * 5 / 3
+            Dim col = (CInt(mAttachment) - 1) Mod 3, row = (CInt(mAttachment) - 1) \ 3
+            Return {InsertionPoint(0) - w * col / 2, InsertionPoint(1) + h * row / 2, w, h}
+        End Function
+
+        Public Sub GetBoundingBox(ByRef MinPoint As Object, ByRef MaxPoint As Object)
+            Dim f = Frame(), tw = Lines().Max()
+            Dim col = (CInt(mAttachment) - 1) Mod 3
+            Dim left = f(0) + (f(2) - tw) * col / 2
+            MinPoint = New Double() {left, f(1) - f(3), 0}
+            MaxPoint = New Double() {left + tw, f(1), 0}
         End Sub
 
         Public Sub Move(Point1 As Object, Point2 As Object)
