@@ -428,8 +428,8 @@ Partial Public Class CAD
             '获取节点 
             Dim a As Integer = 单个图形.Nodes.Count
 
-            ' Any node count other than exactly one is handed to 线条_唯一.
-            If a = 0 Or a > 1 Then
+            ' A straight line has two nodes; any other node count is handed to 线条_唯一.
+            If a = 0 Or a > 2 Then
                 Return 线条_唯一()
             End If
             Dim ii As Double

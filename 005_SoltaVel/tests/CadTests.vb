@@ -117,7 +117,7 @@ Public Class CadTests
         Dim 矩形 = 表.Shapes.AddShape(Office.MsoAutoShapeType.msoShapeRectangle, 10, 20, 100, 50)
         Dim 椭圆 = 表.Shapes.AddShape(Office.MsoAutoShapeType.msoShapeOval, 150, 20, 80, 40)
         椭圆.Fill.Visible = Office.MsoTriState.msoFalse
-        Dim 箭头线 = 表.Shapes.AddLine(10, 100, 110, 150)
+        Dim 箭头线 = 表.Shapes.AddLine(10, 150, 110, 100)
         箭头线.Line.Weight = 1.5
         箭头线.Line.EndArrowheadStyle = Office.MsoArrowheadStyle.msoArrowheadTriangle
         Dim 文本框 = 表.Shapes.AddTextbox(1, 250, 20, 120, 40)
@@ -126,25 +126,28 @@ Public Class CadTests
         Dim 乙 = 表.Shapes.AddShape(Office.MsoAutoShapeType.msoShapeRectangle, 60, 200, 40, 30)
         Dim 组合 = 表.Shapes.Range(New String() {甲.Name, 乙.Name}).Group()
         设置("CAD_转化Excel表格") = False : 设置("CAD_限于选定区域") = False
+        设置("CAD_输出比例") = 2D : 设置("CAD_输出坐标X") = 100D : 设置("CAD_输出坐标Y") = 50D
 
         工具.Init_Excel转CAD(WFS)
 
-        ' Rectangle: a solid white hatch inside its closed outline, the outline on the solid-line layer.
+        ' Everything at scale 2, moved by (100, 50). Rectangle: a solid white hatch inside its closed outline, the outline
+        ' on the solid-line layer.
         Dim 线 = 图元("AcDbPolyline")
-        Dim 外框 = 线.Single(Function(l) l.EndsWith("closed=True points=(10,-70) (110,-70) (110,-20) (10,-20)"))
+        Dim 外框 = 线.Single(Function(l) l.EndsWith("closed=True points=(120,-90) (320,-90) (320,10) (120,10)"))
         Assert.Contains("layer=Excel_实线 linetype=ByLayer lineweight=25", 外框)
         Dim 句柄 = 外框.Split(" "c)(1).Substring(7)
         Assert.Contains(图元("AcDbHatch"), Function(l) l.Contains("color=RGB(255,255,255) pattern=solid") AndAlso l.EndsWith("loops=" & 句柄))
         ' Oval without fill: an ellipse only.
-        Assert.Contains(图元("AcDbEllipse"), Function(l) l.Contains("layer=Excel_实线") AndAlso l.EndsWith("center=(190,-40) majoraxis=(40,0) ratio=0.5"))
-        ' Line with an end arrow: the line (1.5 pt → weight 50) is pulled back into a solid triangle whose tip is the end.
-        Assert.Contains(线, Function(l) l.Contains("lineweight=50") AndAlso l.Contains("closed=False points=(10") AndAlso l.EndsWith(" (10,-100)"))
-        Assert.Contains(图元("AcDbSolid"), Function(l) l.Contains(" (110,-150) "))
+        Assert.Contains(图元("AcDbEllipse"), Function(l) l.Contains("layer=Excel_实线") AndAlso l.EndsWith("center=(480,-30) majoraxis=(80,0) ratio=0.5"))
+        ' Line drawn up to the right with an end arrow: the line (1.5 pt → weight 50) runs from its start and is pulled
+        ' back into a solid triangle whose tip is its end.
+        Assert.Contains(线, Function(l) l.Contains("lineweight=50") AndAlso l.Contains("closed=False points=(120,-250) (3"))
+        Assert.Contains(图元("AcDbSolid"), Function(l) l.Contains(" (320,-150) "))
         ' Text box: its fill, frame and text on the text-box layer.
-        Assert.Contains(图元("AcDbMText"), Function(l) l.Contains("layer=Excel_文本框") AndAlso l.EndsWith("text=""说明文字"""))
+        Assert.Contains(图元("AcDbMText"), Function(l) l.Contains("layer=Excel_文本框") AndAlso l.Contains("insertion=(604,6) attachment=TopLeft width=240 height=16") AndAlso l.EndsWith("text=""说明文字"""))
         ' The group's two rectangles are drawn, and the group is put back together on the sheet.
-        Assert.Contains(线, Function(l) l.EndsWith("points=(10,-230) (50,-230) (50,-200) (10,-200)"))
-        Assert.Contains(线, Function(l) l.EndsWith("points=(60,-230) (100,-230) (100,-200) (60,-200)"))
+        Assert.Contains(线, Function(l) l.EndsWith("points=(120,-410) (200,-410) (200,-350) (120,-350)"))
+        Assert.Contains(线, Function(l) l.EndsWith("points=(220,-410) (300,-410) (300,-350) (220,-350)"))
         Assert.Equal(5, 表.Shapes.Count)
         Assert.Equal(2, 表.Shapes.Item(组合.Name).GroupItems.Count)
     End Sub
