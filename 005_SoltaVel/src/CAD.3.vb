@@ -428,7 +428,7 @@ Partial Public Class CAD
             '获取节点 
             Dim a As Integer = 单个图形.Nodes.Count
 
-            ' A straight line has two nodes; any other node count is handed to 线条_唯一.
+            ' A straight line has two nodes, read below; none or more than two go to 线条_唯一.
             If a = 0 Or a > 2 Then
                 Return 线条_唯一()
             End If

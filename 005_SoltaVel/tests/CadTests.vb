@@ -98,8 +98,9 @@ Public Class CadTests
     End Sub
 
     <Fact>
-    Public Sub 限于选定区域_只画选中的单元格及其外边()
-        表格().Range("B2").Select()
+    Public Sub 限于选定区域_只画选中的单元格及其外边_或选中的图形()
+        Dim 表 = 表格()
+        表.Range("B2").Select()
         设置("CAD_转化Excel表格") = True : 设置("CAD_限于选定区域") = True
 
         工具.Init_Excel转CAD(WFS)
@@ -109,6 +110,18 @@ Public Class CadTests
         ' Bottom and right of the cell, then the top and left edges of the selected area.
         Dim 线 = 图元("AcDbPolyline")
         Assert.Equal({"(50.28,-27) (100.56,-27)", "(100.56,-13.5) (100.56,-27)", "(50.28,-13.5) (100.56,-13.5)", "(50.28,-13.5) (50.28,-27)"}, 线.Select(Function(l) l.Substring(l.IndexOf("points=") + 7)).ToArray())
+
+        ' Shapes: only the selected oval of the two is drawn (its fill and outline), and no cell again.
+        表.Shapes.AddShape(Office.MsoAutoShapeType.msoShapeRectangle, 10, 60, 40, 20)
+        表.Shapes.AddShape(Office.MsoAutoShapeType.msoShapeOval, 60, 60, 40, 20).Select()
+        设置("CAD_转化Excel表格") = False
+
+        工具.Init_Excel转CAD(WFS)
+
+        Assert.Single(图元("AcDbEllipse"))
+        Assert.Single(图元("AcDbHatch"))
+        Assert.Single(图元("AcDbMText"))
+        Assert.Equal(4, 图元("AcDbPolyline").Count)
     End Sub
 
     <Fact>

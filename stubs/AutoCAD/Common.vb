@@ -282,7 +282,6 @@ Namespace Autodesk.AutoCAD.Interop.Common
         Inherits AcadEntity
         Friend ReadOnly PatternName As String, Associative As Boolean
         Friend ReadOnly Loops As New List(Of String())
-        Friend Evaluated As Boolean
 
         Friend Sub New(doc As AcadDocument, patternName As String, associative As Boolean)
             MyBase.New(doc)
@@ -300,7 +299,6 @@ Namespace Autodesk.AutoCAD.Interop.Common
         ''' <summary>Computes the hatch from its loops: there must be one.</summary>
         Public Sub Evaluate()
             If Loops.Count = 0 Then Throw New COMException("Invalid input", &H80020009)
-            Evaluated = True
         End Sub
 
         Friend Overrides Function Own() As String

@@ -79,8 +79,6 @@ Namespace Microsoft.Office.Interop.Excel
         Public Property Name As Object = "宋体"
         Public Property Size As Object = 11.0
         Public Property Color As Object = 0
-        Public Property Bold As Object = False
-        Public Property Italic As Object = False
     End Class
 
     Partial Public Class TextFrame
@@ -286,13 +284,6 @@ Namespace Microsoft.Office.Interop.Excel
         Public ReadOnly Property Count As Integer
             Get
                 Return List.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(Index As Object) As Shape
-            Get
-                If TypeOf Index Is String Then Return List.First(Function(s) s.Name = CStr(Index))
-                Return List(CInt(Index) - 1)
             End Get
         End Property
 
