@@ -96,6 +96,11 @@ Partial Public Class Getready
         WFS = WFS1
         GetReady_预处理_修正图文框(是否修正)
     End Sub
+
+    Public Sub SwapHighlightShading(ByVal WFS1 As ClsSet, ByVal 突出显示转底纹 As Boolean)
+        WFS = WFS1
+        If 突出显示转底纹 Then GetReady_预处理_突出显示转底纹() Else GetReady_预处理_底纹转突出显示()
+    End Sub
 #End Region
 
     ''' <summary>

@@ -611,7 +611,7 @@ Namespace Microsoft.Office.Interop.Word
         End Sub
     End Class
 
-    ''' <summary>The browse buttons: Next and Previous move the selection to the next table, field, section or page break.</summary>
+    ''' <summary>The browse buttons: Next and Previous move the selection to the next table, field, section, picture, heading, comment or page break.</summary>
     Partial Public Class Browser
         Private ReadOnly App As Application
 
@@ -634,7 +634,11 @@ Namespace Microsoft.Office.Interop.Word
                 Case WdBrowseTarget.wdBrowseTable : Return d.Tables.Items.Select(Function(t) t.Range.mStart).ToList()
                 Case WdBrowseTarget.wdBrowseField : Return d.FieldsIn(d.Main).Select(Function(f) f.mStart).ToList()
                 Case WdBrowseTarget.wdBrowseSection : Return d.SectionList().Select(Function(s) s.mStart).ToList()
-                Case Else : Return Enumerable.Range(0, d.Main.Length).Where(Function(i) d.Main.Text(i) = ChrW(12)).Select(Function(i) i + 1).ToList()
+                Case WdBrowseTarget.wdBrowseGraphic : Return d.InlineShapes.Items.Select(Function(g) g.Range.mStart).Concat(d.ShapeList.Select(Function(g) g.Anchor.mStart)).ToList()
+                Case WdBrowseTarget.wdBrowseHeading : Return d.Paragraphs.Items.Where(Function(p) p.OutlineLevel <> WdOutlineLevel.wdOutlineLevelBodyText).Select(Function(p) p.Range.mStart).ToList()
+                Case WdBrowseTarget.wdBrowseComment : Return d.CommentList.Select(Function(c) c.mRange.mStart).ToList()
+                Case WdBrowseTarget.wdBrowsePage : Return Enumerable.Range(0, d.Main.Length).Where(Function(i) d.Main.Text(i) = ChrW(12)).Select(Function(i) i + 1).ToList()
+                Case Else : Return New List(Of Integer)
             End Select
         End Function
 

@@ -576,6 +576,9 @@ Namespace Microsoft.Office.Interop.Word
         wdGoToEquation = 10
         wdGoToHeading = 11
         wdGoToPercent = 12
+        wdGoToSpellingError = 13
+        wdGoToGrammaticalError = 14
+        wdGoToProofreadingError = 15
     End Enum
 
     Public Enum WdGoToDirection
