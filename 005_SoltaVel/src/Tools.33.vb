@@ -202,7 +202,7 @@ Partial Public Class Tools
     ''' paragraphs and empty lines (manual line breaks), and the breaks at the cell's start and end.</summary>
     Private Sub Tools_表格工具_表格内空格空段空行清除()
         Const 空白 As String = "[ \t\u3000\u00A0]"
-        Dim 模式 As String = "(?<=^|[\r\v])[ \t\u3000\u00A0\r\v]+|[ \t\u3000\u00A0\r\v]+$|" & 空白 & "+(?=[\r\v])|[\r\v](?=[\r\v])"
+        Dim 模式 As String = "^[\s\u3000\u00A0]+|[\s\u3000\u00A0]+$|(?<=[\r\v])" & 空白 & "+|" & 空白 & "+(?=[\r\v])|[\r\v](?=[\r\v])"
         Dim 表格数 As Integer = WFS.C_选择区域.Rng_选择范围.Tables.Count
         Dim 序号 As Integer = 0
         Try

@@ -165,6 +165,7 @@ Partial Public Class Tools
                 .Font.Color = Word.WdColor.wdColorAutomatic
                 .HighlightColorIndex = Word.WdColorIndex.wdNoHighlight
                 .Font.Shading.BackgroundPatternColor = Word.WdColor.wdColorAutomatic
+                .Font.Shading.BackgroundPatternColorIndex = Word.WdColorIndex.wdAuto
                 .ParagraphFormat.Shading.BackgroundPatternColor = Word.WdColor.wdColorAutomatic
                 For Each 表 As Word.Table In .Tables
                     表.Shading.BackgroundPatternColor = Word.WdColor.wdColorAutomatic

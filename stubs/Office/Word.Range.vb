@@ -74,7 +74,15 @@ Namespace Microsoft.Office.Interop.Word
                 Return mStory.Text.ToString(mStart, mEnd - mStart)
             End Get
             Set(v As String)
-                Replace(v)
+                ' As in Word, a range that ends with a cell's end mark keeps the mark when its text is set.
+                If mEnd - mStart >= 2 AndAlso mStory.Text(mEnd - 1) = ChrW(7) AndAlso mStory.Chars(mEnd - 1).Cell IsNot Nothing AndAlso
+                   Not mStory.Chars(mEnd - 1).Cell.IsRowEnd AndAlso Not (v IsNot Nothing AndAlso v.EndsWith(ChrW(7))) Then
+                    Dim inner As New Range(mStory, mStart, mEnd - 2)
+                    inner.Replace(v)
+                    mEnd = inner.mEnd + 2
+                Else
+                    Replace(v)
+                End If
             End Set
         End Property
 
@@ -198,9 +206,13 @@ Namespace Microsoft.Office.Interop.Word
                 For i = 0 To chars.Count - 1
                     mStory.Chars(mStart + i).Font = chars(i).Font
                     mStory.Chars(mStart + i).Para = chars(i).Para
-                    ' A picture goes with its character.
+                    ' A copy of the picture goes with its character (the source keeps its own).
                     Dim picture = TryCast(chars(i).Tag, InlineShape)
-                    If picture IsNot Nothing Then mStory.Chars(mStart + i).Tag = picture : picture.Story = mStory
+                    If picture IsNot Nothing Then
+                        Dim copy As New InlineShape With {.Type = picture.Type, .AlternativeText = picture.AlternativeText, .Story = mStory}
+                        For Each kv In picture.Own : copy.Own(kv.Key) = kv.Value : Next
+                        mStory.Chars(mStart + i).Tag = copy
+                    End If
                 Next
             End Set
         End Property
