@@ -121,19 +121,19 @@ Partial Public Class Tools
     End Sub
 
     ''' <summary>
-    ''' Compares the standard numbers cited in the region (GB 50016-2014, GB/T 1.1-2009 ...) with the standard library,
+    ''' Compares the standard numbers cited in the region (GB 50016-2014, GB/T 1.1—2009 ...) with the standard library,
     ''' the text file 标准库.txt beside the config .db3 (one standard a line: number, a tab, name). A citation whose
     ''' number the library holds with another year is highlighted yellow; each citation is logged with the result.
     ''' </summary>
     Private Sub Tools_特殊工具_标准库比对()
         Dim 比对 As Struct_标准库比对
-        比对.str标准库 = IO.Path.Combine(IO.Path.GetDirectoryName(WFS.Pub_Path_ConfigDB3 & ""), "标准库.txt")
         Try
+            比对.str标准库 = IO.Path.Combine(IO.Path.GetDirectoryName(WFS.Pub_Path_ConfigDB3), "标准库.txt")
             If Not IO.File.Exists(比对.str标准库) Then
                 WFS.mController.排版ListView(WFS.Cout_PB, "标准库比对", "", 比对.str标准库, "标准库文件不存在", "", 7, WFS.Col_警告颜色)
                 Exit Sub
             End If
-            Dim 编号模式 As New Regex("([A-Z]{1,4}(?:/[A-Z])?)\s*(\d+(?:\.\d+)*)-(\d{2,4})")
+            Dim 编号模式 As New Regex("([A-Z]{1,4}(?:/[A-Z])?)\s*(\d+(?:\.\d+)*)[-—－](\d{2,4})")
             ' The library by number without its year: 编号 -> (full number, name).
             Dim 标准库 As New Dictionary(Of String, String())
             For Each 行 As String In IO.File.ReadAllLines(比对.str标准库, System.Text.Encoding.UTF8)
