@@ -135,6 +135,36 @@ Partial Public Class Tools
         子程序_设置选择区域()
         Tools_表格工具_选中表格或周边段落()
     End Sub
+
+    Public Sub INIT_Tools_表格工具_清理表格中多余的虚线边框(ByVal WFS1 As ClsSet)
+        子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
+        Tools_表格工具_清理表格中多余的虚线边框()
+    End Sub
+
+    Public Sub INIT_Tools_表格工具_表格导出(ByVal WFS1 As ClsSet)
+        子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
+        Tools_表格工具_表格导出()
+    End Sub
+
+    Public Sub INIT_Tools_表格工具_表格修复(ByVal WFS1 As ClsSet)
+        子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
+        Tools_表格工具_表格修复()
+    End Sub
+
+    Public Sub INIT_Tools_表格工具_表格前后增删空行(ByVal WFS1 As ClsSet)
+        子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
+        Tools_表格工具_表格前后增删空行()
+    End Sub
+
+    Public Sub INIT_Tools_表格工具_表格内空格空段空行清除(ByVal WFS1 As ClsSet)
+        子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
+        Tools_表格工具_表格内空格空段空行清除()
+    End Sub
 #End Region
 
 #Region "纠错工具"
@@ -163,6 +193,18 @@ Partial Public Class Tools
         子程序_工具初始化(WFS1)
         子程序_设置选择区域()
         Tools_纠错工具_修正半角全角符号()
+    End Sub
+
+    Public Sub INIT_Tools_纠错工具_检查表格内编号顺序(ByVal WFS1 As ClsSet)
+        子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
+        Tools_纠错工具_检查表格内编号顺序()
+    End Sub
+
+    Public Sub INIT_Tools_纠错工具_浮动式图形检查(ByVal WFS1 As ClsSet)
+        子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
+        Tools_纠错工具_浮动式图形检查()
     End Sub
 #End Region
 
@@ -212,6 +254,42 @@ Partial Public Class Tools
         子程序_设置选择区域()
         BAKTools_序号工具_中石化早期编号转化()
     End Sub
+
+    Public Sub INIT_Tools_段落工具_浏览域(ByVal WFS1 As ClsSet)
+        子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
+        Tools_段落工具_浏览域()
+    End Sub
+
+    Public Sub INIT_Tools_段落工具_浏览项目符号和编号(ByVal WFS1 As ClsSet)
+        子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
+        Tools_段落工具_浏览项目符号和编号()
+    End Sub
+
+    Public Sub INIT_Tools_段落工具_选中各种段落(ByVal WFS1 As ClsSet)
+        子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
+        Tools_段落工具_选中各种段落()
+    End Sub
+
+    Public Sub INIT_Tools_段落工具_自动格式刷(ByVal WFS1 As ClsSet)
+        子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
+        Tools_段落工具_自动格式刷()
+    End Sub
+
+    Public Sub INIT_Tools_段落工具_编号填充(ByVal WFS1 As ClsSet)
+        子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
+        Tools_段落工具_编号填充()
+    End Sub
+
+    Public Sub INIT_Tools_段落工具_反向选择(ByVal WFS1 As ClsSet)
+        子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
+        Tools_段落工具_反向选择()
+    End Sub
 #End Region
 
 #Region "颜色工具"
@@ -227,6 +305,30 @@ Partial Public Class Tools
         End With
         子程序_设置选择区域()
         Tools_颜色工具_颜色替换()
+    End Sub
+
+    Public Sub INIT_Tools_颜色工具_底纹处理(ByVal WFS1 As ClsSet)
+        子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
+        Tools_颜色工具_底纹处理()
+    End Sub
+
+    Public Sub INIT_Tools_颜色工具_颜色与对象(ByVal WFS1 As ClsSet)
+        子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
+        Tools_颜色工具_颜色与对象()
+    End Sub
+
+    Public Sub INIT_Tools_颜色工具_清除各种颜色(ByVal WFS1 As ClsSet)
+        子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
+        Tools_颜色工具_清除各种颜色()
+    End Sub
+
+    Public Sub INIT_Tools_颜色工具_选中各种颜色(ByVal WFS1 As ClsSet)
+        子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
+        Tools_颜色工具_选中各种颜色()
     End Sub
 #End Region
 
@@ -259,6 +361,42 @@ Partial Public Class Tools
         If 界面.DialogResult <> DialogResult.OK Then Exit Sub
         子程序_设置选择区域()
         Tools_图形工具_选中嵌入式图形或周边段落()
+    End Sub
+
+    Public Sub INIT_Tools_图形工具_亮度或对比度(ByVal WFS1 As ClsSet)
+        子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
+        Tools_图形工具_亮度或对比度()
+    End Sub
+
+    Public Sub INIT_Tools_图形工具_图形导出(ByVal WFS1 As ClsSet)
+        子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
+        Tools_图形工具_图形导出()
+    End Sub
+
+    Public Sub INIT_Tools_图形工具_嵌入式图形前后增删空行(ByVal WFS1 As ClsSet)
+        子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
+        Tools_图形工具_嵌入式图形前后增删空行()
+    End Sub
+
+    Public Sub INIT_Tools_图形工具_文本框转文本(ByVal WFS1 As ClsSet)
+        子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
+        Tools_图形工具_文本框转文本()
+    End Sub
+
+    Public Sub INIT_Tools_图形工具_选中区域每页转化为图片(ByVal WFS1 As ClsSet)
+        子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
+        Tools_图形工具_选中区域每页转化为图片()
+    End Sub
+
+    Public Sub INIT_Tools_图形工具_系统图片压缩(ByVal WFS1 As ClsSet)
+        子程序_工具初始化(WFS1)
+        子程序_设置选择区域()
+        Tools_图形工具_系统图片压缩()
     End Sub
 #End Region
 
@@ -335,38 +473,6 @@ Partial Public Class Tools
     End Sub
 #End Region
 
-#Region "表格工具（续）"
-    Public Sub INIT_Tools_表格工具_清理表格中多余的虚线边框(ByVal WFS1 As ClsSet)
-        子程序_工具初始化(WFS1)
-        子程序_设置选择区域()
-        Tools_表格工具_清理表格中多余的虚线边框()
-    End Sub
-
-    Public Sub INIT_Tools_表格工具_表格导出(ByVal WFS1 As ClsSet)
-        子程序_工具初始化(WFS1)
-        子程序_设置选择区域()
-        Tools_表格工具_表格导出()
-    End Sub
-
-    Public Sub INIT_Tools_表格工具_表格修复(ByVal WFS1 As ClsSet)
-        子程序_工具初始化(WFS1)
-        子程序_设置选择区域()
-        Tools_表格工具_表格修复()
-    End Sub
-
-    Public Sub INIT_Tools_表格工具_表格前后增删空行(ByVal WFS1 As ClsSet)
-        子程序_工具初始化(WFS1)
-        子程序_设置选择区域()
-        Tools_表格工具_表格前后增删空行()
-    End Sub
-
-    Public Sub INIT_Tools_表格工具_表格内空格空段空行清除(ByVal WFS1 As ClsSet)
-        子程序_工具初始化(WFS1)
-        子程序_设置选择区域()
-        Tools_表格工具_表格内空格空段空行清除()
-    End Sub
-#End Region
-
 #Region "公式工具"
     Public Sub INIT_Tools_公式工具_选中公式(ByVal WFS1 As ClsSet)
         子程序_工具初始化(WFS1)
@@ -401,58 +507,6 @@ Partial Public Class Tools
     End Sub
 #End Region
 
-#Region "纠错工具（续）"
-    Public Sub INIT_Tools_纠错工具_检查表格内编号顺序(ByVal WFS1 As ClsSet)
-        子程序_工具初始化(WFS1)
-        子程序_设置选择区域()
-        Tools_纠错工具_检查表格内编号顺序()
-    End Sub
-
-    Public Sub INIT_Tools_纠错工具_浮动式图形检查(ByVal WFS1 As ClsSet)
-        子程序_工具初始化(WFS1)
-        子程序_设置选择区域()
-        Tools_纠错工具_浮动式图形检查()
-    End Sub
-#End Region
-
-#Region "段落工具（续）"
-    Public Sub INIT_Tools_段落工具_浏览域(ByVal WFS1 As ClsSet)
-        子程序_工具初始化(WFS1)
-        子程序_设置选择区域()
-        Tools_段落工具_浏览域()
-    End Sub
-
-    Public Sub INIT_Tools_段落工具_浏览项目符号和编号(ByVal WFS1 As ClsSet)
-        子程序_工具初始化(WFS1)
-        子程序_设置选择区域()
-        Tools_段落工具_浏览项目符号和编号()
-    End Sub
-
-    Public Sub INIT_Tools_段落工具_选中各种段落(ByVal WFS1 As ClsSet)
-        子程序_工具初始化(WFS1)
-        子程序_设置选择区域()
-        Tools_段落工具_选中各种段落()
-    End Sub
-
-    Public Sub INIT_Tools_段落工具_自动格式刷(ByVal WFS1 As ClsSet)
-        子程序_工具初始化(WFS1)
-        子程序_设置选择区域()
-        Tools_段落工具_自动格式刷()
-    End Sub
-
-    Public Sub INIT_Tools_段落工具_编号填充(ByVal WFS1 As ClsSet)
-        子程序_工具初始化(WFS1)
-        子程序_设置选择区域()
-        Tools_段落工具_编号填充()
-    End Sub
-
-    Public Sub INIT_Tools_段落工具_反向选择(ByVal WFS1 As ClsSet)
-        子程序_工具初始化(WFS1)
-        子程序_设置选择区域()
-        Tools_段落工具_反向选择()
-    End Sub
-#End Region
-
 #Region "乱文清理"
     Public Sub INIT_Tools_乱文清理_内容清理(ByVal WFS1 As ClsSet)
         子程序_工具初始化(WFS1)
@@ -478,70 +532,6 @@ Partial Public Class Tools
         子程序_工具初始化(WFS1)
         子程序_设置选择区域()
         Tools_定制工具_数据库规则检查()
-    End Sub
-#End Region
-
-#Region "颜色工具（续）"
-    Public Sub INIT_Tools_颜色工具_底纹处理(ByVal WFS1 As ClsSet)
-        子程序_工具初始化(WFS1)
-        子程序_设置选择区域()
-        Tools_颜色工具_底纹处理()
-    End Sub
-
-    Public Sub INIT_Tools_颜色工具_颜色与对象(ByVal WFS1 As ClsSet)
-        子程序_工具初始化(WFS1)
-        子程序_设置选择区域()
-        Tools_颜色工具_颜色与对象()
-    End Sub
-
-    Public Sub INIT_Tools_颜色工具_清除各种颜色(ByVal WFS1 As ClsSet)
-        子程序_工具初始化(WFS1)
-        子程序_设置选择区域()
-        Tools_颜色工具_清除各种颜色()
-    End Sub
-
-    Public Sub INIT_Tools_颜色工具_选中各种颜色(ByVal WFS1 As ClsSet)
-        子程序_工具初始化(WFS1)
-        子程序_设置选择区域()
-        Tools_颜色工具_选中各种颜色()
-    End Sub
-#End Region
-
-#Region "图形工具（续）"
-    Public Sub INIT_Tools_图形工具_亮度或对比度(ByVal WFS1 As ClsSet)
-        子程序_工具初始化(WFS1)
-        子程序_设置选择区域()
-        Tools_图形工具_亮度或对比度()
-    End Sub
-
-    Public Sub INIT_Tools_图形工具_图形导出(ByVal WFS1 As ClsSet)
-        子程序_工具初始化(WFS1)
-        子程序_设置选择区域()
-        Tools_图形工具_图形导出()
-    End Sub
-
-    Public Sub INIT_Tools_图形工具_嵌入式图形前后增删空行(ByVal WFS1 As ClsSet)
-        子程序_工具初始化(WFS1)
-        子程序_设置选择区域()
-        Tools_图形工具_嵌入式图形前后增删空行()
-    End Sub
-
-    Public Sub INIT_Tools_图形工具_文本框转文本(ByVal WFS1 As ClsSet)
-        子程序_工具初始化(WFS1)
-        子程序_设置选择区域()
-        Tools_图形工具_文本框转文本()
-    End Sub
-
-    Public Sub INIT_Tools_图形工具_选中区域每页转化为图片(ByVal WFS1 As ClsSet)
-        子程序_工具初始化(WFS1)
-        子程序_设置选择区域()
-        Tools_图形工具_选中区域每页转化为图片()
-    End Sub
-
-    Public Sub INIT_Tools_图形工具_系统图片压缩(ByVal WFS1 As ClsSet)
-        子程序_工具初始化(WFS1)
-        子程序_设置选择区域()
-        Tools_图形工具_系统图片压缩()
     End Sub
 #End Region
 
