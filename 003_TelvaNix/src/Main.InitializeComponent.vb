@@ -215,6 +215,9 @@ Partial Public Class Main
         Me._mainToolStripContainer.ContentPanel.Controls.Add(Me.主界面分割容器SplitContainer)
         Me.主界面分割容器SplitContainer.Dock = System.Windows.Forms.DockStyle.Fill
         Me.主界面分割容器SplitContainer.Name = "主界面分割容器SplitContainer"
+        Me.主界面分割容器SplitContainer.Size = New System.Drawing.Size(1000, 630)
+        Me.主界面分割容器SplitContainer.FixedPanel = System.Windows.Forms.FixedPanel.Panel1
+        Me.主界面分割容器SplitContainer.SplitterDistance = 200
         Me.主界面分割容器SplitContainer.Panel1.Controls.Add(Me._docListLayout)
         Me.主界面分割容器SplitContainer.Panel2.Controls.Add(Me._mainTabControl)
         Me._docListLayout.Controls.Add(Me._openDocsListView)
@@ -381,6 +384,9 @@ Partial Public Class Main
         Me._manualFrameSplit.Name = "_manualFrameSplit"
         Me._manualFrameSplit.Dock = System.Windows.Forms.DockStyle.Fill
         Me._manualFrameSplit.Orientation = System.Windows.Forms.Orientation.Horizontal
+        Me._manualFrameSplit.Size = New System.Drawing.Size(780, 560)
+        Me._manualFrameSplit.FixedPanel = System.Windows.Forms.FixedPanel.Panel1
+        Me._manualFrameSplit.SplitterDistance = 120
         Me._manualFrameSplit.Panel1.Controls.Add(Me._quickLocateLayout)
         Me._manualFrameSplit.Panel2.Controls.Add(Me._formatQuickTabControl)
         Me._quickLocateLayout.Controls.Add(Me._leftTableLayout)

@@ -18,11 +18,11 @@ Partial Public Class Main
     Private ReadOnly n As New 授权
 
     ' Word wildcard patterns of the choice-question passes (Main.3.vb): the separator of several tab
-    ' stops, an option letter (MatchCase is off, so A–Z too) with or without its bracket, blanks, the
-    ' punctuation after a letter and the paragraph mark.
+    ' stops, an option letter with or without its bracket, blanks, the punctuation after a letter and
+    ' the paragraph mark. A wildcard search matches case, so the letter sets hold both cases.
     Private Const 制表位分隔符_井号 As String = "#"
-    Private Const 小写英文 As String = "[a-z]"
-    Private Const 小写英文和选项括弧 As String = "[a-z\(\)（）]"
+    Private Const 小写英文 As String = "[A-Za-z]"
+    Private Const 小写英文和选项括弧 As String = "[A-Za-z\(\)（）]"
     Private Const 空白符号_空格和制表符 As String = "[ ^t　]{0,}"
     Private Const 单侧选择题标点 As String = "[.．、\)）]"
     Private Const 普通插入符号_回车 As String = "^13"
@@ -58,6 +58,7 @@ Partial Public Class Main
         选择题调整段落制表位TextBox.Text = My.Settings.VS_试卷_选择题调整段落制表位
         选择题制表位统一ComboBox.SelectedIndex = My.Settings.VS_试卷_选择题制表位统一
         选择题制表位修正首行缩进2字符CheckBox.Checked = My.Settings.VS_试卷_选择题制表位修正首行缩进字符
+        显示进度(0)
         _mainStatusLabel.Text = If(SharedState.ClassSettings.W0 Is Nothing, "没有打开的Word文档", SharedState.ClassSettings.W0.Name)
     End Sub
 

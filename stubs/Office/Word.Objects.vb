@@ -573,6 +573,7 @@ Namespace Microsoft.Office.Interop.Word
         End Function
     End Class
 
+    ''' <summary>A picture's crop: as in Word, what is cropped off a side is taken off the shown height (top, bottom) or width (left, right).</summary>
     Partial Public Class PictureFormat
         Private ReadOnly Owner As FormatBag
 
@@ -585,6 +586,7 @@ Namespace Microsoft.Office.Interop.Word
                 Return Owner.Value("CropTop")
             End Get
             Set(v As Single)
+                Owner.Assign("Height", CSng(Owner.Value("Height")) - (v - CSng(Owner.Value("CropTop"))))
                 Owner.Assign("CropTop", v)
             End Set
         End Property
@@ -593,6 +595,7 @@ Namespace Microsoft.Office.Interop.Word
                 Return Owner.Value("CropBottom")
             End Get
             Set(v As Single)
+                Owner.Assign("Height", CSng(Owner.Value("Height")) - (v - CSng(Owner.Value("CropBottom"))))
                 Owner.Assign("CropBottom", v)
             End Set
         End Property
@@ -601,6 +604,7 @@ Namespace Microsoft.Office.Interop.Word
                 Return Owner.Value("CropLeft")
             End Get
             Set(v As Single)
+                Owner.Assign("Width", CSng(Owner.Value("Width")) - (v - CSng(Owner.Value("CropLeft"))))
                 Owner.Assign("CropLeft", v)
             End Set
         End Property
@@ -609,6 +613,7 @@ Namespace Microsoft.Office.Interop.Word
                 Return Owner.Value("CropRight")
             End Get
             Set(v As Single)
+                Owner.Assign("Width", CSng(Owner.Value("Width")) - (v - CSng(Owner.Value("CropRight"))))
                 Owner.Assign("CropRight", v)
             End Set
         End Property
