@@ -1,0 +1,205 @@
+Imports System.Diagnostics
+Imports App.Workspace
+Imports TelvaNix
+
+''' <summary>A5, A7–A9: the worker's commands started from the main window and run through its controller.</summary>
+Public Class CommandTests
+    Inherits 程序测试
+
+    ''' <summary>The rows the controller put into a list view (序号 项目 页码 内容 说明 结果, joined by |).</summary>
+    Private Function 行(ByVal 列表 As ListView) As List(Of String)
+        Return 列表.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text).Skip(1))).ToList()
+    End Function
+
+    ''' <summary>
+    ''' Clicks a menu item and waits until the controller is idle, closing the dialogs and message boxes
+    ''' the command opens on the worker's thread (as a user cancelling them); returns their titles.
+    ''' </summary>
+    Private Function 运行(ByVal 项 As ToolStripItem) As List(Of String)
+        Dim 标题 As New List(Of String), 已关 As New HashSet(Of Form)
+        Dim 控制器 = DirectCast(SharedState.ClassSettings.mController, Background.Controller)
+        项.PerformClick()
+        Dim 计时 = Stopwatch.StartNew()
+        Do
+            Application.DoEvents()
+            For Each 窗体 As Form In Application.OpenForms.Cast(Of Form).ToList()
+                If 窗体 IsNot 主窗口 AndAlso 窗体.Visible AndAlso 窗体.IsHandleCreated AndAlso 已关.Add(窗体) Then
+                    标题.Add(窗体.Text)
+                    窗体.BeginInvoke(New Action(AddressOf 窗体.Close))
+                End If
+            Next
+            Threading.Thread.Sleep(10)
+        Loop Until (Not 控制器.Busy) OrElse 计时.ElapsedMilliseconds > 20000
+        Assert.True(控制器.WaitIdle(1000), 项.Text & " did not end")
+        Return 标题
+    End Function
+
+    <Fact>
+    Public Sub Each_command_control_runs_its_command_through_the_controller()
+        Dim 文档 = 打开("第一段正文{{field PAGE|1}}内容。{{pic 100 80}}", "|甲|乙|", "|1|2|", "最后一段。")
+        Dim 命令项 = 主窗口._toolsDropDown.DropDownItems.Cast(Of ToolStripItem).Concat(
+            {主窗口._tableBrowseDropDown, 主窗口._graphicToolsDropDown, 主窗口._browseObjectDropDown, 主窗口._browseGraphicDropDown, 主窗口._batchOperationDropDown}.SelectMany(Function(d) d.DropDownItems.Cast(Of ToolStripItem))).ToList()
+        Dim 结果 As New List(Of String), 记录 As Integer = 0, 打开对话框 As New List(Of String)
+        For Each 项 In 命令项.SelectMany(Function(i) If(TypeOf i Is ToolStripMenuItem AndAlso CType(i, ToolStripMenuItem).HasDropDownItems, CType(i, ToolStripMenuItem).DropDownItems.Cast(Of ToolStripItem), {i}))
+            Dim 行数 = 主窗口._gListView1.Items.Count + 主窗口._paragraphGListView.Items.Count + 主窗口._tableGListView.Items.Count + 主窗口._batchGListView.Items.Count
+            Dim 对话框 = 运行(项)
+            Dim 新行 = 主窗口._gListView1.Items.Count + 主窗口._paragraphGListView.Items.Count + 主窗口._tableGListView.Items.Count + 主窗口._batchGListView.Items.Count - 行数
+            结果.Add(项.Text & "|" & 主窗口._mainStatusLabel.Text)
+            If 新行 > 0 Then 记录 += 1
+            打开对话框.AddRange(对话框)
+        Next
+        ' 60 tool command items and the 25 items of the object browsers (任意对象浏览器); 单字符批量列表替换 has no control
+        Assert.Equal(85, 结果.Count)
+        Assert.All(结果, Sub(r) Assert.EndsWith("|完成", r))
+        Assert.True(记录 >= 50, 记录 & " commands logged rows")
+        Assert.Subset(打开对话框.ToHashSet(), {"字符批量替换", "上下标字符", "表格工具_选中表格或周边段落", "图形统一修正（商务文件）", "图形工具_选中嵌入式图形或周边段落"}.ToHashSet())
+    End Sub
+    ''' <summary>The main window's own call of a dialog's answer (ExtractFormats, RunSectionHeaders), then the wait for the controller.</summary>
+    Private Sub 调用(ByVal 名称 As String)
+        主窗口.GetType().GetMethod(名称, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(主窗口, Nothing)
+        Assert.True(DirectCast(SharedState.ClassSettings.mController, Background.Controller).WaitIdle(20000))
+    End Sub
+
+    <Fact>
+    Public Sub One_click_runs_behind_its_flag_its_steps_in_order()
+        Dim 文档 = 打开("正文链接内容。", "  前导空格")
+        文档.Hyperlinks.Add(文档.Range(2, 4), "http://127.0.0.1/")
+        Dim 设置 As New WdFlySet.Struct_企业化设置 With {.一键处理_取消超级链接 = True, .一键处理_清除段首尾空格 = True, .一键处理_页面设置 = True}
+        SharedState.ClassSettings.C_企业化设置 = 设置
+        SharedState.ClassSettings.C_页面设置.A4竖向_页面上边距 = 30
+
+        运行(主窗口._docOneClickMenu)
+        Assert.Empty(主窗口._gListView1.Items)
+        Assert.Equal(1, 文档.Hyperlinks.Count)
+
+        StringTable.Lookup.SetFlag(3384, True)
+        Try
+            运行(主窗口._docOneClickMenu)
+        Finally
+            StringTable.Lookup.SetFlag(3384, False)
+        End Try
+        Dim 步骤 = 行(主窗口._gListView1).Where(Function(r) r.StartsWith("[60094]")).Select(Function(r) r.Split("|"c)(2) & r.Split("|"c)(3)).ToList()
+        ' each numbered step logs whether it ran ([272834]) or was skipped ([272848]), in order
+        Assert.Equal("[272848]1[114720]20[152738]", 步骤(0))
+        Assert.Equal("[272834]6[114720]20[69220]", 步骤(5))
+        Assert.Equal("[272834]8[114720]20[69638]", 步骤(7))
+        Assert.Equal("[272834]12[114720]20[273372]", 步骤(11))
+        Assert.Equal(4, 步骤.Where(Function(r) r.StartsWith("[272834]")).Count())
+        Assert.Equal(0, 文档.Hyperlinks.Count)
+        Assert.Equal("正文链接内容。" & vbCr & "前导空格" & vbCr, 文档.Content.Text)
+        Assert.Equal(SharedState.ClassSettings.oWORD.MillimetersToPoints(30), 文档.Sections(1).PageSetup.TopMargin, 2)
+        Assert.Equal("完成", 主窗口._mainStatusLabel.Text)
+        Assert.StartsWith("00:00:0", 主窗口._statusLabel.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Stop_cancels_the_one_click_run_between_its_steps()
+        Dim 文档 = 打开("隐藏的文字与正文。", "第二段。")
+        文档.Range(0, 2).Font.Hidden = True
+        文档.Comments.Add(文档.Range(5, 7), "批注")
+        Dim 设置 As New WdFlySet.Struct_企业化设置 With {.一键处理_检查隐藏或白色文字 = True, .一键处理_检查隐藏文字 = True, .一键处理_清除批注 = True}
+        SharedState.ClassSettings.C_企业化设置 = 设置
+        StringTable.Lookup.SetFlag(3384, True)
+        Try
+            ' the run waits at the hidden-text question; the one-click menu's stop item is clicked before it is
+            ' answered (under Mono the modal box disables the window's buttons, not its menu items)
+            主窗口._docOneClickMenu.PerformClick()
+            Dim 计时 = Stopwatch.StartNew()
+            Dim 问题 As Form = Nothing
+            Do Until 问题 IsNot Nothing OrElse 计时.ElapsedMilliseconds > 10000
+                Application.DoEvents()
+                问题 = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f IsNot 主窗口 AndAlso f.Visible AndAlso f.IsHandleCreated)
+            Loop
+            Assert.NotNull(问题)
+            主窗口._stopProcessMenu.PerformClick()
+            问题.BeginInvoke(New Action(AddressOf 问题.Close))
+            Assert.True(DirectCast(SharedState.ClassSettings.mController, Background.Controller).WaitIdle(20000))
+        Finally
+            StringTable.Lookup.SetFlag(3384, False)
+        End Try
+        Dim 步骤 = 行(主窗口._gListView1).Where(Function(r) r.StartsWith("[60094]")).ToList()
+        Assert.Equal(2, 步骤.Count)
+        Assert.Equal(1, 文档.Comments.Count)
+        Assert.Equal("已中止", 主窗口._mainStatusLabel.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Extraction_takes_page_setup_and_heading_formats_into_the_settings()
+        Dim 文档 = 打开("<header>页眉文字", "第一章 总则", "表1 名称", "正文内容。")
+        文档.Sections(1).PageSetup.TopMargin = 80
+        文档.Sections(1).Headers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).Range.Font.Size = 9
+        文档.Paragraphs(2).Range.Font.Size = 15
+        文档.Paragraphs(2).Range.ParagraphFormat.Alignment = Word.WdParagraphAlignment.wdAlignParagraphCenter
+        调用("ExtractFormats")
+        With SharedState.ClassSettings
+            Assert.Equal(28.2F, .C_页面设置.A4竖向_页面上边距)
+            Assert.Equal(9.0F, .中文_页眉.Word_Font.Size)
+            Assert.Equal(15.0F, .中文_表标题.Word_Font.Size)
+            Assert.Equal(Word.WdParagraphAlignment.wdAlignParagraphCenter, .中文_表标题.Word_Paragraphs.Alignment)
+        End With
+        ' saved into the config .db3: a new settings object reads them back
+        Dim 新设置 As New WdFlySet.ClsSet
+        新设置.DB3读取参数_页面设置(SharedState.TextValue3)
+        Assert.Equal(28.2F, 新设置.C_页面设置.A4竖向_页面上边距)
+        Assert.Contains(行(主窗口._gListView1), Function(r) r.Contains("|表标题|"))
+
+        ' the hidden flag 3324 ends the extraction at once
+        文档.Sections(1).PageSetup.TopMargin = 100
+        StringTable.Lookup.SetFlag(3324, True)
+        Try
+            调用("ExtractFormats")
+        Finally
+            StringTable.Lookup.SetFlag(3324, False)
+        End Try
+        Assert.Equal(28.2F, SharedState.ClassSettings.C_页面设置.A4竖向_页面上边距)
+    End Sub
+
+    <Fact>
+    Public Sub Section_job_sets_headers_and_footers_by_the_rule_server_answer()
+        Dim 文档 = 打开("封面标题", "<section>", "1 第一章内容", "<section>", "2 第二章内容")
+        Dim 章 As New WdFlySet.Struct_页眉页脚 With {.页眉设置 = True, .页脚设置 = True}
+        章.页眉结构_主页.文字内容类型 = WdFlySet.E_页眉页脚文字.节首段内容
+        章.页脚结构_主页.文字内容类型 = WdFlySet.E_页眉页脚文字.固定字符
+        章.页脚结构_主页.文字内容 = "页脚"
+        Dim 封面 As New WdFlySet.Struct_页眉页脚 With {.页眉设置 = True}
+        封面.页眉结构_主页.文字内容类型 = WdFlySet.E_页眉页脚文字.无文字内容
+        With SharedState.ClassSettings
+            .页眉页脚_封面 = 封面 : .页眉页脚_第1章 = 章 : .页眉页脚_第2到X章 = 章
+        End With
+
+        ' refused by the server (none answers): the error row, nothing set
+        调用("RunSectionHeaders")
+        Assert.Contains(行(主窗口._gListView1), Function(r) r.Contains("■■错误0"))
+        Assert.Equal("", 文档.Sections(2).Headers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).Range.Text.Trim(ChrW(13)))
+
+        ' the rule server names no chapter sections and the end section 3: the chapters are found by their digits
+        Using 服务器 = 规则服务器("0" & ChrW(182) & "0" & ChrW(182) & "3")
+            调用("RunSectionHeaders")
+        End Using
+        Assert.Equal("1 第一章内容", 文档.Sections(2).Headers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).Range.Text.Trim(ChrW(13)))
+        Assert.Equal("2 第二章内容", 文档.Sections(3).Headers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).Range.Text.Trim(ChrW(13)))
+        Assert.Equal("页脚", 文档.Sections(3).Footers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).Range.Text.Trim(ChrW(13)))
+        Assert.Equal(3, 行(主窗口._gListView1).Where(Function(r) r.StartsWith("章节结束")).Count())
+    End Sub
+
+    ''' <summary>Answers the rule requests on the server's address (hostIp) with the text, as a rule server that accepts the user.</summary>
+    Private Shared Function 规则服务器(ByVal 答复 As String) As Net.HttpListener
+        Dim 监听 As New Net.HttpListener
+        监听.Prefixes.Add("http://" & Configuration.ConfigurationManager.AppSettings("hostIp") & "/client/")
+        监听.Start()
+        Threading.Tasks.Task.Run(Sub()
+                                     While 监听.IsListening
+                                         Try
+                                             Dim 请求 = 监听.GetContext()
+                                             Dim 文本 = New Web.Script.Serialization.JavaScriptSerializer().Serialize(New Dictionary(Of String, Object) From {{"status", True}, {"extra", New Dictionary(Of String, Object) From {{"result", 答复}}}})
+                                             Dim 字节 = Text.Encoding.UTF8.GetBytes(文本)
+                                             请求.Response.OutputStream.Write(字节, 0, 字节.Length)
+                                             请求.Response.Close()
+                                         Catch
+                                             Exit While
+                                         End Try
+                                     End While
+                                 End Sub)
+        Return 监听
+    End Function
+End Class
