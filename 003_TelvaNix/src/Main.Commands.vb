@@ -197,11 +197,5 @@ Partial Public Class Main
         运行命令(Sub(w) w.ProcessSectionHeaders())
     End Sub
 
-    ' Declared here until Main.Dialogs.vb (issue 12), which declares and calls them, is in this tree.
-    Partial Private Sub ExtractFormats()
-    End Sub
-    Partial Private Sub RunSectionHeaders()
-    End Sub
-
 End Class
 End Namespace
