@@ -76,6 +76,11 @@ Namespace Microsoft.Office.Interop.Excel
         xlToRight = -4161
     End Enum
 
+    ''' <summary>Excel's shared constants (the ones the program names).</summary>
+    Public Enum Constants
+        xlCenter = -4108
+    End Enum
+
     Public Enum XlSaveAction
         xlDoNotSaveChanges = 2
         xlSaveChanges = 1

@@ -2,6 +2,7 @@
 ' value and formatting, row heights, column widths, merged areas, page breaks and shapes; a Range is a rectangle (or a
 ' union of rectangles) on one sheet. Workbooks are read from and written to tab-separated text files; the application
 ' opens the files named in OFFICE_STANDIN_EXCEL_FILES and dumps open workbooks when it quits or the process ends.
+' Application.InputBox is answered by the setting OFFICE_STANDIN_EXCEL_INPUTBOX (empty: Cancel).
 Imports System.IO
 Imports System.Runtime.InteropServices
 Imports System.Text
@@ -99,6 +100,34 @@ Namespace Microsoft.Office.Interop.Excel
             Next
             Return If(result.Count = 0, Nothing, New Range(Arg1.Sheet, result))
         End Function
+
+        ''' <summary>Excel's input box, answered by OFFICE_STANDIN_EXCEL_INPUTBOX: Type 8 gives the range of that
+        ''' address ("A1:C3" on the active sheet or "Sheet2!A1:C3"), other types the text; an empty setting is Cancel (False).</summary>
+        Public Function InputBox(Prompt As String, Optional Title As Object = Nothing, Optional [Default] As Object = Nothing, Optional Left As Object = Nothing,
+                                 Optional Top As Object = Nothing, Optional HelpFile As Object = Nothing, Optional HelpContextID As Object = Nothing, Optional [Type] As Object = Nothing) As Object
+            Dim answer = Environment.GetEnvironmentVariable("OFFICE_STANDIN_EXCEL_INPUTBOX")
+            If String.IsNullOrEmpty(answer) Then Return False
+            If [Type] Is Nothing OrElse CInt([Type]) <> 8 Then Return answer
+            Dim sheet = ActiveSheet, bang = answer.LastIndexOf("!"c)
+            If bang >= 0 Then
+                sheet = ActiveWorkbook.SheetList.First(Function(x) x.Name = answer.Substring(0, bang).Trim("'"c))
+                answer = answer.Substring(bang + 1)
+            End If
+            Return Range.Parse(sheet, answer)
+        End Function
+
+        ''' <summary>The range that the last Copy put on the clipboard.</summary>
+        Friend CopiedRange As Range
+        ''' <summary>Whether the Drawing bar's Select Objects tool (control 182) is on: clicks pick shapes, not cells.</summary>
+        Friend SelectObjects As Boolean
+        Private mCommandBars As Core.CommandBars
+
+        Public ReadOnly Property CommandBars As Core.CommandBars
+            Get
+                If mCommandBars Is Nothing Then mCommandBars = New Core.CommandBars(Me)
+                Return mCommandBars
+            End Get
+        End Property
 
         Public Sub Quit()
             For Each wb In WorkbookList.ToArray() : wb.Close(False) : Next
@@ -216,7 +245,9 @@ Namespace Microsoft.Office.Interop.Excel
             App.mActive = Me
         End Sub
 
-        ''' <summary>A file: "&lt;sheet Name&gt;" lines start sheets; other lines are rows, cells split at tabs.</summary>
+        ''' <summary>A file: "&lt;sheet Name&gt;" lines start sheets; "&lt;row N height=H&gt;", "&lt;column N width=W&gt;",
+        ''' "&lt;merge A1:B2&gt;", "&lt;pagebreak row N&gt;", "&lt;pagebreak column N&gt;" and "&lt;select A1:B2,D4&gt;" (which
+        ''' also makes its sheet the active one) describe the sheet; other lines are rows, cells split at tabs.</summary>
         Friend Sub Load(full As String)
             Dim sheet As Worksheet = Nothing, row = 0
             For Each line In File.ReadAllLines(full, Encoding.UTF8)
@@ -225,6 +256,7 @@ Namespace Microsoft.Office.Interop.Excel
                     Continue For
                 End If
                 If sheet Is Nothing Then sheet = New Worksheet(Me, "Sheet1") : SheetList.Add(sheet)
+                If sheet.Describe(line) Then Continue For
                 row += 1
                 Dim cells = line.Split(ChrW(9))
                 For c = 0 To cells.Length - 1
@@ -240,10 +272,12 @@ Namespace Microsoft.Office.Interop.Excel
                 For Each s In SheetList
                     lines.Add("<sheet " & s.Name & ">")
                     Dim used = s.UsedArea()
-                    If used Is Nothing Then Continue For
-                    For r = 1 To used.Row2
-                        lines.Add(String.Join(vbTab, Enumerable.Range(1, used.Col2).Select(Function(c) s.TextOf(r, c))))
-                    Next
+                    If used IsNot Nothing Then
+                        For r = 1 To used.Row2
+                            lines.Add(String.Join(vbTab, Enumerable.Range(1, used.Col2).Select(Function(c) s.TextOf(r, c))))
+                        Next
+                    End If
+                    lines.AddRange(s.Description())
                 Next
                 File.WriteAllLines(FullName, lines, New UTF8Encoding(False))
             End If
@@ -275,6 +309,8 @@ Namespace Microsoft.Office.Interop.Excel
                 For Each kv In s.ColumnWidths.OrderBy(Function(x) x.Key) : w.AppendLine($"  column {kv.Key} width={kv.Value}") : Next
                 For Each m In s.Merges : w.AppendLine($"  merged {m}") : Next
                 For Each b In s.RowBreaks.OrderBy(Function(x) x) : w.AppendLine($"  page break before row {b}") : Next
+                For Each b In s.ColBreaks.OrderBy(Function(x) x) : w.AppendLine($"  page break before column {b}") : Next
+                w.AppendLine($"  selection {s.SelectionRange.Address}")
                 For Each sh In s.ShapeList : w.AppendLine($"  shape ""{sh.Name}"" {sh.Type} left={sh.Left} top={sh.Top} width={sh.Width} height={sh.Height}") : Next
             Next
             Dim target = If(FullName <> "", FullName, IO.Path.Combine(Environment.CurrentDirectory, Name)) & ".dump.txt"
@@ -334,6 +370,14 @@ Namespace Microsoft.Office.Interop.Excel
         Public Overrides Function ToString() As String
             Return Range.CellAddress(Row1, Col1) & ":" & Range.CellAddress(Row2, Col2)
         End Function
+
+        ''' <summary>Excel's address: "$B$3", "$B$3:$D$7", whole rows "$2:$5", whole columns "$B:$D" (r, c: "$" or "").</summary>
+        Friend Function Address(r As String, c As String) As String
+            If Col1 = 1 AndAlso Col2 = 16384 Then Return r & Row1 & ":" & r & Row2
+            If Row1 = 1 AndAlso Row2 = 1048576 Then Return c & Range.ColumnName(Col1) & ":" & c & Range.ColumnName(Col2)
+            Dim one = Function(row As Integer, col As Integer) c & Range.ColumnName(col) & r & row
+            Return If(Row1 = Row2 AndAlso Col1 = Col2, one(Row1, Col1), one(Row1, Col1) & ":" & one(Row2, Col2))
+        End Function
     End Class
 
     Friend NotInheritable Class CellData
@@ -349,6 +393,7 @@ Namespace Microsoft.Office.Interop.Excel
         Friend ReadOnly ColumnWidths As New Dictionary(Of Integer, Double)
         Friend ReadOnly Merges As New List(Of Area)
         Friend ReadOnly RowBreaks As New List(Of Integer)
+        Friend ReadOnly ColBreaks As New List(Of Integer)
         Friend ReadOnly ShapeList As New List(Of Shape)
         Friend SelectionRange As Range
         Public Property Name As String
@@ -358,6 +403,37 @@ Namespace Microsoft.Office.Interop.Excel
             Me.Book = book : Me.Name = name
             SelectionRange = New Range(Me, {New Area(1, 1, 1, 1)})
         End Sub
+
+        ''' <summary>Reads a line of the workbook file that describes the sheet (see Workbook.Load); False for a row of cells.</summary>
+        Friend Function Describe(line As String) As Boolean
+            Dim m = Regex.Match(line, "^<(row|column) (\w+) (?:height|width)=([0-9.]+)>$")
+            Dim inv = Globalization.CultureInfo.InvariantCulture
+            If m.Success Then
+                Dim n = If(IsNumeric(m.Groups(2).Value), CInt(m.Groups(2).Value), Excel.Range.Parse(Me, m.Groups(2).Value & "1").Column)
+                If m.Groups(1).Value = "row" Then RowHeights(n) = Double.Parse(m.Groups(3).Value, inv) Else ColumnWidths(n) = Double.Parse(m.Groups(3).Value, inv)
+                Return True
+            End If
+            m = Regex.Match(line, "^<(merge|select|pagebreak row|pagebreak column) ([^>]+)>$")
+            If Not m.Success Then Return False
+            Select Case m.Groups(1).Value
+                Case "merge" : Merges.AddRange(Excel.Range.Parse(Me, m.Groups(2).Value).AreaList)
+                Case "select" : SelectionRange = Excel.Range.Parse(Me, m.Groups(2).Value) : Book.mActiveSheet = Me
+                Case "pagebreak row" : RowBreaks.Add(CInt(m.Groups(2).Value))
+                Case "pagebreak column" : ColBreaks.Add(CInt(m.Groups(2).Value))
+            End Select
+            Return True
+        End Function
+
+        ''' <summary>The lines of the workbook file that describe the sheet: heights, widths, merges, page breaks, selection.</summary>
+        Friend Function Description() As IEnumerable(Of String)
+            Dim inv = Globalization.CultureInfo.InvariantCulture
+            Return RowHeights.OrderBy(Function(x) x.Key).Select(Function(x) $"<row {x.Key} height={x.Value.ToString(inv)}>").
+                Concat(ColumnWidths.OrderBy(Function(x) x.Key).Select(Function(x) $"<column {x.Key} width={x.Value.ToString(inv)}>")).
+                Concat(Merges.Select(Function(a) $"<merge {a}>")).
+                Concat(RowBreaks.OrderBy(Function(x) x).Select(Function(x) $"<pagebreak row {x}>")).
+                Concat(ColBreaks.OrderBy(Function(x) x).Select(Function(x) $"<pagebreak column {x}>")).
+                Concat({$"<select {SelectionRange.Address(False, False)}>"})
+        End Function
 
         Friend Shared Function Parse(text As String) As Object
             Dim d As Double
@@ -406,15 +482,17 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public ReadOnly Property Rows As Range
+        ''' <summary>All rows, or row Index (a number) as a range.</summary>
+        Public ReadOnly Property Rows(Optional Index As Object = Nothing) As Range
             Get
-                Return Cells
+                Return Cells.Rows(Index)
             End Get
         End Property
 
-        Public ReadOnly Property Columns As Range
+        ''' <summary>All columns, or column Index (a number or letters such as "B") as a range.</summary>
+        Public ReadOnly Property Columns(Optional Index As Object = Nothing) As Range
             Get
-                Return Cells
+                Return Cells.Columns(Index)
             End Get
         End Property
 
@@ -444,6 +522,12 @@ Namespace Microsoft.Office.Interop.Excel
         Public ReadOnly Property HPageBreaks As HPageBreaks
             Get
                 Return New HPageBreaks(Me)
+            End Get
+        End Property
+
+        Public ReadOnly Property VPageBreaks As VPageBreaks
+            Get
+                Return New VPageBreaks(Me)
             End Get
         End Property
 
@@ -505,15 +589,22 @@ Namespace Microsoft.Office.Interop.Excel
         End Function
 
         Friend Iterator Function CellKeys() As IEnumerable(Of Tuple(Of Integer, Integer))
-            For Each a In AreaList
-                Dim used = Sheet.UsedArea()
-                Dim r2 = If(a.Row2 > 100000 AndAlso used IsNot Nothing, Math.Min(a.Row2, used.Row2), a.Row2)
-                Dim c2 = If(a.Col2 > 1000 AndAlso used IsNot Nothing, Math.Min(a.Col2, used.Col2), a.Col2)
-                For r = a.Row1 To r2
-                    For c = a.Col1 To c2
+            For Each a In BoundedAreas()
+                For r = a.Row1 To a.Row2
+                    For c = a.Col1 To a.Col2
                         Yield Tuple.Create(r, c)
                     Next
                 Next
+            Next
+        End Function
+
+        ''' <summary>The areas, with whole rows and columns cut at the end of the used range.</summary>
+        Friend Iterator Function BoundedAreas() As IEnumerable(Of Area)
+            For Each a In AreaList
+                Dim used = Sheet.UsedArea()
+                Dim r2 = If(a.Row2 > 100000 AndAlso used IsNot Nothing, Math.Max(a.Row1, Math.Min(a.Row2, used.Row2)), a.Row2)
+                Dim c2 = If(a.Col2 > 1000 AndAlso used IsNot Nothing, Math.Max(a.Col1, Math.Min(a.Col2, used.Col2)), a.Col2)
+                Yield New Area(a.Row1, a.Col1, r2, c2)
             Next
         End Function
 
@@ -559,7 +650,8 @@ Namespace Microsoft.Office.Interop.Excel
 
         Public ReadOnly Property Address(Optional RowAbsolute As Object = True, Optional ColumnAbsolute As Object = True, Optional ReferenceStyle As Object = Nothing) As String
             Get
-                Return String.Join(",", AreaList.Select(Function(a) If(a.Row1 = a.Row2 AndAlso a.Col1 = a.Col2, CellAddress(a.Row1, a.Col1), a.ToString())))
+                Dim r = If(RowAbsolute Is Nothing OrElse CBool(RowAbsolute), "$", ""), c = If(ColumnAbsolute Is Nothing OrElse CBool(ColumnAbsolute), "$", "")
+                Return String.Join(",", AreaList.Select(Function(a) a.Address(r, c)))
             End Get
         End Property
 
@@ -596,7 +688,8 @@ Namespace Microsoft.Office.Interop.Excel
         Public ReadOnly Property Columns(Optional Index As Object = Nothing) As Range
             Get
                 If Index Is Nothing Then Return New RowsOrColumns(Sheet, AreaList, False)
-                Dim c = First.Col1 + CInt(Index) - 1
+                Dim n = If(TypeOf Index Is String AndAlso Not IsNumeric(Index), Parse(Sheet, CStr(Index) & "1").Column, CInt(Index))
+                Dim c = First.Col1 + n - 1
                 Return New Range(Sheet, {New Area(First.Row1, c, First.Row2, c)})
             End Get
         End Property
@@ -708,7 +801,7 @@ Namespace Microsoft.Office.Interop.Excel
                 Return FormatValue("HorizontalAlignment", XlHAlign.xlHAlignGeneral)
             End Get
             Set(v As Object)
-                SetFormat("HorizontalAlignment", v)
+                SetFormat("HorizontalAlignment", CInt(v))
             End Set
         End Property
 
@@ -717,7 +810,7 @@ Namespace Microsoft.Office.Interop.Excel
                 Return FormatValue("VerticalAlignment", XlVAlign.xlVAlignBottom)
             End Get
             Set(v As Object)
-                SetFormat("VerticalAlignment", v)
+                SetFormat("VerticalAlignment", CInt(v))
             End Set
         End Property
 
@@ -748,13 +841,15 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        ''' <summary>The height of the first row (Nothing when the rows differ); setting sets every row of the range.</summary>
+        ''' <summary>The height of the first row (Nothing when the rows differ); setting sets every row of the range.
+        ''' A hidden row has height 0; Excel takes 0 to 409 points and 0 to 255 characters of width.</summary>
         Public Property RowHeight As Object
             Get
                 Dim hs = Enumerable.Range(First.Row1, Math.Min(First.Row2 - First.Row1 + 1, 10000)).Select(Function(r) Sheet.RowHeights.GetOr(r, Worksheet.DefaultRowHeight)).Distinct().ToList()
                 Return If(hs.Count = 1, CObj(hs(0)), Nothing)
             End Get
             Set(v As Object)
+                If CDbl(v) < 0 OrElse CDbl(v) > 409 Then Throw New COMException("Unable to set the RowHeight property of the Range class")
                 For Each a In AreaList
                     For r = a.Row1 To Math.Min(a.Row2, 100000) : Sheet.RowHeights(r) = CDbl(v) : Next
                 Next
@@ -767,6 +862,7 @@ Namespace Microsoft.Office.Interop.Excel
                 Return If(ws.Count = 1, CObj(ws(0)), Nothing)
             End Get
             Set(v As Object)
+                If CDbl(v) < 0 OrElse CDbl(v) > 255 Then Throw New COMException("Unable to set the ColumnWidth property of the Range class")
                 For Each a In AreaList
                     For c = a.Col1 To Math.Min(a.Col2, 16384) : Sheet.ColumnWidths(c) = CDbl(v) : Next
                 Next
@@ -837,9 +933,43 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         Public Sub [Select]()
-            Sheet.SelectionRange = Me
+            Sheet.SelectionRange = New Range(Sheet, AreaList)
             Sheet.Activate()
         End Sub
+
+        ''' <summary>Puts the range (its first area) on the clipboard for PasteSpecial.</summary>
+        Public Function Copy() As Object
+            Application.CopiedRange = New Range(Sheet, {First})
+            Return True
+        End Function
+
+        ''' <summary>Pastes the copied cells with their top-left at this range's first cell: xlPasteAll values, formats and
+        ''' merged areas; xlPasteFormats formats and merged areas; xlPasteValues values only.</summary>
+        Public Function PasteSpecial(Optional Paste As Object = Nothing, Optional Operation As Object = Nothing, Optional SkipBlanks As Object = Nothing, Optional Transpose As Object = Nothing) As Object
+            Dim source = Application.CopiedRange
+            If source Is Nothing Then Throw New COMException("PasteSpecial method of Range class failed")
+            Dim kind = If(Paste Is Nothing, CInt(XlPasteType.xlPasteAll), CInt(Paste))
+            Dim s = source.AreaList(0), dr = First.Row1 - s.Row1, dc = First.Col1 - s.Col1
+            Dim cells = source.CellKeys().Select(Function(k) Tuple.Create(k, source.Sheet.Peek(k.Item1, k.Item2))).ToList()
+            Dim merges = source.Sheet.Merges.Where(Function(m) m.Intersect(s) IsNot Nothing).Select(Function(m) m.Intersect(s)).ToList()
+            If kind <> XlPasteType.xlPasteValues Then
+                Dim target As New Area(s.Row1 + dr, s.Col1 + dc, s.Row2 + dr, s.Col2 + dc)
+                Sheet.Merges.RemoveAll(Function(m) m.Intersect(target) IsNot Nothing)
+                Sheet.Merges.AddRange(merges.Select(Function(m) New Area(m.Row1 + dr, m.Col1 + dc, m.Row2 + dr, m.Col2 + dc)))
+            End If
+            For Each kc In cells
+                Dim cell = Sheet.Data(kc.Item1.Item1 + dr, kc.Item1.Item2 + dc)
+                If kind <> XlPasteType.xlPasteFormats Then cell.Value = kc.Item2?.Value : cell.Formula = kc.Item2?.Formula
+                If kind <> XlPasteType.xlPasteValues Then
+                    cell.Format.Clear()
+                    If kc.Item2 IsNot Nothing Then
+                        For Each f In kc.Item2.Format : cell.Format(f.Key) = f.Value : Next
+                    End If
+                End If
+            Next
+            Sheet.Book.Saved = False
+            Return True
+        End Function
 
         Public Sub Activate()
             [Select]()
@@ -864,9 +994,11 @@ Namespace Microsoft.Office.Interop.Excel
             Me.ByRows = byRows
         End Sub
 
+        ''' <summary>As in Excel, the rows (columns) of the first area only.</summary>
         Public Shadows ReadOnly Property Count As Integer
             Get
-                Return AreaList.Sum(Function(a) If(ByRows, a.Row2 - a.Row1 + 1, a.Col2 - a.Col1 + 1))
+                Dim a = AreaList(0)
+                Return If(ByRows, a.Row2 - a.Row1 + 1, a.Col2 - a.Col1 + 1)
             End Get
         End Property
 
@@ -965,7 +1097,10 @@ Namespace Microsoft.Office.Interop.Excel
         End Property
     End Class
 
-    ''' <summary>Borders of a range: Item(XlBordersIndex), or all edges when no index is given.</summary>
+    ''' <summary>Borders of a range: Item(XlBordersIndex), or all edges when no index is given. Each cell keeps its own
+    ''' left, top, bottom and right edge (and diagonals); an outer edge of a range is the edge of the cells along it, an
+    ''' inside edge the edges of the cells on both sides of each inner line, and a cell's edge not set on it is read
+    ''' from its neighbour's opposite edge (one line between two cells, as in Excel).</summary>
     Partial Public Class Borders
         Implements IEnumerable
         Private ReadOnly Owner As Range, Index As Integer
@@ -985,16 +1120,64 @@ Namespace Microsoft.Office.Interop.Excel
             Return Edges.Select(Function(e) New Borders(Owner, e)).GetEnumerator()
         End Function
 
-        Private Function Keys() As IEnumerable(Of String)
-            Return If(Index = 0, Edges, {Index}).Select(Function(e) "Border" & e & ".")
+        ''' <summary>(row, column, edge of that cell) for each cell edge the index stands for.</summary>
+        Private Iterator Function CellEdges() As IEnumerable(Of Tuple(Of Integer, Integer, Integer))
+            For Each e In If(Index = 0, Edges, {Index})
+                For Each a In Owner.BoundedAreas()
+                    For r = a.Row1 To a.Row2
+                        For c = a.Col1 To a.Col2
+                            Select Case e
+                                Case XlBordersIndex.xlEdgeLeft : If c = a.Col1 Then Yield Tuple.Create(r, c, e)
+                                Case XlBordersIndex.xlEdgeRight : If c = a.Col2 Then Yield Tuple.Create(r, c, e)
+                                Case XlBordersIndex.xlEdgeTop : If r = a.Row1 Then Yield Tuple.Create(r, c, e)
+                                Case XlBordersIndex.xlEdgeBottom : If r = a.Row2 Then Yield Tuple.Create(r, c, e)
+                                Case XlBordersIndex.xlInsideVertical
+                                    If c > a.Col1 Then Yield Tuple.Create(r, c, CInt(XlBordersIndex.xlEdgeLeft))
+                                    If c < a.Col2 Then Yield Tuple.Create(r, c, CInt(XlBordersIndex.xlEdgeRight))
+                                Case XlBordersIndex.xlInsideHorizontal
+                                    If r > a.Row1 Then Yield Tuple.Create(r, c, CInt(XlBordersIndex.xlEdgeTop))
+                                    If r < a.Row2 Then Yield Tuple.Create(r, c, CInt(XlBordersIndex.xlEdgeBottom))
+                                Case Else : Yield Tuple.Create(r, c, e)
+                            End Select
+                        Next
+                    Next
+                Next
+            Next
+        End Function
+
+        ''' <summary>The neighbouring cell and its edge that is the same line as edge e of cell (r, c), or Nothing.</summary>
+        Private Shared Function Opposite(r As Integer, c As Integer, e As Integer) As Tuple(Of Integer, Integer, Integer)
+            Select Case e
+                Case XlBordersIndex.xlEdgeLeft : Return Tuple.Create(r, c - 1, CInt(XlBordersIndex.xlEdgeRight))
+                Case XlBordersIndex.xlEdgeRight : Return Tuple.Create(r, c + 1, CInt(XlBordersIndex.xlEdgeLeft))
+                Case XlBordersIndex.xlEdgeTop : Return Tuple.Create(r - 1, c, CInt(XlBordersIndex.xlEdgeBottom))
+                Case XlBordersIndex.xlEdgeBottom : Return Tuple.Create(r + 1, c, CInt(XlBordersIndex.xlEdgeTop))
+            End Select
+            Return Nothing
         End Function
 
         Private Property Part(name As String, fallback As Object) As Object
             Get
-                Return Owner.FormatValue(Keys().First() & name, fallback)
+                Dim sheet = Owner.Sheet
+                Dim values = CellEdges().Select(Function(x)
+                                                    Dim v As Object = Nothing
+                                                    Dim own = sheet.Peek(x.Item1, x.Item2)
+                                                    If own IsNot Nothing AndAlso own.Format.TryGetValue("Border" & x.Item3 & "." & name, v) Then Return v
+                                                    Dim o = Opposite(x.Item1, x.Item2, x.Item3)
+                                                    Dim other = If(o Is Nothing OrElse o.Item1 < 1 OrElse o.Item2 < 1, Nothing, sheet.Peek(o.Item1, o.Item2))
+                                                    If other IsNot Nothing AndAlso other.Format.TryGetValue("Border" & o.Item3 & "." & name, v) Then Return v
+                                                    Return fallback
+                                                End Function).Distinct().ToList()
+                Return If(values.Count = 0, fallback, If(values.Count = 1, values(0), Nothing))
             End Get
             Set(v As Object)
-                For Each k In Keys() : Owner.SetFormat(k & name, v) : Next
+                Dim sheet = Owner.Sheet
+                For Each x In CellEdges().ToList()
+                    sheet.Data(x.Item1, x.Item2).Format("Border" & x.Item3 & "." & name) = v
+                    Dim o = Opposite(x.Item1, x.Item2, x.Item3)
+                    If o IsNot Nothing AndAlso o.Item1 >= 1 AndAlso o.Item2 >= 1 Then sheet.Peek(o.Item1, o.Item2)?.Format.Remove("Border" & o.Item3 & "." & name)
+                Next
+                sheet.Book.Saved = False
             End Set
         End Property
 
@@ -1024,6 +1207,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Property
     End Class
 
+    ''' <summary>The sheet's horizontal page breaks in order; a break's Location is the first cell of the row below it.</summary>
     Partial Public Class HPageBreaks
         Implements IEnumerable
         Private ReadOnly Sheet As Worksheet
@@ -1038,14 +1222,59 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
+        Default Public ReadOnly Property Item(Index As Integer) As HPageBreak
+            Get
+                Return New HPageBreak With {.Location = Sheet.Cells(Sheet.RowBreaks.OrderBy(Function(r) r).ElementAt(Index - 1), 1)}
+            End Get
+        End Property
+
         Public Function Add(Before As Range) As Object
             If Not Sheet.RowBreaks.Contains(Before.Row) Then Sheet.RowBreaks.Add(Before.Row)
             Return Before
         End Function
 
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return Sheet.RowBreaks.OrderBy(Function(r) r).Select(Function(r) Sheet.Range("A" & r)).GetEnumerator()
+            Return Enumerable.Range(1, Count).Select(Function(i) Item(i)).GetEnumerator()
         End Function
+    End Class
+
+    Partial Public Class HPageBreak
+        Public Property Location As Range
+    End Class
+
+    ''' <summary>The sheet's vertical page breaks in order; a break's Location is the first cell of the column right of it.</summary>
+    Partial Public Class VPageBreaks
+        Implements IEnumerable
+        Private ReadOnly Sheet As Worksheet
+
+        Friend Sub New(sheet As Worksheet)
+            Me.Sheet = sheet
+        End Sub
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return Sheet.ColBreaks.Count
+            End Get
+        End Property
+
+        Default Public ReadOnly Property Item(Index As Integer) As VPageBreak
+            Get
+                Return New VPageBreak With {.Location = Sheet.Cells(1, Sheet.ColBreaks.OrderBy(Function(c) c).ElementAt(Index - 1))}
+            End Get
+        End Property
+
+        Public Function Add(Before As Range) As Object
+            If Not Sheet.ColBreaks.Contains(Before.Column) Then Sheet.ColBreaks.Add(Before.Column)
+            Return Before
+        End Function
+
+        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return Enumerable.Range(1, Count).Select(Function(i) Item(i)).GetEnumerator()
+        End Function
+    End Class
+
+    Partial Public Class VPageBreak
+        Public Property Location As Range
     End Class
 
     Partial Public Class Shape
@@ -1113,5 +1342,79 @@ Namespace Microsoft.Office.Interop.Excel
             action(x)
         End Sub
     End Module
+
+End Namespace
+
+' Stand-in for the Office core library's command bars (Microsoft.Office.Core), as Excel's Application.CommandBars
+' serves them: bars by name, each holding the controls added to it; executing control 182 (Select Objects) turns
+' the application's object-picking tool on or off.
+Namespace Microsoft.Office.Core
+
+    Partial Public Class CommandBars
+        Private ReadOnly App As Microsoft.Office.Interop.Excel.Application
+        Private ReadOnly Bars As New Dictionary(Of String, CommandBar)
+
+        Friend Sub New(app As Microsoft.Office.Interop.Excel.Application)
+            Me.App = app
+        End Sub
+
+        ''' <summary>The built-in bar of that name (made on first use).</summary>
+        Default Public ReadOnly Property Item(Index As Object) As CommandBar
+            Get
+                Dim name = CStr(Index), bar As CommandBar = Nothing
+                If Not Bars.TryGetValue(name, bar) Then bar = New CommandBar(App, name) : Bars(name) = bar
+                Return bar
+            End Get
+        End Property
+    End Class
+
+    Partial Public Class CommandBar
+        Friend ReadOnly App As Microsoft.Office.Interop.Excel.Application
+        Public ReadOnly Property Name As String
+        Public ReadOnly Property Controls As New CommandBarControls(Me)
+
+        Friend Sub New(app As Microsoft.Office.Interop.Excel.Application, name As String)
+            Me.App = app : Me.Name = name
+        End Sub
+    End Class
+
+    Partial Public Class CommandBarControls
+        Private ReadOnly Bar As CommandBar
+        Friend ReadOnly List As New List(Of CommandBarControl)
+
+        Friend Sub New(bar As CommandBar)
+            Me.Bar = bar
+        End Sub
+
+        ''' <summary>A control by caption or by position from 1; a missing one throws as Office does.</summary>
+        Default Public ReadOnly Property Item(Index As Object) As CommandBarControl
+            Get
+                Dim found = If(TypeOf Index Is String, List.FirstOrDefault(Function(c) c.Caption = CStr(Index)), If(CInt(Index) >= 1 AndAlso CInt(Index) <= List.Count, List(CInt(Index) - 1), Nothing))
+                If found Is Nothing Then Throw New System.Runtime.InteropServices.COMException("Invalid index")
+                Return found
+            End Get
+        End Property
+
+        Public Function Add(Optional [Type] As Object = Nothing, Optional Id As Object = Nothing, Optional Parameter As Object = Nothing, Optional Before As Object = Nothing, Optional Temporary As Object = Nothing) As CommandBarControl
+            Dim c As New CommandBarControl(Bar) With {.Id = If(Id Is Nothing, 1, CInt(Id))}
+            Dim at = If(Before Is Nothing, List.Count, Math.Min(Math.Max(CInt(Before) - 1, 0), List.Count))
+            List.Insert(at, c)
+            Return c
+        End Function
+    End Class
+
+    Partial Public Class CommandBarControl
+        Private ReadOnly Bar As CommandBar
+        Public Property Id As Integer
+        Public Property Caption As String = ""
+
+        Friend Sub New(bar As CommandBar)
+            Me.Bar = bar
+        End Sub
+
+        Public Sub Execute()
+            If Id = 182 Then Bar.App.SelectObjects = Not Bar.App.SelectObjects
+        End Sub
+    End Class
 
 End Namespace
