@@ -127,6 +127,8 @@ Partial Public Class Form_Excel合并单元批量处理
     End Sub
 
     Private Sub 垂直分页HScrollBar_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles 垂直分页HScrollBar.ValueChanged
+        ' Mono raises ValueChanged when InitializeComponent sets Minimum, before Load has read the sheet.
+        If PRV_当前表格 Is Nothing Then Exit Sub
         With PRV_当前表格
             垂直分页NumericUpDown.Value = 垂直分页HScrollBar.Value
             Dim iMax As Integer = .VPageBreaks.Count
@@ -148,6 +150,8 @@ Partial Public Class Form_Excel合并单元批量处理
     End Sub
 
     Private Sub 水平分页符VScrollBar_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles 水平分页VScrollBar.ValueChanged
+        ' Mono raises ValueChanged when InitializeComponent sets Minimum, before Load has read the sheet.
+        If PRV_当前表格 Is Nothing Then Exit Sub
         With PRV_当前表格
             水平分页NumericUpDown.Value = 水平分页VScrollBar.Value
             Dim iMax As Integer = .HPageBreaks.Count

@@ -88,8 +88,27 @@ Namespace Microsoft.Office.Interop.Excel
 
         Public ReadOnly Property WorksheetFunction As New WorksheetFunction
 
+        ''' <summary>The areas of all the ranges; as in Excel, areas that together make one rectangle become one area.</summary>
         Public Function Union(Arg1 As Range, Arg2 As Range, ParamArray more() As Object) As Range
             Dim areas = Arg1.AreaList.Concat(Arg2.AreaList).Concat(more.OfType(Of Range)().SelectMany(Function(r) r.AreaList)).ToList()
+            Dim joined = True
+            While joined
+                joined = False
+                For i = 0 To areas.Count - 1
+                    For j = 0 To areas.Count - 1
+                        Dim a = areas(i), b = areas(j)
+                        If i = j Then Continue For
+                        Dim sameRows = a.Row1 = b.Row1 AndAlso a.Row2 = b.Row2 AndAlso b.Col1 <= a.Col2 + 1 AndAlso a.Col1 <= b.Col2 + 1
+                        Dim sameCols = a.Col1 = b.Col1 AndAlso a.Col2 = b.Col2 AndAlso b.Row1 <= a.Row2 + 1 AndAlso a.Row1 <= b.Row2 + 1
+                        Dim inside = a.Intersect(b)?.ToString() = b.ToString()
+                        If sameRows OrElse sameCols OrElse inside Then
+                            areas(i) = New Area(Math.Min(a.Row1, b.Row1), Math.Min(a.Col1, b.Col1), Math.Max(a.Row2, b.Row2), Math.Max(a.Col2, b.Col2))
+                            areas.RemoveAt(j) : joined = True : Exit For
+                        End If
+                    Next
+                    If joined Then Exit For
+                Next
+            End While
             Return New Range(Arg1.Sheet, areas)
         End Function
 
@@ -636,15 +655,15 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public ReadOnly Property Count As Integer
+        Public Overridable ReadOnly Property Count As Integer
             Get
                 Return CellKeys().Count()
             End Get
         End Property
 
-        Public ReadOnly Property Areas As Range()
+        Public ReadOnly Property Areas As Areas
             Get
-                Return AreaList.Select(Function(a) New Range(Sheet, {a})).ToArray()
+                Return New Areas(AreaList.Select(Function(a) New Range(Sheet, {a})))
             End Get
         End Property
 
@@ -671,7 +690,7 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Default Public ReadOnly Property Item(RowIndex As Object, Optional ColumnIndex As Object = Nothing) As Range
+        Default Public Overridable ReadOnly Property Item(RowIndex As Object, Optional ColumnIndex As Object = Nothing) As Range
             Get
                 Return Cells(RowIndex, ColumnIndex)
             End Get
@@ -716,7 +735,7 @@ Namespace Microsoft.Office.Interop.Excel
             Return New Range(Sheet, {New Area(First.Row1, First.Col1, First.Row1 + rows - 1, First.Col1 + cols - 1)})
         End Function
 
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
+        Public Overridable Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return CellKeys().Select(Function(k) New Range(Sheet, {New Area(k.Item1, k.Item2, k.Item1, k.Item2)})).GetEnumerator()
         End Function
 
@@ -910,17 +929,24 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        ''' <summary>Merges each area (Across: each row of it); the first cell keeps its value, the others are emptied.</summary>
+        ''' <summary>Merges each area (Across: each row of it). As Excel does, the merged cell shows the upper-left-most value
+        ''' (the first non-empty cell across then down), which goes to the first cell; the others are emptied. A single cell stays as it is.</summary>
         Public Sub Merge(Optional Across As Object = False)
             For Each a In AreaList
                 Dim parts = If(CBool(Across), Enumerable.Range(a.Row1, a.Row2 - a.Row1 + 1).Select(Function(r) New Area(r, a.Col1, r, a.Col2)), {a})
                 For Each p In parts
+                    If p.Row1 = p.Row2 AndAlso p.Col1 = p.Col2 Then Continue For
                     Sheet.Merges.RemoveAll(Function(m) m.Intersect(p) IsNot Nothing)
+                    Dim kept As Object = Nothing
                     For r = p.Row1 To p.Row2
                         For c = p.Col1 To p.Col2
-                            If Not (r = p.Row1 AndAlso c = p.Col1) AndAlso Sheet.Peek(r, c) IsNot Nothing Then Sheet.Peek(r, c).Value = Nothing
+                            Dim cell = Sheet.Peek(r, c)
+                            If cell Is Nothing Then Continue For
+                            If kept Is Nothing AndAlso cell.Value IsNot Nothing AndAlso CStr(cell.Value) <> "" Then kept = cell.Value
+                            cell.Value = Nothing
                         Next
                     Next
+                    If kept IsNot Nothing Then Sheet.Data(p.Row1, p.Col1).Value = kept
                     Sheet.Merges.Add(p)
                 Next
             Next
@@ -984,6 +1010,32 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
     End Class
 
+    ''' <summary>The rectangles of a range, each a Range, from 1.</summary>
+    Partial Public Class Areas
+        Implements IEnumerable
+        Private ReadOnly List As List(Of Range)
+
+        Friend Sub New(ranges As IEnumerable(Of Range))
+            List = ranges.ToList()
+        End Sub
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return List.Count
+            End Get
+        End Property
+
+        Default Public ReadOnly Property Item(Index As Integer) As Range
+            Get
+                Return List(Index - 1)
+            End Get
+        End Property
+
+        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return List.GetEnumerator()
+        End Function
+    End Class
+
     ''' <summary>Rows or Columns of a range: Count and Item count rows (columns) instead of cells.</summary>
     Partial Public Class RowsOrColumns
         Inherits Range
@@ -995,20 +1047,20 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         ''' <summary>As in Excel, the rows (columns) of the first area only.</summary>
-        Public Shadows ReadOnly Property Count As Integer
+        Public Overrides ReadOnly Property Count As Integer
             Get
                 Dim a = AreaList(0)
                 Return If(ByRows, a.Row2 - a.Row1 + 1, a.Col2 - a.Col1 + 1)
             End Get
         End Property
 
-        Default Public Shadows ReadOnly Property Item(Index As Object, Optional unused As Object = Nothing) As Range
+        Default Public Overrides ReadOnly Property Item(RowIndex As Object, Optional ColumnIndex As Object = Nothing) As Range
             Get
-                Return If(ByRows, MyBase.Rows(Index), MyBase.Columns(Index))
+                Return If(ByRows, MyBase.Rows(RowIndex), MyBase.Columns(RowIndex))
             End Get
         End Property
 
-        Public Shadows Function GetEnumerator() As IEnumerator
+        Public Overrides Function GetEnumerator() As IEnumerator
             Return Enumerable.Range(1, Count).Select(Function(i) Item(i)).GetEnumerator()
         End Function
     End Class
