@@ -42,19 +42,26 @@ Public Class Excel窗体测试
     End Function
 
     ''' <summary>Shows the form through its 启动界面 and works it: 操作 runs inside the modal loop, then 退出 is clicked.
-    ''' A message box that the form shows meanwhile is closed and fails the test.</summary>
-    Private Shared Sub 操作窗体(打开窗体 As Action, 操作 As Action(Of Form))
-        Dim 错误 As Exception = Nothing, 已操作 = False, 操作中 = False
-        Dim 定时器 As New Timer With {.Interval = 50}
+    ''' A message box that the form shows meanwhile is closed by a second timer (a timer does not tick again while
+    ''' its own Tick runs), and fails the test unless 消息 collects its text.</summary>
+    Private Shared Sub 操作窗体(打开窗体 As Action, 操作 As Action(Of Form), Optional 消息 As List(Of String) = Nothing)
+        Dim 错误 As Exception = Nothing, 已操作 = False
+        Dim 定时器 As New Timer With {.Interval = 50}, 消息框定时器 As New Timer With {.Interval = 50}
+        AddHandler 消息框定时器.Tick, Sub()
+                                       For Each 消息框 In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible AndAlso f.GetType().Name.Contains("MessageBox")).ToList()
+                                           Dim 内容 = CStr(消息框.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(消息框))
+                                           If 消息 IsNot Nothing Then
+                                               消息.Add(内容)
+                                           ElseIf 错误 Is Nothing Then
+                                               错误 = New Exception("窗体显示了消息框：" & 内容)
+                                           End If
+                                           消息框.Close()
+                                       Next
+                                   End Sub
         AddHandler 定时器.Tick, Sub()
-                                 Dim 可见 = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso f.Visible).ToList()
-                                 For Each 消息框 In 可见.Where(Function(f) f.GetType().Name.Contains("MessageBox"))
-                                     If 错误 Is Nothing Then 错误 = New Exception("窗体显示了消息框：" & 消息框.Text)
-                                     消息框.Close()
-                                 Next
-                                 Dim 窗体 = 可见.FirstOrDefault(Function(f) f.GetType().Namespace = "SoltaVel")
-                                 If 窗体 Is Nothing OrElse 操作中 OrElse 已操作 Then Exit Sub
-                                 操作中 = True
+                                 Dim 窗体 = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso f.GetType().Namespace = "SoltaVel")
+                                 If 窗体 Is Nothing Then Exit Sub
+                                 定时器.Stop()
                                  Try
                                      操作(窗体)
                                  Catch ex As Exception
@@ -63,11 +70,11 @@ Public Class Excel窗体测试
                                  已操作 = True
                                  控件(Of Button)(窗体, "Cancel_Button").PerformClick()
                              End Sub
-        定时器.Start()
+        定时器.Start() : 消息框定时器.Start()
         Try
             打开窗体()
         Finally
-            定时器.Dispose()
+            定时器.Dispose() : 消息框定时器.Dispose()
         End Try
         If 错误 IsNot Nothing Then Throw New Exception("窗体操作失败", 错误)
         Assert.True(已操作)
@@ -202,6 +209,16 @@ Public Class Excel窗体测试
                      Assert.Equal({"A1:A2", "A3:A4", "C1:D4", "F1:F2", "F3:F4"}, 合并区域(表))
                      Assert.Equal({"甲", "乙"}, {CStr(表.Range("F1").Value), CStr(表.Range("F3").Value)})
                  End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub 合并单元批量处理_超过256个单元时不合并并提示()
+        Dim 表 = 打开("甲", "<select A1:P17>")
+        Dim 消息 As New List(Of String)
+        操作窗体(Sub() Call New SoltaVel.Form_Excel合并单元批量处理().启动界面(WFS),
+                 Sub(f) 点(f, "行合并优先批量合并选中单元Button"), 消息)
+        Assert.Empty(合并区域(表))
+        Assert.Contains(消息, Function(m) m.Contains("256"))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
