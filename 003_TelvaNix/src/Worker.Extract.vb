@@ -9,7 +9,7 @@ Namespace TelvaNix
 ''' </summary>
 Partial Public Class Worker
 
-    ''' <summary>The heading presets whose search texts ApplyFormattingPasses refreshes.</summary>
+    ''' <summary>The heading presets whose search texts ApplyFormattingPasses refreshes (by their ClsSet field names).</summary>
     Private Shared ReadOnly 标题格式 As String() = {"正文处理", "中文_前言序言引言", "中文_目录", "目录_图表标题", "中文_摘要", "中文_第X篇", "中文_第X章", "中文_第X节",
         "数字_123", "数字_2Ji", "数字_3Ji", "数字_4Ji", "数字_2AJi", "数字_3AJi", "数字_4AJi", "数字_双方括号123", "中文_一二三", "中文_双圆括号一二三", "中文_单圆括号一二三",
         "中文_双方括号一二三", "数字_单圆括号123", "数字_双圆括号123", "英文_单圆括号ABC", "英文_双圆括号ABC", "英文_双方括号ABC", "英文_ABC", "特殊字符_圈123", "特殊字符_罗马123",
@@ -121,20 +121,20 @@ Partial Public Class Worker
         End With
     End Sub
 
-    ''' <summary>Turns off (Boolean_是否处理) the heading presets whose 特征字符串 the document does not hold.</summary>
+    ''' <summary>
+    ''' Turns off (Boolean_是否处理) the heading presets whose search texts the extraction refreshes: each
+    ''' refresh that then finds its heading in the document turns its preset on again, so the headings the
+    ''' document does not use stay off.
+    ''' </summary>
     Private Sub 关闭未使用的标题()
+        For Each 名称 In 标题格式
+            Dim 字段 = GetType(ClsSet).GetField(名称)
+            Dim 格式 As Struct_自定义格式 = 字段.GetValue(SharedState.ClassSettings)
+            格式.Boolean_是否处理 = False
+            字段.SetValue(SharedState.ClassSettings, 格式)
+        Next
         With SharedState.ClassSettings
-            For Each 名称 In 标题格式
-                Dim 字段 = GetType(ClsSet).GetField(名称)
-                Dim 格式 As Struct_自定义格式 = 字段.GetValue(SharedState.ClassSettings)
-                If 格式.Boolean_是否处理 And Not String.IsNullOrEmpty(格式.Str_特征字符串) Then
-                    If 查找段落(格式.Str_特征字符串, 0, True) Is Nothing Then
-                        格式.Boolean_是否处理 = False
-                        字段.SetValue(SharedState.ClassSettings, 格式)
-                        .mController.排版ListView(.Cout_PB, "文中提取", "", 名称, "关闭未使用的标题", "", 4, .Col_未处理颜色)
-                    End If
-                End If
-            Next
+            .mController.排版ListView(.Cout_PB, "文中提取", "", 标题格式.Length.ToString, "关闭未使用的标题", "", 4, .Col_未处理颜色)
         End With
     End Sub
 
