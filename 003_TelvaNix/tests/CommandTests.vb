@@ -62,9 +62,10 @@ Public Class CommandTests
 
     <Fact>
     Public Sub One_click_runs_behind_its_flag_its_steps_in_order()
-        Dim 文档 = 打开("正文链接内容。", "  前导空格")
+        Dim 文档 = 打开("正文链接内容。", "  前导空格", "第一章")
         文档.Hyperlinks.Add(文档.Range(2, 4), "http://127.0.0.1/")
-        Dim 设置 As New WdFlySet.Struct_企业化设置 With {.一键处理_取消超级链接 = True, .一键处理_清除段首尾空格 = True, .一键处理_页面设置 = True}
+        文档.Paragraphs(3).OutlineLevel = Word.WdOutlineLevel.wdOutlineLevel1
+        Dim 设置 As New WdFlySet.Struct_企业化设置 With {.一键处理_取消超级链接 = True, .一键处理_清除段首尾空格 = True, .一键处理_页面设置 = True, .一键处理_设置目录 = True}
         SharedState.ClassSettings.C_企业化设置 = 设置
         SharedState.ClassSettings.C_页面设置.A4竖向_页面上边距 = 30
 
@@ -84,9 +85,10 @@ Public Class CommandTests
         Assert.Equal("[272834]6[114720]20[69220]", 步骤(5))
         Assert.Equal("[272834]8[114720]20[69638]", 步骤(7))
         Assert.Equal("[272834]12[114720]20[273372]", 步骤(11))
-        Assert.Equal(4, 步骤.Where(Function(r) r.StartsWith("[272834]")).Count())
+        Assert.Equal(5, 步骤.Where(Function(r) r.StartsWith("[272834]")).Count())
         Assert.Equal(0, 文档.Hyperlinks.Count)
-        Assert.Equal("正文链接内容。" & vbCr & "前导空格" & vbCr, 文档.Content.Text)
+        ' leading spaces trimmed; the contents (its headings with their pages) after a new 目录 paragraph
+        Assert.Equal("目录" & vbCr & "第一章" & vbTab & "1" & vbCr & "正文链接内容。" & vbCr & "前导空格" & vbCr & "第一章" & vbCr, 文档.Content.Text)
         Assert.Equal(SharedState.ClassSettings.oWORD.MillimetersToPoints(30), 文档.Sections(1).PageSetup.TopMargin, 2)
         Assert.Equal("完成", 主窗口._mainStatusLabel.Text)
         Assert.StartsWith("00:00:0", 主窗口._statusLabel.Text)
