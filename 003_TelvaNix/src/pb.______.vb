@@ -1,14 +1,15 @@
 Imports office = Microsoft.Office.Core
 Imports Word = Microsoft.Office.Interop.Word
-Imports 全局
+Imports App.Workspace
 Namespace TelvaNix
 Partial Public Class 预处理_查找或清除分隔符
 
     Private Sub 确定(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
-        公共模块.CSet.Chk_限于选定区域 = 限于选定区域CheckBox.Checked
-        公共模块.选区助手.初始化_选择区域(公共模块.CSet.Chk_限于选定区域, 公共模块.CSet.oWORD, 公共模块.CSet.W0, 公共模块.CSet)
+        SharedState.ClassSettings.Chk_限于选定区域 = 限于选定区域CheckBox.Checked
+        WdFlySet.Win32Api.C_选择区域_Sections(SharedState.ClassSettings)
+        WdFlySet.Win32Api.C_选择区域_Tables(SharedState.ClassSettings)
 
-        With 公共模块.CSet
+        With SharedState.ClassSettings
             .C_企业化设置.分隔符处理_分节符 = Me.分节符CheckBox.Checked
             .C_企业化设置.分隔符处理_分页符 = Me.分页符CheckBox.Checked
             .C_企业化设置.分隔符处理_分栏符 = Me.分栏符CheckBox.Checked
@@ -19,7 +20,7 @@ Partial Public Class 预处理_查找或清除分隔符
 
             ' Saved only after all seven flags are assigned; saving earlier would persist the
             ' previous values.
-            .DB3保存参数_企业化设置(公共模块.DB连接)
+            .DB3保存参数_企业化设置(SharedState.TextValue3)
         End With
 
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
@@ -28,8 +29,8 @@ Partial Public Class 预处理_查找或清除分隔符
 
     Private Sub 预处理_查找或清除分隔符_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Controls.Add(WdFlySet.Win32Api.addline(Me, 100))
-        限于选定区域CheckBox.Enabled = 公共模块.CSet.C_企业化设置.Boolean_是否开启选定区域
-        With 公共模块.CSet
+        限于选定区域CheckBox.Enabled = SharedState.ClassSettings.C_企业化设置.Boolean_是否开启选定区域
+        With SharedState.ClassSettings
             Me.分节符CheckBox.Checked = .C_企业化设置.分隔符处理_分节符
             Me.分页符CheckBox.Checked = .C_企业化设置.分隔符处理_分页符
             Me.分栏符CheckBox.Checked = .C_企业化设置.分隔符处理_分栏符
