@@ -1,0 +1,12 @@
+Namespace TelvaNix
+''' <summary>
+''' Floating graphics layout: the preset 浮动式图形 and the 浮动式图形_ fields of C_表格与图形处理.
+''' </summary>
+Public Class 自动排版_浮动式图形排版
+    Inherits 预设格式对话框
+
+    Public Sub New()
+        MyBase.New("浮动式图形排版", {"浮动式图形"}, "C_表格与图形处理", Function(名称) 名称.StartsWith("浮动式图形_"))
+    End Sub
+End Class
+End Namespace
