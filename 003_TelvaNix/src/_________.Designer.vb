@@ -9,18 +9,18 @@ Partial Class 自动排版_段落排版
     Friend WithEvents _splitContainer As System.Windows.Forms.SplitContainer
     Friend WithEvents _paragraphTableLayout As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents _parameterSettingsGroup As System.Windows.Forms.GroupBox
-    Friend WithEvents _twoLevelNumberCheck As System.Windows.Forms.CheckBox
+    Friend WithEvents 数字_2JiCheckBox As System.Windows.Forms.CheckBox
     Friend WithEvents _chapterNumberGroup As System.Windows.Forms.GroupBox
-    Friend WithEvents _arabic123Check As System.Windows.Forms.CheckBox
-    Friend WithEvents _doubleParenNumberCheck As System.Windows.Forms.CheckBox
-    Friend WithEvents _singleParenNumberCheck As System.Windows.Forms.CheckBox
-    Friend WithEvents _doubleBracketNumberCheck As System.Windows.Forms.CheckBox
-    Friend WithEvents _chineseOneTwoThreeCheck As System.Windows.Forms.CheckBox
-    Friend WithEvents _chineseDoubleParenCheck As System.Windows.Forms.CheckBox
-    Friend WithEvents _chineseSingleParenCheck As System.Windows.Forms.CheckBox
-    Friend WithEvents _chineseDoubleBracketCheck As System.Windows.Forms.CheckBox
+    Friend WithEvents 数字_123CheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents 数字_双圆括号123CheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents 数字_单圆括号123CheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents 数字_双方括号123CheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents 中文_一二三CheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents 中文_双圆括号一二三CheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents 中文_单圆括号一二三CheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents 中文_双方括号一二三CheckBox As System.Windows.Forms.CheckBox
     Friend WithEvents _levelNumberGroup As System.Windows.Forms.GroupBox
-    Friend WithEvents _chineseChapterCheck As System.Windows.Forms.CheckBox
+    Friend WithEvents 中文_第X章CheckBox As System.Windows.Forms.CheckBox
     Friend WithEvents 中文_第X节CheckBox As System.Windows.Forms.CheckBox
     Friend WithEvents _layoutOptionsGroup As System.Windows.Forms.GroupBox
     Friend WithEvents _secondTableLayout As System.Windows.Forms.TableLayoutPanel
@@ -53,7 +53,7 @@ Partial Class 自动排版_段落排版
     Friend WithEvents _firstSeparator As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents 段落排版ToolTip As System.Windows.Forms.ToolTip
     Friend WithEvents _chinesePartButton As System.Windows.Forms.Button
-    Friend WithEvents _chinesePartCheck As System.Windows.Forms.CheckBox
+    Friend WithEvents 中文_第X篇CheckBox As System.Windows.Forms.CheckBox
     Friend WithEvents _autoLayoutModeCombo As System.Windows.Forms.ComboBox
     Friend WithEvents _figureTitleButton As System.Windows.Forms.Button
     Friend WithEvents _pageSetupButton As System.Windows.Forms.Button
@@ -75,8 +75,8 @@ Partial Class 自动排版_段落排版
     Friend WithEvents _secondSeparator As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents _outputExampleMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _batchEditMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _threeLevelNumberCheck As System.Windows.Forms.CheckBox
-    Friend WithEvents _fourLevelNumberCheck As System.Windows.Forms.CheckBox
+    Friend WithEvents 数字_3JiCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents 数字_4JiCheckBox As System.Windows.Forms.CheckBox
     Friend WithEvents _firstLabel As System.Windows.Forms.Label
     Friend WithEvents _secondLabel As System.Windows.Forms.Label
     Friend WithEvents _fourthLabel As System.Windows.Forms.Label
