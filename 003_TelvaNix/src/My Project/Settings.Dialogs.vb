@@ -1,7 +1,7 @@
 ' The settings of the dialogs (issue 12): the special-symbol fix of the format panel
 ' (格式板_修复特殊符号, also on a tab of 格式_手动快速处理设置) and the separator dialog's mode. Defaults
 ' are those of the dialogs' own 默认 buttons. The other part of this class, My Project/Settings.Designer.vb,
-' holds the main window's settings and the Default instance.
+' holds the Default instance.
 Namespace My
 
     Partial Friend NotInheritable Class MySettings
