@@ -65,8 +65,6 @@ Friend Class 对话框脚本
     ''' <summary>Sets the preset's feature text in the font and paragraph dialog and answers OK.</summary>
     Friend Shared Sub 改特征字符(ByVal 窗体 As Form, ByVal 文字 As String)
         控件(Of TextBox)(窗体, "自定义文本框TextBox").Text = 文字
-        For Each 名 In {"段落超过长度时处理格式ComboBox", "段落包含域时处理格式ComboBox", "序号连续出现时处理格式ComboBox", "段尾有标点时处理格式ComboBox"}
-            Next
         点击(窗体, "OK_Button")
     End Sub
 End Class
