@@ -3,9 +3,6 @@ Imports App.Workspace
 Imports TelvaNix
 Imports Word = Microsoft.Office.Interop.Word
 
-' Mono's WinForms is not thread-safe and the program's state is shared: one test at a time.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ''' <summary>
 ''' Answers a chain of modal dialogs: a timer running in the dialogs' modal loops waits for the
 ''' newest modal form whose step is not running, checks that it is the one the next step names (by
