@@ -11,7 +11,7 @@ Partial Class 格式_页面设置
     End Function
 
     Private Sub 格式_页面设置_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
-        Dim 设置 As Object = SharedState.ClassSettings.C_页面设置
+        Dim 设置 As ValueType = SharedState.ClassSettings.C_页面设置
         For Each 页 As TabPage In TabControl1.TabPages
             Dim 前缀 = 页.Text & "_"
             For i = 0 To 框与字段.GetUpperBound(0)
@@ -26,7 +26,8 @@ Partial Class 格式_页面设置
 
     ''' <summary>Stores every tab in C_页面设置 and saves it in the Page table of the config .db3.</summary>
     Private Sub OK_Button_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OK_Button.Click
-        Dim 设置 As Object = SharedState.ClassSettings.C_页面设置
+        ' ValueType, not Object: VB copies a boxed structure passed from an Object variable.
+        Dim 设置 As ValueType = SharedState.ClassSettings.C_页面设置
         For Each 页 As TabPage In TabControl1.TabPages
             Dim 前缀 = 页.Text & "_"
             For i = 0 To 框与字段.GetUpperBound(0)

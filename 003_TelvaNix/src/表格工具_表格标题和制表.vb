@@ -30,7 +30,7 @@ Partial Public Class 表格工具_表格标题和制表
     End Sub
 
     Private Sub 表格工具_表格标题和制表_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
-        Dim 设置 As Object = SharedState.ClassSettings.C_表格与图形处理
+        Dim 设置 As ValueType = SharedState.ClassSettings.C_表格与图形处理
         For i = 0 To 标题行.GetUpperBound(0)
             CType(Controls.Find(标题行(i, 0) & "CheckBox", True)(0), CheckBox).Checked = 字段(标题行(i, 3)).GetValue(设置)
             Dim 值 = CStr(字段(标题行(i, 2)).GetValue(设置))
@@ -56,7 +56,8 @@ Partial Public Class 表格工具_表格标题和制表
     ''' 续上表 switch is its preset's 是否处理, saved with the preset.
     ''' </summary>
     Private Sub OK_Button_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OK_Button.Click
-        Dim 设置 As Object = SharedState.ClassSettings.C_表格与图形处理
+        ' ValueType, not Object: VB copies a boxed structure passed from an Object variable.
+        Dim 设置 As ValueType = SharedState.ClassSettings.C_表格与图形处理
         For i = 0 To 标题行.GetUpperBound(0)
             字段(标题行(i, 3)).SetValue(设置, CType(Controls.Find(标题行(i, 0) & "CheckBox", True)(0), CheckBox).Checked)
             For Each 按钮 In {"整行对齐", "前部标题居中", "后部标题居中", "不处理"}

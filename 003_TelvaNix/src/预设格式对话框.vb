@@ -82,7 +82,9 @@ Public Class 预设格式对话框
     Private Sub OK_Button_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OK_Button.Click
         If 参数组 IsNot Nothing Then
             Dim 组字段 = GetType(WdFlySet.ClsSet).GetField(参数组)
-            Dim 组 As Object = 组字段.GetValue(SharedState.ClassSettings)
+            ' Held as ValueType: a boxed structure in an Object variable is copied when passed on, so
+            ' SetValue would change the copy.
+            Dim 组 As ValueType = 组字段.GetValue(SharedState.ClassSettings)
             For Each 字段 In 参数字段
                 Dim 控件 = Controls.Find(字段.Name & If(字段.FieldType Is GetType(Boolean), "CheckBox", If(字段.FieldType Is GetType(String), "TextBox", "NumericUpDown")), True)(0)
                 If TypeOf 控件 Is CheckBox Then

@@ -17,6 +17,13 @@ Friend Class 对话框脚本
     Private WithEvents 定时器 As New Timer With {.Interval = 50}
     Private 计时 As Integer
     Friend 完成步数 As Integer
+    Private 错误 As Exception
+
+    ''' <summary>Every step ran, and none threw.</summary>
+    Friend Sub 确认完成()
+        If 错误 IsNot Nothing Then Throw New Exception("dialog step failed", 错误)
+        Assert.Equal(步骤.Count, 完成步数)
+    End Sub
 
     Friend Function 然后(ByVal 窗体类型 As String, ByVal 动作 As Action(Of Form)) As 对话框脚本
         步骤.Add(Tuple.Create(窗体类型, 动作))
@@ -27,8 +34,10 @@ Friend Class 对话框脚本
     Private Sub 定时器_Tick(sender As Object, e As EventArgs) Handles 定时器.Tick
         计时 += 1
         If 计时 > 400 Then
-            For Each 窗体 In Application.OpenForms.Cast(Of Form)().Reverse().ToList()
-                If 窗体.Modal Then 窗体.DialogResult = DialogResult.Abort
+            Dim 打开的 = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).Reverse().ToList()
+            If 打开的.Count = 0 Then 定时器.Stop()
+            For Each 窗体 In 打开的
+                窗体.DialogResult = DialogResult.Abort
             Next
             Exit Sub
         End If
@@ -45,8 +54,11 @@ Friend Class 对话框脚本
         最新.BeginInvoke(New Action(Sub()
                                       Try
                                           动作(最新)
+                                      Catch ex As Exception
+                                          错误 = If(错误, ex)
                                       Finally
                                           正在执行.Remove(最新)
+                                          If 完成步数 >= 步骤.Count AndAlso 正在执行.Count = 0 Then 定时器.Stop()
                                       End Try
                                   End Sub))
     End Sub
@@ -67,51 +79,35 @@ Friend Class 对话框脚本
 End Class
 
 ''' <summary>
-''' The dialogs of A6 and A10, each opened from its caller, changed through its controls and
-''' answered, on settings made by DB3创建默认配置 and a Word stand-in document; the settings are read
-''' back from ClsSet and, reloaded, from the .db3.
+''' The dialogs of A6 and A10, each opened from its control in the main window (or from the dialog
+''' that opens it), changed through its controls and answered; the settings are read back from
+''' ClsSet and, reloaded, from the config .db3.
 ''' </summary>
 Public Class DialogTests
-    Implements IDisposable
+    Inherits 程序测试
 
-    Private ReadOnly 配置文件 As String = IO.Path.Combine(IO.Path.GetTempPath(), "DialogTests_" & Guid.NewGuid().ToString("N") & ".db3")
-
-    Public Sub New()
-        Harness.UseChineseCulture()
-        SharedState.ClassSettings = New WdFlySet.ClsSet With {.mController = New 空控制器}
-        With SharedState.ClassSettings
-            .oWORD = New Word.Application
-            .W0 = .oWORD.Documents.Add()
-            .W0.Content.Text = "第一章 总则" & vbCr & "正文" & vbCr
-        End With
-        SharedState.TextValue3 = 配置文件
-        SharedState.ClassSettings.DB3创建默认配置(配置文件)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        SQLiteConnection.ClearAllPools()
-        IO.File.Delete(配置文件)
-    End Sub
-
-    ''' <summary>A settings object loaded from the .db3 as the next start loads it.</summary>
-    Private Function 重新加载() As WdFlySet.ClsSet
+    ''' <summary>A settings object loaded from a .db3 as the next start loads it.</summary>
+    Private Shared Function 重新加载(Optional ByVal 文件 As String = Nothing) As WdFlySet.ClsSet
+        Dim 路径 = If(文件, SharedState.TextValue3)
         Dim 设置 As New WdFlySet.ClsSet With {.mController = New 空控制器}
-        设置.DB3读取参数_企业化设置(配置文件)
-        设置.DB3读取参数_章与节(配置文件, 设置)
-        设置.DB3读取参数_页面设置(配置文件)
-        设置.DB3读取参数_表格与图形(配置文件)
-        设置.最快DB3所有字体段落格式加载(配置文件)
+        设置.DB3读取参数_企业化设置(路径)
+        设置.DB3读取参数_章与节(路径, 设置)
+        设置.DB3读取参数_页面设置(路径)
+        设置.DB3读取参数_表格与图形(路径)
+        设置.最快DB3所有字体段落格式加载(路径)
         Return 设置
     End Function
 
-    Private Shared Function 设置值(ByVal 名称 As String) As Object
-        Dim 类型 = GetType(格式板_修复特殊符号).Assembly.GetType("My.MySettings")
-        Dim 实例 = 类型.GetProperty("Default").GetValue(Nothing)
-        Return 类型.GetProperty(名称).GetValue(实例)
-    End Function
+    ''' <summary>Types the file name into the main window's file dialog (Mono's own form) and confirms it.</summary>
+    Private Shared Sub 选文件(ByVal 对话框 As FileDialog, ByVal 文件 As String)
+        Dim 字段 = Function(名称 As String) GetType(FileDialog).GetField(名称, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(对话框)
+        CType(字段("fileNameComboBox"), ComboBox).Text = 文件
+        CType(字段("openSaveButton"), Button).PerformClick()
+    End Sub
 
     <Fact>
     Public Sub 段落排版_级别按钮和自定义标题按钮打开格式对话框()
+        打开("第一章 总则", "正文")
         Dim 级别框 As CheckState = CheckState.Indeterminate, 扩展12框文字 = ""
         Dim 脚本 = New 对话框脚本().
             然后("自动排版_段落排版", Sub(f) 对话框脚本.点击(f, "数字_2JiButton")).
@@ -129,11 +125,9 @@ Public Class DialogTests
                               End Sub).
             然后("ClsStyle", Sub(f) 对话框脚本.改特征字符(f, "扩展七")).
             然后("ClsStyle", Sub(f) 对话框脚本.改特征字符(f, "扩展十二"))
-        Using 段落排版 As New 自动排版_段落排版
-            段落排版.ShowDialog()
-        End Using
+        主窗口.参数设置ToolStripMenuItem.PerformClick()
 
-        Assert.Equal(6, 脚本.完成步数)
+        脚本.确认完成()
         Assert.Equal(If(SharedState.ClassSettings.数字_2Ji.Boolean_是否处理, CheckState.Checked, CheckState.Unchecked), 级别框)
         Assert.Equal("扩展十二", 扩展12框文字)
         For Each 设置 In {SharedState.ClassSettings, 重新加载()}
@@ -141,6 +135,199 @@ Public Class DialogTests
             Assert.Equal("扩展七", 设置.自定义扩展7.Str_特征字符串)
             Assert.Equal("扩展十二", 设置.自定义扩展12.Str_特征字符串)
         Next
+    End Sub
+
+    <Fact>
+    Public Sub 段落排版_表格章节页面和批量设置对话框()
+        打开("第一章 总则", "正文")
+        Dim 章框文字 = ""
+        Dim 上边距 As Decimal
+        Dim 脚本 = New 对话框脚本().
+            然后("自动排版_段落排版", Sub(f)
+                                     对话框脚本.点击(f, "_tableSetupButton")
+                                     对话框脚本.点击(f, "章节标识分隔符杂项Button")
+                                     章框文字 = 对话框脚本.控件(Of CheckBox)(f, "中文_第X章CheckBox").Text
+                                     对话框脚本.点击(f, "_pageSetupButton")
+                                     CType(f, 自动排版_段落排版)._batchEditMenuItem.PerformClick()
+                                     f.Close()
+                                 End Sub).
+            然后("自动排版_表格", Sub(f)
+                                  对话框脚本.控件(Of CheckBox)(f, "处理单列表格CheckBox").Checked = False
+                                  对话框脚本.控件(Of NumericUpDown)(f, "单元格上边距NumericUpDown").Value = 0.25D
+                                  对话框脚本.点击(f, "OK_Button")
+                              End Sub).
+            然后("格式_章节标识分隔符杂项", Sub(f)
+                                        对话框脚本.控件(Of TextBox)(f, "章识别首字TextBox").Text = "篇章"
+                                        对话框脚本.点击(f, "中文_第X章Button")
+                                        对话框脚本.点击(f, "OK_Button")
+                                    End Sub).
+            然后("ClsStyle", Sub(f) 对话框脚本.改特征字符(f, "第X章改")).
+            然后("格式_页面设置", Sub(f)
+                                  对话框脚本.点击(f, "文中提取Button")
+                                  上边距 = 对话框脚本.控件(Of NumericUpDown)(f, "A4竖向_上边距NumericUpDown").Value
+                                  对话框脚本.控件(Of NumericUpDown)(f, "A4横向_左边距NumericUpDown").Value = 31.5D
+                                  对话框脚本.点击(f, "OK_Button")
+                              End Sub).
+            然后("格式_批量设置", Sub(f)
+                                  Dim 列表 = 对话框脚本.控件(Of CheckedListBox)(f, "批量设置格式_选择标题CheckedListBox")
+                                  列表.SetItemChecked(列表.Items.IndexOf("数字_3Ji"), True)
+                                  对话框脚本.控件(Of CheckBox)(f, "批量设置格式_字体字号CheckBox").Checked = True
+                                  对话框脚本.控件(Of ComboBox)(f, "中文字号ComboBox").Text = "18"
+                                  对话框脚本.控件(Of CheckBox)(f, "批量设置格式_字体加粗CheckBox").Checked = True
+                                  对话框脚本.控件(Of CheckBox)(f, "字体加粗CheckBox").Checked = True
+                                  对话框脚本.控件(Of CheckBox)(f, "批量设置格式_段前间距CheckBox").Checked = True
+                                  对话框脚本.控件(Of NumericUpDown)(f, "段前距_NumericUpDown").Value = 6
+                                  对话框脚本.点击(f, "OK_Button")
+                              End Sub)
+        主窗口.参数设置ToolStripMenuItem.PerformClick()
+
+        脚本.确认完成()
+        ' the Section save makes the chapter mark's feature text from its recognition characters
+        Assert.Equal("篇章×章", 章框文字)
+        ' the stand-in's default page: 72 pt top margin
+        Assert.Equal(25.4D, 上边距)
+        For Each 设置 In {SharedState.ClassSettings, 重新加载()}
+            Assert.False(设置.C_表格与图形处理.处理单列表格)
+            Assert.Equal(0.25F, 设置.C_表格与图形处理.单元格上边距)
+            Assert.Equal("篇章", 设置.C_章与节.章识别首字)
+            Assert.Equal(25.4F, 设置.C_页面设置.A4竖向_页面上边距)
+            Assert.Equal(31.5F, 设置.C_页面设置.A4横向_页面左边距)
+            Assert.Equal(18.0F, 设置.数字_3Ji.Font_中文字体.Size)
+            Assert.True(设置.数字_3Ji.Font_中文字体.Bold)
+            Assert.Equal(6.0F, 设置.数字_3Ji.Word_Paragraphs.SpaceBefore)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub 段落排版_参数菜单按ParamSaveMode保存输出和加载()
+        打开("正文")
+        Dim 输出文件 = IO.Path.Combine(IO.Path.GetDirectoryName(SharedState.TextValue3), "输出.db3")
+        Dim 参数菜单 = Sub(菜单 As String)
+                       Dim 脚本 = New 对话框脚本().然后("自动排版_段落排版", Sub(f) CType(对话框脚本.控件(Of ToolStrip)(f, "_paragraphToolStrip").Items(0), ToolStripDropDownButton).DropDownItems(菜单).PerformClick())
+                       If 菜单 <> "_saveParametersMenuItem" Then
+                           脚本.然后("DialogForm", Sub(f) 选文件(If(菜单 = "_outputExampleMenuItem", CType(主窗口._saveFileDialog, FileDialog), 主窗口._openFileDialogValue), 输出文件))
+                       End If
+                       主窗口.参数设置ToolStripMenuItem.PerformClick()
+                       脚本.确认完成()
+                   End Sub
+
+        ' save: what is in memory goes into the config
+        SharedState.ClassSettings.C_页面设置.A4竖向_页面上边距 = 33
+        参数菜单("_saveParametersMenuItem")
+        Assert.Equal(WdFlySet.E_参数保存方式.保存, SharedState.ParamSaveMode)
+        Assert.Equal(33.0F, 重新加载().C_页面设置.A4竖向_页面上边距)
+        ' export: into the file chosen
+        参数菜单("_outputExampleMenuItem")
+        Assert.Equal(33.0F, 重新加载(输出文件).C_页面设置.A4竖向_页面上边距)
+        ' load: from the file chosen, into memory and the config
+        SharedState.ClassSettings.C_页面设置.A4竖向_页面上边距 = 20
+        SharedState.ClassSettings.DB3保存参数_页面设置(SharedState.TextValue3)
+        参数菜单("_loadParametersMenuItem")
+        Assert.Equal(33.0F, SharedState.ClassSettings.C_页面设置.A4竖向_页面上边距)
+        Assert.Equal(33.0F, 重新加载().C_页面设置.A4竖向_页面上边距)
+    End Sub
+
+    <Fact>
+    Public Sub 公文参数_预设按钮打开格式对话框()
+        打开("正文")
+        Dim 密级框文字 = ""
+        Dim 脚本 = New 对话框脚本().
+            然后("公文_文件模板", Sub(f)
+                                  对话框脚本.点击(f, "公文_密级Button")
+                                  密级框文字 = 对话框脚本.控件(Of CheckBox)(f, "公文_密级CheckBox").Text
+                                  对话框脚本.点击(f, "公文_数字括号123Button")
+                                  f.Close()
+                              End Sub).
+            然后("ClsStyle", Sub(f) 对话框脚本.改特征字符(f, "绝密★")).
+            然后("ClsStyle", Sub(f)
+                                 对话框脚本.控件(Of TextBox)(f, "自定义文本框TextBox").Text = "不存"
+                                 对话框脚本.点击(f, "Cancel_Button")
+                             End Sub)
+        主窗口._officeParamMenu.PerformClick()
+
+        脚本.确认完成()
+        Assert.Equal("绝密★", 密级框文字)
+        For Each 设置 In {SharedState.ClassSettings, 重新加载()}
+            Assert.Equal("绝密★", 设置.公文_密级.Str_特征字符串)
+            Assert.NotEqual("不存", 设置.公文_数字括号123.Str_特征字符串)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub 格式板修复特殊符号_分隔符和表格标题选项()
+        打开("正文")
+        Dim 标题 = ""
+        Dim 脚本 = New 对话框脚本().
+            然后("格式板_修复特殊符号", Sub(f)
+                                      对话框脚本.点击(f, "默认Button")
+                                      对话框脚本.控件(Of CheckBox)(f, "格式板_修复特殊符号1CheckBox").Checked = False
+                                      对话框脚本.控件(Of TextBox)(f, "格式板_修复特殊符号5ASCWTextBox").Text = "9733"
+                                      对话框脚本.点击(f, "OK_Button")
+                                  End Sub)
+        点击(主窗口._formatPanelFixSymbolButton)
+        脚本.确认完成()
+        With Global.My.MySettings.Default
+            Assert.False(.VS_格式板_修复特殊符号1)
+            Assert.True(.VS_格式板_修复特殊符号2)
+            Assert.Equal("9733", .VS_格式板_修复特殊符号5ASCW)
+        End With
+
+        脚本 = New 对话框脚本().
+            然后("预处理_查找或清除分隔符", Sub(f)
+                                         标题 = f.Text
+                                         对话框脚本.点击(f, "默认Button")
+                                         对话框脚本.控件(Of CheckBox)(f, "分页符CheckBox").Checked = False
+                                         对话框脚本.控件(Of CheckBox)(f, "换行符CheckBox").Checked = True
+                                         对话框脚本.点击(f, "OK_Button")
+                                     End Sub)
+        主窗口._clearSeparatorMenu1.PerformClick()
+        脚本.确认完成()
+        Assert.Equal("批量清除分隔符", 标题)
+
+        脚本 = New 对话框脚本().
+            然后("表格工具_表格标题和制表", Sub(f)
+                                         对话框脚本.控件(Of RadioButton)(f, "单位所在栏对齐_前部标题居中RadioButton").Checked = True
+                                         对话框脚本.控件(Of CheckBox)(f, "表格_制表栏CheckBox").Checked = False
+                                         对话框脚本.点击(f, "OK_Button")
+                                     End Sub)
+        主窗口._tableTitleTabMenu.PerformClick()
+        脚本.确认完成()
+
+        For Each 设置 In {SharedState.ClassSettings, 重新加载()}
+            Assert.True(设置.C_企业化设置.分隔符处理_分节符)
+            Assert.False(设置.C_企业化设置.分隔符处理_分页符)
+            Assert.True(设置.C_企业化设置.分隔符处理_换行符)
+            Assert.Equal("标题居中", 设置.C_表格与图形处理.表格单位对齐方式)
+            Assert.False(设置.C_表格与图形处理.Bol_表格制表处理)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub 手动快速处理设置_默认特殊符号确定和取消()
+        打开("正文")
+        Global.My.MySettings.Default.VS_格式板_修复特殊符号4 = True
+        Dim 脚本 = New 对话框脚本().
+            然后("格式_手动快速处理设置", Sub(f)
+                                        对话框脚本.控件(Of TabControl)(f, "TabControl1").SelectedIndex = 1
+                                        对话框脚本.点击(f, "默认特殊符号Button")
+                                        对话框脚本.控件(Of TextBox)(f, "格式板_修复特殊符号2ASCWTextBox").Text = "8230"
+                                        对话框脚本.点击(f, "OK_Button")
+                                    End Sub).
+            然后("格式_手动快速处理设置", Sub(f)
+                                        对话框脚本.控件(Of CheckBox)(f, "格式板_修复特殊符号3CheckBox").Checked = False
+                                        对话框脚本.点击(f, "Cancel_Button")
+                                    End Sub)
+        For i = 1 To 2
+            Using 框 As New 格式_手动快速处理设置
+                框.ShowDialog(主窗口)
+            End Using
+        Next
+        脚本.确认完成()
+        With Global.My.MySettings.Default
+            Assert.False(.VS_格式板_修复特殊符号4)
+            Assert.True(.VS_格式板_修复特殊符号3)
+            Assert.Equal("8230", .VS_格式板_修复特殊符号2ASCW)
+        End With
     End Sub
 
 End Class
