@@ -3,7 +3,8 @@ Namespace TelvaNix
 ''' <summary>
 ''' The main window's controls that open dialogs, and what the main window does with their answers:
 ''' the paragraph layout parameters (save, load, extract, export by SharedState.ParamSaveMode), the
-''' official-document presets, the format panel's special-symbol fix, the separator options, the
+''' official-document presets, the format panel's special-symbol fix, the quick browse bar's
+''' settings, the separator options, the
 ''' table title options and the thesis header/footer job.
 ''' </summary>
 Partial Public Class Main
@@ -27,6 +28,8 @@ Partial Public Class Main
         Me._stepDropDownButton.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me._clearSeparatorMenu1, Me._tableTitleTabMenu, Me._paperHeaderFooterMenu})
         Me._formatPanelFixSymbolButton = New System.Windows.Forms.Button With {.Name = "_formatPanelFixSymbolButton", .Text = "修复特殊符号", .AutoSize = True}
         Me._formatPanelTableLayout.Controls.Add(Me._formatPanelFixSymbolButton)
+        Me._quickBrowseBarButton = New System.Windows.Forms.Button With {.Name = "_quickBrowseBarButton", .Text = "快捷浏览条设置", .AutoSize = True}
+        Me._quickLocateLayout.Controls.Add(Me._quickBrowseBarButton)
         Me._openFileDialogValue = New System.Windows.Forms.OpenFileDialog With {.Filter = "参数文件|*.db3"}
         Me._saveFileDialog = New System.Windows.Forms.SaveFileDialog With {.Filter = "参数文件|*.db3", .DefaultExt = "db3"}
     End Sub
@@ -87,6 +90,16 @@ Partial Public Class Main
 
     Private Sub _formatPanelFixSymbolButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _formatPanelFixSymbolButton.Click
         Dim 框 As New 格式板_修复特殊符号
+        框.ShowDialog(Me)
+        框.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' The settings of the manual tab's quick browse bar (格式_手动快速处理设置: its options are those of
+    ''' WdFlySet's Struct_快捷浏览条定位方式) and of the special-symbol fix.
+    ''' </summary>
+    Private Sub _quickBrowseBarButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _quickBrowseBarButton.Click
+        Dim 框 As New 格式_手动快速处理设置
         框.ShowDialog(Me)
         框.Dispose()
     End Sub

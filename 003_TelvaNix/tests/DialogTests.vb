@@ -317,11 +317,8 @@ Public Class DialogTests
                                         对话框脚本.控件(Of CheckBox)(f, "格式板_修复特殊符号3CheckBox").Checked = False
                                         对话框脚本.点击(f, "Cancel_Button")
                                     End Sub)
-        For i = 1 To 2
-            Using 框 As New 格式_手动快速处理设置
-                框.ShowDialog(主窗口)
-            End Using
-        Next
+        点击(主窗口._quickBrowseBarButton)
+        点击(主窗口._quickBrowseBarButton)
         脚本.确认完成()
         With Global.My.MySettings.Default
             Assert.False(.VS_格式板_修复特殊符号4)
