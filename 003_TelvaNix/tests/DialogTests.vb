@@ -18,11 +18,13 @@ Friend Class 对话框脚本
     Private 计时 As Integer
     Friend 完成步数 As Integer
     Private 错误 As Exception
+    Private 已中止 As Boolean
 
-    ''' <summary>Every step ran, and none threw.</summary>
+    ''' <summary>Every step ran, none threw, and no dialog had to be aborted.</summary>
     Friend Sub 确认完成()
         If 错误 IsNot Nothing Then Throw New Exception("dialog step failed", 错误)
         Assert.Equal(步骤.Count, 完成步数)
+        Assert.False(已中止, "a dialog was left open")
     End Sub
 
     Friend Function 然后(ByVal 窗体类型 As String, ByVal 动作 As Action(Of Form)) As 对话框脚本
@@ -34,6 +36,7 @@ Friend Class 对话框脚本
     Private Sub 定时器_Tick(sender As Object, e As EventArgs) Handles 定时器.Tick
         计时 += 1
         If 计时 > 400 Then
+            已中止 = True
             Dim 打开的 = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).Reverse().ToList()
             If 打开的.Count = 0 Then 定时器.Stop()
             For Each 窗体 In 打开的
@@ -141,7 +144,7 @@ Public Class DialogTests
     Public Sub 段落排版_表格章节页面和批量设置对话框()
         打开("第一章 总则", "正文")
         Dim 章框文字 = ""
-        Dim 上边距 As Decimal
+        Dim 上边距 As Decimal, 主目录 As Boolean
         Dim 脚本 = New 对话框脚本().
             然后("自动排版_段落排版", Sub(f)
                                      对话框脚本.点击(f, "_tableSetupButton")
@@ -149,6 +152,7 @@ Public Class DialogTests
                                      章框文字 = 对话框脚本.控件(Of CheckBox)(f, "中文_第X章CheckBox").Text
                                      对话框脚本.点击(f, "_pageSetupButton")
                                      CType(f, 自动排版_段落排版)._batchEditMenuItem.PerformClick()
+                                     对话框脚本.点击(f, "_tocButton")
                                      f.Close()
                                  End Sub).
             然后("自动排版_表格", Sub(f)
@@ -178,10 +182,17 @@ Public Class DialogTests
                                   对话框脚本.控件(Of CheckBox)(f, "批量设置格式_段前间距CheckBox").Checked = True
                                   对话框脚本.控件(Of NumericUpDown)(f, "段前距_NumericUpDown").Value = 6
                                   对话框脚本.点击(f, "OK_Button")
-                              End Sub)
+                              End Sub).
+            然后("格式_目录", Sub(f)
+                              主目录 = 对话框脚本.控件(Of CheckBox)(f, "插入目录_主目录CheckBox").Checked
+                              对话框脚本.控件(Of CheckBox)(f, "插入目录_主目录CheckBox").Checked = Not 主目录
+                              对话框脚本.点击(f, "Cancel_Button")
+                          End Sub)
         主窗口.参数设置ToolStripMenuItem.PerformClick()
 
         脚本.确认完成()
+        ' Cancel leaves the group as it was
+        Assert.Equal(主目录, SharedState.ClassSettings.C_企业化设置.插入目录_主目录)
         ' the Section save makes the chapter mark's feature text from its recognition characters
         Assert.Equal("篇章×章", 章框文字)
         ' the stand-in's default page: 72 pt top margin
