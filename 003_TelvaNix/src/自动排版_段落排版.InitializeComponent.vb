@@ -76,6 +76,8 @@ Partial Class 自动排版_段落排版
         Me.中文_第X节CheckBox = New System.Windows.Forms.CheckBox With {.Name = "中文_第X节CheckBox", .AutoSize = True}
         Me._paragraphTableLayout.Controls.Add(Me._chineseSectionButton)
         Me._paragraphTableLayout.Controls.Add(Me.中文_第X节CheckBox)
+        Me.正文文本Button = New System.Windows.Forms.Button With {.Name = "正文文本Button", .Text = "正文", .AutoSize = True}
+        Me._paragraphTableLayout.Controls.Add(Me.正文文本Button)
         Me._secondTableLayout = New System.Windows.Forms.TableLayoutPanel With {.Name = "_secondTableLayout", .Dock = DockStyle.Right, .Width = 200, .ColumnCount = 1, .AutoScroll = True}
         Me._footnoteEndnoteButton = New System.Windows.Forms.Button With {.Name = "_footnoteEndnoteButton", .Text = "脚注尾注", .AutoSize = True}
         Me._secondTableLayout.Controls.Add(Me._footnoteEndnoteButton)
