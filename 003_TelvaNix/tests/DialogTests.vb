@@ -1,4 +1,3 @@
-Imports System.Data.SQLite
 Imports App.Workspace
 Imports TelvaNix
 Imports Word = Microsoft.Office.Interop.Word
