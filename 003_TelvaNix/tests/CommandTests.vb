@@ -54,9 +54,21 @@ Public Class CommandTests
         Assert.True(记录 >= 50, 记录 & " commands logged rows")
         Assert.Subset(打开对话框.ToHashSet(), {"字符批量替换", "上下标字符", "表格工具_选中表格或周边段落", "图形统一修正（商务文件）", "图形工具_选中嵌入式图形或周边段落"}.ToHashSet())
     End Sub
-    ''' <summary>The main window's own call of a dialog's answer (ExtractFormats, RunSectionHeaders), then the wait for the controller.</summary>
+    ''' <summary>
+    ''' The dialog that asks for the job, answered as a user does: the paragraph layout parameters'
+    ''' 从文中提取参数 (ExtractFormats), or OK in the thesis header/footer settings (RunSectionHeaders); then
+    ''' the wait for the controller.
+    ''' </summary>
     Private Sub 调用(ByVal 名称 As String)
-        主窗口.GetType().GetMethod(名称, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(主窗口, Nothing)
+        Dim 脚本 As 对话框脚本
+        If 名称 = "ExtractFormats" Then
+            脚本 = New 对话框脚本().然后("自动排版_段落排版", Sub(f) CType(对话框脚本.控件(Of ToolStrip)(f, "_paragraphToolStrip").Items(0), ToolStripDropDownButton).DropDownItems("_extractTemplateMenuItem").PerformClick())
+            主窗口.参数设置ToolStripMenuItem.PerformClick()
+        Else
+            脚本 = New 对话框脚本().然后("自动排版_论文通用页眉页脚处理", Sub(f) 对话框脚本.点击(f, "OK_Button"))
+            主窗口._paperHeaderFooterMenu.PerformClick()
+        End If
+        脚本.确认完成()
         Assert.True(DirectCast(SharedState.ClassSettings.mController, Background.Controller).WaitIdle(20000))
     End Sub
 
