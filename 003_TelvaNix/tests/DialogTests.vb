@@ -209,12 +209,12 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub 段落排版_参数菜单按ParamSaveMode保存输出和加载()
+    Public Sub 段落排版_参数菜单按ParamSaveMode保存输出加载和提取()
         打开("正文")
         Dim 输出文件 = IO.Path.Combine(IO.Path.GetDirectoryName(SharedState.TextValue3), "输出.db3")
         Dim 参数菜单 = Sub(菜单 As String)
                        Dim 脚本 = New 对话框脚本().然后("自动排版_段落排版", Sub(f) CType(对话框脚本.控件(Of ToolStrip)(f, "_paragraphToolStrip").Items(0), ToolStripDropDownButton).DropDownItems(菜单).PerformClick())
-                       If 菜单 <> "_saveParametersMenuItem" Then
+                       If 菜单 = "_outputExampleMenuItem" OrElse 菜单 = "_loadParametersMenuItem" Then
                            脚本.然后("DialogForm", Sub(f) 选文件(If(菜单 = "_outputExampleMenuItem", CType(主窗口._saveFileDialog, FileDialog), 主窗口._openFileDialogValue), 输出文件))
                        End If
                        主窗口.参数设置ToolStripMenuItem.PerformClick()
@@ -235,6 +235,11 @@ Public Class DialogTests
         参数菜单("_loadParametersMenuItem")
         Assert.Equal(33.0F, SharedState.ClassSettings.C_页面设置.A4竖向_页面上边距)
         Assert.Equal(33.0F, 重新加载().C_页面设置.A4竖向_页面上边距)
+        ' extract: the worker takes the document's page setup into the settings
+        SharedState.ClassSettings.W0.Sections(1).PageSetup.TopMargin = 80
+        参数菜单("_extractTemplateMenuItem")
+        Assert.True(DirectCast(SharedState.ClassSettings.mController, Background.Controller).WaitIdle(20000))
+        Assert.Equal(28.2F, SharedState.ClassSettings.C_页面设置.A4竖向_页面上边距)
     End Sub
 
     <Fact>
@@ -310,6 +315,35 @@ Public Class DialogTests
             Assert.Equal("标题居中", 设置.C_表格与图形处理.表格单位对齐方式)
             Assert.False(设置.C_表格与图形处理.Bol_表格制表处理)
         Next
+    End Sub
+
+    <Fact>
+    Public Sub 论文页眉页脚_关键字和页眉页脚开关存入设置()
+        打开("正文")
+        SharedState.ClassSettings.页眉页脚_第1章.页脚设置 = True
+        Dim 章页脚 As Boolean
+        Dim 脚本 = New 对话框脚本().
+            然后("自动排版_论文通用页眉页脚处理", Sub(f)
+                                             章页脚 = 对话框脚本.控件(Of CheckBox)(f, "第X章页脚_是否处理CheckBox").Checked
+                                             对话框脚本.控件(Of TextBox)(f, "首部节1_关键字TextBox").Text = "摘要"
+                                             对话框脚本.控件(Of CheckBox)(f, "首部节1页眉_是否处理CheckBox").Checked = True
+                                             对话框脚本.控件(Of TextBox)(f, "第X章_关键字TextBox").Text = "第*章"
+                                             对话框脚本.控件(Of CheckBox)(f, "尾部节6页脚_是否处理CheckBox").Checked = True
+                                             对话框脚本.点击(f, "OK_Button")
+                                         End Sub)
+        主窗口._paperHeaderFooterMenu.PerformClick()
+        脚本.确认完成()
+        ' OK ran the section job (refused here: the server stand-in answers no rules)
+        Assert.True(DirectCast(SharedState.ClassSettings.mController, Background.Controller).WaitIdle(20000))
+        Assert.Contains(主窗口._gListView1.Items.Cast(Of ListViewItem)(), Function(i) i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Any(Function(x) x.Text.Contains("■■错误0")))
+        Assert.True(章页脚)
+        With SharedState.ClassSettings
+            Assert.Equal("摘要", .页眉页脚_首部节1.关键字)
+            Assert.True(.页眉页脚_首部节1.页眉设置)
+            Assert.Equal("第*章", .页眉页脚_第1章.关键字)
+            Assert.Equal("第*章", .页眉页脚_第2到X章.关键字)
+            Assert.True(.页眉页脚_非特定节尾部.页脚设置)
+        End With
     End Sub
 
     <Fact>
