@@ -20,8 +20,9 @@ Public Class CommandTests
         Dim 控制器 = DirectCast(SharedState.ClassSettings.mController, Background.Controller)
         项.PerformClick()
         Dim 计时 = Stopwatch.StartNew()
+        ' The window's thread does not paint while the worker runs: Mono's drawing library is not safe to
+        ' use from two threads at once (the rows it posts are shown by WaitIdle below).
         Do
-            Application.DoEvents()
             For Each 窗体 As Form In Application.OpenForms.Cast(Of Form).ToList()
                 If 窗体 IsNot 主窗口 AndAlso 窗体.Visible AndAlso 窗体.IsHandleCreated AndAlso 已关.Add(窗体) Then
                     标题.Add(窗体.Text)
