@@ -212,6 +212,9 @@ Public Class DialogTests
     Public Sub 段落排版_参数菜单按ParamSaveMode保存输出加载和提取()
         打开("正文")
         Dim 输出文件 = IO.Path.Combine(IO.Path.GetDirectoryName(SharedState.TextValue3), "输出.db3")
+        ' the file dialogs open on the test's folder, not on the folder Mono's dialog remembers from other runs
+        主窗口._saveFileDialog.InitialDirectory = 目录
+        主窗口._openFileDialogValue.InitialDirectory = 目录
         Dim 参数菜单 = Sub(菜单 As String)
                        Dim 脚本 = New 对话框脚本().然后("自动排版_段落排版", Sub(f) CType(对话框脚本.控件(Of ToolStrip)(f, "_paragraphToolStrip").Items(0), ToolStripDropDownButton).DropDownItems(菜单).PerformClick())
                        If 菜单 = "_outputExampleMenuItem" OrElse 菜单 = "_loadParametersMenuItem" Then
