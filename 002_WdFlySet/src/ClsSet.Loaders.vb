@@ -232,12 +232,22 @@ Partial Public Class ClsSet
                 Next
             End Using
         End Using
+        DB3读取全部参数(dir)
+        DB3保存全部参数(dir)
+    End Sub
+
+    ''' <summary>Reads every settings group and every preset from the config file at dir.</summary>
+    Public Sub DB3读取全部参数(ByVal dir As String)
         DB3读取参数_企业化设置(dir)
         DB3读取参数_章与节(dir, Me)
         DB3读取参数_工具(dir)
         DB3读取参数_页面设置(dir)
         DB3读取参数_表格与图形(dir)
         最快DB3所有字体段落格式加载(dir)
+    End Sub
+
+    ''' <summary>Writes every settings group and every preset into the config file at dir.</summary>
+    Public Sub DB3保存全部参数(ByVal dir As String)
         DB3保存参数_企业化设置(dir)
         DB3保存参数_章与节(dir)
         DB3保存参数_工具(dir)

@@ -46,40 +46,17 @@ Partial Public Class Main
         If 结果 <> DialogResult.Retry Then Exit Sub
         Select Case SharedState.ParamSaveMode
             Case WdFlySet.E_参数保存方式.保存
-                保存全部参数(SharedState.TextValue3)
+                SharedState.ClassSettings.DB3保存全部参数(SharedState.TextValue3)
             Case WdFlySet.E_参数保存方式.加载
                 If _openFileDialogValue.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
-                加载全部参数(_openFileDialogValue.FileName)
-                保存全部参数(SharedState.TextValue3)
+                SharedState.ClassSettings.DB3读取全部参数(_openFileDialogValue.FileName)
+                SharedState.ClassSettings.DB3保存全部参数(SharedState.TextValue3)
             Case WdFlySet.E_参数保存方式.提取
                 ExtractFormats()
             Case WdFlySet.E_参数保存方式.输出
                 If _saveFileDialog.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
-                保存全部参数(_saveFileDialog.FileName)
+                SharedState.ClassSettings.DB3保存全部参数(_saveFileDialog.FileName)
         End Select
-    End Sub
-
-    ''' <summary>Every settings group and preset, saved through ClsSet's DB3 methods.</summary>
-    Private Sub 保存全部参数(ByVal 路径 As String)
-        With SharedState.ClassSettings
-            .DB3保存参数_企业化设置(路径)
-            .DB3保存参数_章与节(路径)
-            .DB3保存参数_工具(路径)
-            .DB3保存参数_页面设置(路径)
-            .DB3保存参数_表格与图形(路径)
-            .DB3所有字体段落格式保存(路径)
-        End With
-    End Sub
-
-    Private Sub 加载全部参数(ByVal 路径 As String)
-        With SharedState.ClassSettings
-            .DB3读取参数_企业化设置(路径)
-            .DB3读取参数_章与节(路径, SharedState.ClassSettings)
-            .DB3读取参数_工具(路径)
-            .DB3读取参数_页面设置(路径)
-            .DB3读取参数_表格与图形(路径)
-            .最快DB3所有字体段落格式加载(路径)
-        End With
     End Sub
 
     Private Sub _officeParamMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _officeParamMenu.Click

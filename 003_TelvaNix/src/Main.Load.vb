@@ -44,12 +44,7 @@ Partial Public Class Main
             .mController = _backgroundController
             If String.IsNullOrEmpty(SharedState.TextValue3) Then SharedState.TextValue3 = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "config.db3")
             .DB3创建默认配置(SharedState.TextValue3)
-            .DB3读取参数_企业化设置(SharedState.TextValue3)
-            .DB3读取参数_章与节(SharedState.TextValue3, SharedState.ClassSettings)
-            .DB3读取参数_工具(SharedState.TextValue3)
-            .DB3读取参数_页面设置(SharedState.TextValue3)
-            .DB3读取参数_表格与图形(SharedState.TextValue3)
-            .最快DB3所有字体段落格式加载(SharedState.TextValue3)
+            .DB3读取全部参数(SharedState.TextValue3)
         End With
 
         图形裁剪尺寸NumericUpDown.Value = Convert.ToDecimal(My.Settings.VS_格式快速设置_图形裁剪尺寸)

@@ -92,11 +92,7 @@ Public Class DialogTests
     Private Shared Function 重新加载(Optional ByVal 文件 As String = Nothing) As WdFlySet.ClsSet
         Dim 路径 = If(文件, SharedState.TextValue3)
         Dim 设置 As New WdFlySet.ClsSet With {.mController = New 空控制器}
-        设置.DB3读取参数_企业化设置(路径)
-        设置.DB3读取参数_章与节(路径, 设置)
-        设置.DB3读取参数_页面设置(路径)
-        设置.DB3读取参数_表格与图形(路径)
-        设置.最快DB3所有字体段落格式加载(路径)
+        设置.DB3读取全部参数(路径)
         Return 设置
     End Function
 
