@@ -4,68 +4,18 @@ Partial Class 公文_文件模板
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Each button makes its official-document preset the current format and opens the font and
-    ''' paragraph dialog on it, as the custom heading buttons do; its box, where there is one, then
-    ''' shows the preset's font, colour, feature text and state.
+    ''' Each button makes its official-document preset (the field of ClsSet that the button names) the
+    ''' current format and opens the font and paragraph dialog on it, as the custom heading buttons do;
+    ''' its box, where there is one, then shows the preset's font, colour, feature text and state.
     ''' </summary>
-    Private Sub 公文_正文文本Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 公文_正文文本Button.Click
-        SharedState.ClassSettings.Public_当前使用的格式 = SharedState.ClassSettings.公文_正文文本
-        Dim Cls As New WdFlySet.ClsStyle
-        Cls.字体和段落格式(SharedState.ClassSettings, SharedState.TextValue3)
-        显示格式(公文_正文文本CheckBox)
-    End Sub
-    Private Sub 公文_密级Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 公文_密级Button.Click
-        SharedState.ClassSettings.Public_当前使用的格式 = SharedState.ClassSettings.公文_密级
-        Dim Cls As New WdFlySet.ClsStyle
-        Cls.字体和段落格式(SharedState.ClassSettings, SharedState.TextValue3)
-        显示格式(公文_密级CheckBox)
-    End Sub
-    Private Sub 公文_发文机关Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 公文_发文机关Button.Click
-        SharedState.ClassSettings.Public_当前使用的格式 = SharedState.ClassSettings.公文_发文机关
-        Dim Cls As New WdFlySet.ClsStyle
-        Cls.字体和段落格式(SharedState.ClassSettings, SharedState.TextValue3)
-        显示格式(公文_发文机关CheckBox)
-    End Sub
-    Private Sub 公文_文件标题Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 公文_文件标题Button.Click
-        SharedState.ClassSettings.Public_当前使用的格式 = SharedState.ClassSettings.公文_文件标题
-        Dim Cls As New WdFlySet.ClsStyle
-        Cls.字体和段落格式(SharedState.ClassSettings, SharedState.TextValue3)
-        显示格式(公文_文件标题CheckBox)
-    End Sub
-    Private Sub 公文_主送单位Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 公文_主送单位Button.Click
-        SharedState.ClassSettings.Public_当前使用的格式 = SharedState.ClassSettings.公文_主送单位
-        Dim Cls As New WdFlySet.ClsStyle
-        Cls.字体和段落格式(SharedState.ClassSettings, SharedState.TextValue3)
-        显示格式(公文_主送单位CheckBox)
-    End Sub
-    Private Sub 公文_摘要Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 公文_摘要Button.Click
-        SharedState.ClassSettings.Public_当前使用的格式 = SharedState.ClassSettings.公文_摘要
-        Dim Cls As New WdFlySet.ClsStyle
-        Cls.字体和段落格式(SharedState.ClassSettings, SharedState.TextValue3)
-        显示格式(公文_摘要CheckBox)
-    End Sub
-    Private Sub 公文_中文一二三Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 公文_中文一二三Button.Click
-        SharedState.ClassSettings.Public_当前使用的格式 = SharedState.ClassSettings.公文_中文一二三
-        Dim Cls As New WdFlySet.ClsStyle
-        Cls.字体和段落格式(SharedState.ClassSettings, SharedState.TextValue3)
-        显示格式(公文_中文一二三CheckBox)
-    End Sub
-    Private Sub 公文_数字123Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 公文_数字123Button.Click
-        SharedState.ClassSettings.Public_当前使用的格式 = SharedState.ClassSettings.公文_数字123
-        Dim Cls As New WdFlySet.ClsStyle
-        Cls.字体和段落格式(SharedState.ClassSettings, SharedState.TextValue3)
-        显示格式(公文_数字123CheckBox)
-    End Sub
-    Private Sub 公文_数字括号123Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 公文_数字括号123Button.Click
-        SharedState.ClassSettings.Public_当前使用的格式 = SharedState.ClassSettings.公文_数字括号123
-        Dim Cls As New WdFlySet.ClsStyle
-        Cls.字体和段落格式(SharedState.ClassSettings, SharedState.TextValue3)
-    End Sub
-    Private Sub 公文_附件目录Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 公文_附件目录Button.Click
-        SharedState.ClassSettings.Public_当前使用的格式 = SharedState.ClassSettings.公文_附件目录
-        Dim Cls As New WdFlySet.ClsStyle
-        Cls.字体和段落格式(SharedState.ClassSettings, SharedState.TextValue3)
-        显示格式(公文_附件目录CheckBox)
+    Private Sub 公文预设Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _
+        公文_正文文本Button.Click, 公文_密级Button.Click, 公文_发文机关Button.Click, 公文_文件标题Button.Click,
+        公文_主送单位Button.Click, 公文_摘要Button.Click,
+        公文_中文一二三Button.Click, 公文_数字123Button.Click, 公文_数字括号123Button.Click, 公文_附件目录Button.Click
+        Dim 预设 As String = CType(sender, Button).Name.Replace("Button", "")
+        预设格式对话框.打开预设(预设)
+        Dim 框 = Controls.Find(预设 & "CheckBox", True)
+        If 框.Length > 0 Then 显示格式(CType(框(0), CheckBox))
     End Sub
 
     Private Sub 显示格式(ByVal 框 As CheckBox)

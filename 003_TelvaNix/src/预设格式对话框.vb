@@ -14,7 +14,7 @@ Public Class 预设格式对话框
     Friend WithEvents OK_Button As System.Windows.Forms.Button
     Friend WithEvents Cancel_Button As System.Windows.Forms.Button
     Private ReadOnly 参数组 As String
-    Private ReadOnly 参数字段 As New List(Of FieldInfo)
+    Private ReadOnly 参数控件 As New List(Of Control)
 
     ''' <param name="参数组1">The name of a ClsSet settings group (a field such as C_表格与图形处理), or Nothing.</param>
     ''' <param name="字段条件">Which of the group's fields the dialog shows, by name; all when Nothing.</param>
@@ -51,7 +51,7 @@ Public Class 预设格式对话框
                     面板.Controls.Add(行)
                 End If
                 控件.Tag = 字段
-                参数字段.Add(字段)
+                参数控件.Add(控件)
             Next
         End If
         OK_Button = New Button With {.Name = "OK_Button", .Text = "确定", .DialogResult = DialogResult.None}
@@ -71,10 +71,13 @@ Public Class 预设格式对话框
         Text = 标题
     End Sub
 
-    ''' <summary>Makes the button's preset the current format and opens ClsStyle on it.</summary>
     Private Sub 预设Button_Click(ByVal sender As Object, ByVal e As EventArgs)
-        Dim 预设字段 = GetType(WdFlySet.ClsSet).GetField(CStr(CType(sender, Button).Tag))
-        SharedState.ClassSettings.Public_当前使用的格式 = 预设字段.GetValue(SharedState.ClassSettings)
+        打开预设(CStr(CType(sender, Button).Tag))
+    End Sub
+
+    ''' <summary>Makes the ClsSet preset of that name the current format and opens ClsStyle on it.</summary>
+    Friend Shared Sub 打开预设(ByVal 预设 As String)
+        SharedState.ClassSettings.Public_当前使用的格式 = GetType(WdFlySet.ClsSet).GetField(预设).GetValue(SharedState.ClassSettings)
         Dim Cls As New WdFlySet.ClsStyle
         Cls.字体和段落格式(SharedState.ClassSettings, SharedState.TextValue3)
     End Sub
@@ -85,8 +88,8 @@ Public Class 预设格式对话框
             ' Held as ValueType: a boxed structure in an Object variable is copied when passed on, so
             ' SetValue would change the copy.
             Dim 组 As ValueType = 组字段.GetValue(SharedState.ClassSettings)
-            For Each 字段 In 参数字段
-                Dim 控件 = Controls.Find(字段.Name & If(字段.FieldType Is GetType(Boolean), "CheckBox", If(字段.FieldType Is GetType(String), "TextBox", "NumericUpDown")), True)(0)
+            For Each 控件 In 参数控件
+                Dim 字段 = CType(控件.Tag, FieldInfo)
                 If TypeOf 控件 Is CheckBox Then
                     字段.SetValue(组, CType(控件, CheckBox).Checked)
                 ElseIf TypeOf 控件 Is TextBox Then
