@@ -16,7 +16,15 @@ Namespace Background
         Private _busy As Integer
 
         Public Property Worker As IWorker
+        ''' <summary>True while a command runs and not cancelled; the settings' Chk_Run, which the jobs' loops read, follows it.</summary>
         Public Property Running As Boolean Implements IController.Running
+            Get
+                Return App.Workspace.SharedState.ClassSettings.Chk_Run
+            End Get
+            Set(ByVal value As Boolean)
+                App.Workspace.SharedState.ClassSettings.Chk_Run = value
+            End Set
+        End Property
 
         Public Sub New(ByVal client As IClient)
             _client = client

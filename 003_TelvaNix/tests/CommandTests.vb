@@ -55,6 +55,15 @@ Public Class CommandTests
         Assert.True(记录 >= 50, 记录 & " commands logged rows")
         Assert.Subset(打开对话框.ToHashSet(), {"字符批量替换", "上下标字符", "表格工具_选中表格或周边段落", "图形统一修正（商务文件）", "图形工具_选中嵌入式图形或周边段落"}.ToHashSet())
     End Sub
+    <Fact>
+    Public Sub Picture_conversions_run_while_the_controller_runs_them()
+        Dim 文档 = 打开("图一{{pic 100 80}}", "图二{{pic 60 40}}")
+        运行(主窗口._inlineToFloatingMenu)
+        Assert.Equal({0, 2}, {文档.InlineShapes.Count, 文档.Shapes.Count})
+        运行(主窗口._floatingToInlineMenu1)
+        Assert.Equal({2, 0}, {文档.InlineShapes.Count, 文档.Shapes.Count})
+        Assert.False(SharedState.ClassSettings.Chk_Run)
+    End Sub
     ''' <summary>
     ''' The dialog that asks for the job, answered as a user does: the paragraph layout parameters'
     ''' 从文中提取参数 (ExtractFormats), or OK in the thesis header/footer settings (RunSectionHeaders); then
