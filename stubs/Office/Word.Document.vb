@@ -478,7 +478,8 @@ Namespace Microsoft.Office.Interop.Word
                            Optional AddToRecentFiles As Object = Nothing, Optional WritePassword As Object = Nothing, Optional ReadOnlyRecommended As Object = Nothing,
                            Optional EmbedTrueTypeFonts As Object = Nothing, Optional SaveNativePictureFormat As Object = Nothing, Optional SaveFormsData As Object = Nothing,
                            Optional SaveAsAOCELetter As Object = Nothing, Optional Encoding As Object = Nothing)
-            SaveAs(FileName, FileFormat)
+            ' a PDF is an export, as in Word: the file is written and the document keeps its own file
+            If FileFormat IsNot Nothing AndAlso CInt(FileFormat) = WdSaveFormat.wdFormatPDF Then ExportAsFixedFormat(CStr(FileName), WdExportFormat.wdExportFormatPDF) Else SaveAs(FileName, FileFormat)
         End Sub
 
         ''' <summary>Saves when asked (wdSaveChanges), dumps, and takes the document out of the application.</summary>
