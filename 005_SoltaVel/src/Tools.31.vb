@@ -9,9 +9,9 @@ Partial Public Class Tools
     Private Sub Tools_批量处理_批量存为PDF()
         开启Word提示()
         Try
-            ' This keeps the path up to and including the last backslash, e.g. "C:\a\b.docx" gives
-            ' "C:\a\".
-            Dim savepath As String = Mid(WFS.Str_文件队列(0), 1, InStrRev(WFS.Str_文件队列(0), "\"))
+            ' This keeps the path up to and including the last backslash or slash, e.g. "C:\a\b.docx"
+            ' gives "C:\a\" and "/home/a/b.docx" "/home/a/".
+            Dim savepath As String = Mid(WFS.Str_文件队列(0), 1, InStrRev(Replace(WFS.Str_文件队列(0), "/", "\"), "\"))
             WFS.mController.SetPercent(0)
             WFS.mController.批量处理ListView(WFS.Cout_BAT, "批量转PDF", "", "转换后文件位于第一个文件所在文件夹下", savepath, 11, WFS.Col_默认颜色)
             Dim i, LastDot As Integer
@@ -73,7 +73,7 @@ Partial Public Class Tools
     Private Sub Tools_批量处理_合并多个文档()
         开启Word提示()
         Try
-            Dim savepath As String = Mid(WFS.Str_文件队列(0), 1, InStrRev(WFS.Str_文件队列(0), "\"))
+            Dim savepath As String = Mid(WFS.Str_文件队列(0), 1, InStrRev(Replace(WFS.Str_文件队列(0), "/", "\"), "\"))
             WFS.oWORD.Visible = True
             WFS.oWORD.DisplayAlerts = -1
             WFS.oWORD.Application.ScreenUpdating = True
