@@ -6,7 +6,7 @@ Namespace TelvaNix
 ''' The main window's command controls: each menu item the designer declares for a command of the worker
 ''' is made here in its drop-down and runs that command through the controller (Background.Controller)
 ''' on the worker the window owns; the one-click item runs the one-click processing, the stop controls
-''' cancel the running command. ExtractFormats and RunSectionHeaders run the extraction and the section
+''' cancel the running command, the batch tab's 选择文件 fills the batch commands' file queue. ExtractFormats and RunSectionHeaders run the extraction and the section
 ''' header job for the dialogs that ask for them (Main.Dialogs.vb).
 ''' </summary>
 Partial Public Class Main
@@ -87,6 +87,10 @@ Partial Public Class Main
         命令项(_printMenu, NameOf(_printMenu), "打印", _batchOperationDropDown, Sub(w) w.Tools_批量处理_打印())
         命令项(_signatureMenu, NameOf(_signatureMenu), "签名", _batchOperationDropDown, Sub(w) w.Tools_批量处理_签名())
         命令项(_encryptMenu, NameOf(_encryptMenu), "加密", _batchOperationDropDown, Sub(w) w.Tools_批量处理_加密())
+        ' the batch tab's 选择文件: the files the batch commands run over
+        _selectFileDropDown = New System.Windows.Forms.ToolStripButton With {.Name = NameOf(_selectFileDropDown), .Text = "选择文件"}
+        _batchToolStrip.Items.Insert(0, _selectFileDropDown)
+        _openFileDialog = New System.Windows.Forms.OpenFileDialog With {.Multiselect = True, .Filter = "Word 文档|*.doc;*.docx|所有文件|*.*"}
 
         ' the object browser: each item browses the objects of its kind (SharedState.AnyObjectType)
         For Each 项 In {浏览项(_sectionMenu, NameOf(_sectionMenu), "节", E_任意对象.节Section),
@@ -129,6 +133,14 @@ Partial Public Class Main
         _docListLayout.Controls.Add(_stopProcessButton)
         AddHandler _stopProcessMenu.Click, AddressOf 中止
         AddHandler _stopProcessButton.Click, AddressOf 中止
+    End Sub
+
+    ''' <summary>选择文件: the documents chosen, in order, become the file queue (Str_文件队列) listed in the batch tab.</summary>
+    Private Sub _selectFileDropDown_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _selectFileDropDown.Click
+        If _openFileDialog.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+        SharedState.ClassSettings.Str_文件队列 = _openFileDialog.FileNames
+        _batchDocListView.Items.Clear()
+        _batchDocListView.Items.AddRange(_openFileDialog.FileNames.Select(Function(f) New ListViewItem(f)).ToArray())
     End Sub
 
     ''' <summary>Makes a sub-menu in its drop-down (once: the other Initialize parts may use it too).</summary>

@@ -55,6 +55,26 @@ Public Class CommandTests
         Assert.True(记录 >= 50, 记录 & " commands logged rows")
         Assert.Subset(打开对话框.ToHashSet(), {"字符批量替换", "上下标字符", "表格工具_选中表格或周边段落", "图形统一修正（商务文件）", "图形工具_选中嵌入式图形或周边段落"}.ToHashSet())
     End Sub
+    <Fact>
+    Public Sub Select_files_fills_the_queue_a_batch_command_runs_over()
+        打开("主文档")
+        File.WriteAllText(Path.Combine(目录, "甲.txt"), "甲文件")
+        File.WriteAllText(Path.Combine(目录, "乙.txt"), "乙文件")
+        主窗口._openFileDialog.InitialDirectory = 目录
+        ' two documents chosen (in this order), then a cancelled dialog
+        For Each 应答 In New Action(Of Form)() {Sub(f) DialogTests.选文件(主窗口._openFileDialog, """乙.txt"" ""甲.txt"""), Sub(f) f.Close()}
+            Dim 脚本 = New 对话框脚本().然后("DialogForm", 应答)
+            主窗口._selectFileDropDown.PerformClick()
+            脚本.确认完成()
+        Next
+        Dim 队列 = {Path.Combine(目录, "乙.txt"), Path.Combine(目录, "甲.txt")}
+        Assert.Equal(队列, SharedState.ClassSettings.Str_文件队列)
+        Assert.Equal(队列, 主窗口._batchDocListView.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+        ' the merged document is written into the first file's folder
+        运行(主窗口._mergeDocumentMenu)
+        Assert.Matches("^乙文件\s+<section>\s+甲文件\s*$", File.ReadAllText(Path.Combine(目录, "合并后_乙.txt")))
+    End Sub
+
     ''' <summary>
     ''' The dialog that asks for the job, answered as a user does: the paragraph layout parameters'
     ''' 从文中提取参数 (ExtractFormats), or OK in the thesis header/footer settings (RunSectionHeaders); then

@@ -97,7 +97,7 @@ Public Class DialogTests
     End Function
 
     ''' <summary>Types the file name into the main window's file dialog (Mono's own form) and confirms it.</summary>
-    Private Shared Sub 选文件(ByVal 对话框 As FileDialog, ByVal 文件 As String)
+    Friend Shared Sub 选文件(ByVal 对话框 As FileDialog, ByVal 文件 As String)
         Dim 字段 = Function(名称 As String) GetType(FileDialog).GetField(名称, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(对话框)
         CType(字段("fileNameComboBox"), ComboBox).Text = 文件
         CType(字段("openSaveButton"), Button).PerformClick()

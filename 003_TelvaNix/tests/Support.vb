@@ -50,6 +50,7 @@ Public MustInherit Class 程序测试
         SharedState.TextValue3 = Path.Combine(目录, "config.db3")
         SharedState.ClassSettings.C_用户 = New WdFlySet.Struct_User
         SharedState.ClassSettings.Chk_Run = False
+        SharedState.ClassSettings.Str_文件队列 = Nothing
     End Sub
 
     ''' <summary>Writes the document (one paragraph per line) and opens the main window on it.</summary>
