@@ -55,18 +55,24 @@ Public Class 选项对话框工具测试
 
     <Fact>
     Public Sub 上下标处理_列出的字符改为上标和下标()
-        Dim 文档 = 打开("面积10m2，排放CO2。")
+        Dim 文档 = 打开("面积10m2，排放CO2，压力5PA。")
+        ' a field's code is not seen while field codes are hidden, as in Word: its PAGE stays
+        文档.Fields.Add(文档.Range(0, 0), Word.WdFieldType.wdFieldPage)
         Dim 应答 As New 对话框应答(Sub(f)
                                   勾(f, "上标字符CheckBox", True) : 勾(f, "下标字符CheckBox", True)
-                                  勾(f, "固定格式CheckBox", False) : 勾(f, "专用文件处理CheckBox", False) : 勾(f, "统一单位符号CheckBox", False)
+                                  勾(f, "固定格式CheckBox", False) : 勾(f, "专用文件处理CheckBox", False) : 勾(f, "统一单位符号CheckBox", True)
+                                  对话框应答.控件(Of ComboBox)(f, "统一单位符号ComboBox").Text = "Pa"
                                   对话框应答.控件(Of ComboBox)(f, "上标字符ComboBox").Text = "m2"
                                   对话框应答.控件(Of ComboBox)(f, "下标字符ComboBox").Text = "CO2"
                               End Sub)
         工具.INIT_Tools_专用工具_上下标处理(WFS)
         Assert.True(应答.已应答)
-        Assert.Equal(-1, 文档.Range(5, 6).Font.Superscript)
-        Assert.Equal(-1, 文档.Range(11, 12).Font.Subscript)
-        Assert.Equal(0, 文档.Range(4, 5).Font.Superscript)
+        Dim 正文起点 = 文档.Fields(1).Result.End + 1
+        Assert.Equal(-1, 文档.Range(正文起点 + 5, 正文起点 + 6).Font.Superscript)
+        Assert.Equal(-1, 文档.Range(正文起点 + 11, 正文起点 + 12).Font.Subscript)
+        Assert.Equal(0, 文档.Range(正文起点 + 4, 正文起点 + 5).Font.Superscript)
+        Assert.Equal("PAGE", 文档.Fields(1).Code.Text.Trim())
+        Assert.EndsWith("5Pa。" & vbCr, 正文)
     End Sub
 
     <Fact>

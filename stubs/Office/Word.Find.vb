@@ -235,21 +235,49 @@ Namespace Microsoft.Office.Interop.Word
                 End While
                 Return
             End If
-            Dim re = Pattern(), pos = a
-            While pos <= b
-                Dim m = re.Match(text, pos, b - pos)
+            Dim at = Shown(story, text)
+            Dim re = Pattern(), pos = ShownIndex(at, a), lim = ShownIndex(at, b)
+            While pos <= lim
+                Dim m = re.Match(text, pos, lim - pos)
                 If Not m.Success Then Return
                 If m.Length = 0 Then
                     pos = m.Index + 1
                     Continue While
                 End If
-                If Enumerable.Range(m.Index, m.Length).All(Function(k) CharOk(story, k)) Then
-                    Yield Tuple.Create(m.Index, m.Index + m.Length, m)
+                If Enumerable.Range(m.Index, m.Length).All(Function(k) CharOk(story, If(at Is Nothing, k, at(k)))) Then
+                    If at Is Nothing Then Yield Tuple.Create(m.Index, m.Index + m.Length, m) Else Yield Tuple.Create(at(m.Index), at(m.Index + m.Length - 1) + 1, m)
                     pos = m.Index + m.Length
                 Else
                     pos = m.Index + 1
                 End If
             End While
+        End Function
+
+        ''' <summary>While the document's field codes are hidden (Word's default), Find sees the text as Word shows it: text becomes
+        ''' the story's text less the codes of its fields (their marks stay, so ^d finds a field), and the result gives each
+        ''' character shown its position in the story; Nothing where the text is searched as it stands.</summary>
+        Private Shared Function Shown(story As Story, ByRef text As String) As List(Of Integer)
+            If text.IndexOf(ChrW(19)) < 0 OrElse (story.Document IsNot Nothing AndAlso story.Document.ActiveWindow.View.ShowFieldCodes) Then Return Nothing
+            Dim at As New List(Of Integer), sb As New StringBuilder, fields As New Stack(Of Boolean), codes = 0
+            For i = 0 To text.Length - 1
+                Select Case text(i)
+                    Case ChrW(19) : fields.Push(True) : codes += 1
+                    Case ChrW(20) : If fields.Count > 0 AndAlso fields.Pop() Then codes -= 1
+                        fields.Push(False)
+                    Case ChrW(21) : If fields.Count > 0 AndAlso fields.Pop() Then codes -= 1
+                End Select
+                ' a field's own marks are shown where no outer field's code holds them
+                If codes = 0 OrElse (text(i) = ChrW(19) AndAlso codes = 1) Then at.Add(i) : sb.Append(text(i))
+            Next
+            text = sb.ToString()
+            Return at
+        End Function
+
+        ''' <summary>The index in the shown text of the first character shown at or after the story position.</summary>
+        Private Shared Function ShownIndex(at As List(Of Integer), position As Integer) As Integer
+            If at Is Nothing Then Return position
+            Dim k = at.BinarySearch(position)
+            Return If(k < 0, Not k, k)
         End Function
 
         ''' <summary>The spans searched, in order: the owner range, or from a collapsed owner to the story's end (start when backward),
