@@ -242,6 +242,43 @@ Public Class DialogTests
     End Sub
 
     <Fact>
+    Public Sub 字母和圈字_每个预设按钮的格式存入配置()
+        打开("正文")
+        Dim 预设 As New List(Of String)
+        Dim 脚本 As New 对话框脚本
+        脚本.然后("自动排版_段落排版", Sub(f)
+                                     对话框脚本.点击(f, "_letterCircleButton")
+                                     f.Close()
+                                 End Sub).
+            然后("格式_字母和圈字", Sub(f)
+                                  Dim 按钮 = 预设按钮(f)
+                                  For Each 名称 In 按钮.Select(Function(b) CStr(b.Tag))
+                                      预设.Add(名称)
+                                      脚本.然后("ClsStyle", Sub(s) 对话框脚本.改特征字符(s, "改" & 名称))
+                                  Next
+                                  按钮.ForEach(Sub(b) b.PerformClick())
+                                  f.Close()
+                              End Sub)
+        主窗口.参数设置ToolStripMenuItem.PerformClick()
+
+        脚本.确认完成()
+        Assert.Equal(6, 预设.Count)
+        Dim 设置 = 重新加载()
+        For Each 名称 In 预设
+            Assert.Equal("改" & 名称, CType(GetType(WdFlySet.ClsSet).GetField(名称).GetValue(设置), WdFlySet.Struct_自定义格式).Str_特征字符串)
+        Next
+    End Sub
+
+    ''' <summary>The buttons of a preset dialog that open a preset (their Tag names it).</summary>
+    Private Shared Function 预设按钮(ByVal 控件 As Control) As List(Of Button)
+        Dim 结果 = 控件.Controls.OfType(Of Button).Where(Function(b) b.Tag IsNot Nothing).ToList()
+        For Each 子 As Control In 控件.Controls
+            结果.AddRange(预设按钮(子))
+        Next
+        Return 结果
+    End Function
+
+    <Fact>
     Public Sub 公文参数_预设按钮打开格式对话框()
         打开("正文")
         Dim 密级框文字 = ""
