@@ -318,7 +318,10 @@ Partial Public Class ClsStyle
         End If
     End Sub
 
-    Private Sub 复制TabPage_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 复制转移TabPage.Enter
+    ' Runs once each time the page is entered (selected): Mono raises the page's Enter again whenever focus moves inside it,
+    ' which set the style picked in 选定样式ComboBox back before 从样式导入 read it.
+    Private Sub 复制TabPage_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 格式设置TabControl.Selected
+        If 格式设置TabControl.SelectedTab IsNot 复制转移TabPage Then Exit Sub
         自定义13Button.Font = WFS.自定义13.Font_中文字体
         自定义13Button.ForeColor = WFS.自定义13.Color_颜色
         自定义14Button.Font = WFS.自定义14.Font_中文字体

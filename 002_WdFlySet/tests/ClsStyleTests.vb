@@ -130,7 +130,10 @@ Public Class ClsStyleTests
                            控件(Of ComboBox)(f, "左缩进ComboBox").Text & 控件(Of NumericUpDown)(f, "左缩进NumericUpDown").Value
                   控件(Of ComboBox)(f, "选定样式ComboBox").Text = "Wd_中文_一二三"
                   控件(Of Button)(f, "复制到样式Button").PerformClick()
+                  控件(Of ComboBox)(f, "选定样式ComboBox").Focus()
                   控件(Of ComboBox)(f, "选定样式ComboBox").Text = "标题 2"
+                  ' focus moving inside the page (Mono raises the page's Enter again) keeps the style picked
+                  控件(Of Button)(f, "从样式导入Button").Focus()
                   控件(Of Button)(f, "从样式导入Button").PerformClick()
                   标题2导入后 = 控件(Of Com.Windows.Forms.FontPicker)(f, "中文字体FontPicker").Value.Size & "|" &
                                控件(Of ComboBox)(f, "大纲级别ComboBox").Text
