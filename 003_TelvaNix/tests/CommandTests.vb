@@ -123,13 +123,13 @@ Public Class CommandTests
         Finally
             StringTable.Lookup.SetFlag(3384, False)
         End Try
-        Dim 步骤 = 行(主窗口._gListView1).Where(Function(r) r.StartsWith("[60094]")).Select(Function(r) r.Split("|"c)(2) & r.Split("|"c)(3)).ToList()
-        ' each numbered step logs whether it ran ([272834]) or was skipped ([272848]), in order
-        Assert.Equal("[272848]1[114720]20[152738]", 步骤(0))
-        Assert.Equal("[272834]6[114720]20[69220]", 步骤(5))
-        Assert.Equal("[272834]8[114720]20[69638]", 步骤(7))
-        Assert.Equal("[272834]12[114720]20[273372]", 步骤(11))
-        Assert.Equal(5, 步骤.Where(Function(r) r.StartsWith("[272834]")).Count())
+        Dim 步骤 = 行(主窗口._gListView1).Where(Function(r) r.StartsWith("ID60094")).Select(Function(r) r.Split("|"c)(2) & r.Split("|"c)(3)).ToList()
+        ' each numbered step logs whether it ran (ID272834) or was skipped (ID272848), in order
+        Assert.Equal("ID272848" & "1" & "ID114720" & "20" & "ID152738", 步骤(0))
+        Assert.Equal("ID272834" & "6" & "ID114720" & "20" & "ID69220", 步骤(5))
+        Assert.Equal("ID272834" & "8" & "ID114720" & "20" & "ID69638", 步骤(7))
+        Assert.Equal("ID272834" & "12" & "ID114720" & "20" & "ID273372", 步骤(11))
+        Assert.Equal(5, 步骤.Where(Function(r) r.StartsWith("ID272834")).Count())
         Assert.Equal(0, 文档.Hyperlinks.Count)
         ' leading spaces trimmed; the contents (its headings with their pages) after a new 目录 paragraph
         Assert.Equal("目录" & vbCr & "第一章" & vbTab & "1" & vbCr & "正文链接内容。" & vbCr & "前导空格" & vbCr & "第一章" & vbCr, 文档.Content.Text)
@@ -163,7 +163,7 @@ Public Class CommandTests
         Finally
             StringTable.Lookup.SetFlag(3384, False)
         End Try
-        Dim 步骤 = 行(主窗口._gListView1).Where(Function(r) r.StartsWith("[60094]")).ToList()
+        Dim 步骤 = 行(主窗口._gListView1).Where(Function(r) r.StartsWith("ID60094")).ToList()
         Assert.Equal(2, 步骤.Count)
         Assert.Equal(1, 文档.Comments.Count)
         Assert.Equal("已中止", 主窗口._mainStatusLabel.Text)
@@ -171,7 +171,7 @@ Public Class CommandTests
 
     <Fact>
     Public Sub Extraction_takes_page_setup_and_heading_formats_into_the_settings()
-        Dim 文档 = 打开("<header>页眉文字", "第一章 总则", "表1 名称", "正文内容。")
+        Dim 文档 = 打开("<header>页眉文字", "第一章 总则", "表1 名称", "1.2 范围", "正文内容。")
         文档.Sections(1).PageSetup.TopMargin = 80
         文档.Sections(1).Headers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).Range.Font.Size = 9
         文档.Paragraphs(2).Range.Font.Size = 15
@@ -188,6 +188,8 @@ Public Class CommandTests
         新设置.DB3读取参数_页面设置(SharedState.TextValue3)
         Assert.Equal(28.2F, 新设置.C_页面设置.A4竖向_页面上边距)
         Assert.Contains(行(主窗口._gListView1), Function(r) r.Contains("|表标题|"))
+        ' the hidden string table's search texts find nothing: no heading is taken from a numbered paragraph
+        Assert.DoesNotContain(行(主窗口._gListView1), Function(r) r.Contains("1.2 范围"))
 
         ' the hidden flag 3324 ends the extraction at once
         文档.Sections(1).PageSetup.TopMargin = 100

@@ -1,5 +1,6 @@
 ' Stand-in for the program's hidden string table (StringTable.Lookup). The table's data is not here and never
-' will be: every string is a placeholder that names its id, and every flag is False unless a test sets it.
+' will be: every string is a placeholder that names its id (ID268100: letters and digits, so that a Find with or without
+' wildcards finds only the placeholder itself), and every flag is False unless a test sets it.
 Namespace StringTable
 
     Public NotInheritable Class Lookup
@@ -10,11 +11,11 @@ Namespace StringTable
         End Sub
 
         Public Shared Function GetString(ByVal id As Integer) As String
-            Return "[" & id & "]"
+            Return "ID" & id
         End Function
 
         Public Shared Function GetProcess(ByVal id As Integer) As String
-            Return "[" & id & "]"
+            Return "ID" & id
         End Function
 
         Public Shared Function GetFlag(ByVal id As Integer) As Boolean
