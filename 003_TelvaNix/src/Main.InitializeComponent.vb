@@ -731,6 +731,7 @@ Partial Public Class Main
         InitializeCommands()
         InitializeDialogs()
         InitializeExcelTools()
+        InitializeManualPresets()
     End Sub
 End Class
 End Namespace

@@ -1,7 +1,7 @@
 Imports App.Workspace
 Imports TelvaNix
 
-''' <summary>A2–A4: the main window's own jobs on the Word stand-in, started from their controls.</summary>
+''' <summary>A2–A4, T4: the main window's own jobs on the Word stand-in, started from their controls.</summary>
 Public Class MainJobTests
     Inherits 程序测试
 
@@ -84,5 +84,20 @@ Public Class MainJobTests
         Assert.Equal("制表位设置为：2#4.5", 主窗口.总进程ToolStripStatusLabel.Text)
         Assert.Equal("2#4.5", Global.My.MySettings.Default.VS_试卷_选择题调整段落制表位)
         Assert.False(SharedState.ClassSettings.Chk_Run)
+    End Sub
+
+    <Fact>
+    Public Sub Preset_button_formats_the_selected_paragraph_in_the_chosen_mode()
+        Dim 文档 = 打开("一、总则", "正文")
+        文档.Range(0, 2).Font.Italic = True
+        文档.Range(1, 2).Select()
+        SharedState.ClassSettings.公文_中文一二三.Word_Font = New Word.Font With {.NameFarEast = "黑体", .Size = 16}
+        主窗口._formatManualModeCombo.SelectedItem = WdFlySet.E_快速设置模式.清除模式
+        点击(主窗口._officeChineseOneTwoThreeButton)
+        Assert.Equal("黑体", 文档.Paragraphs(1).Range.Font.NameFarEast)
+        Assert.Equal(16.0F, 文档.Paragraphs(1).Range.Font.Size)
+        Assert.Equal(SharedState.ClassSettings.公文_中文一二三.Word_Paragraphs.Alignment, 文档.Paragraphs(1).Alignment)
+        Assert.Equal(0, 文档.Range(1, 2).Font.Italic)
+        Assert.NotEqual("黑体", 文档.Paragraphs(2).Range.Font.NameFarEast)
     End Sub
 End Class
