@@ -88,7 +88,7 @@ Public Class MainJobTests
 
     <Fact>
     Public Sub Preset_button_formats_the_selected_paragraph_in_the_chosen_mode()
-        Dim 文档 = 打开("一、总则", "正文")
+        Dim 文档 = 打开("<header>页眉", "一、总则", "正文")
         文档.Range(0, 2).Font.Italic = True
         文档.Range(1, 2).Select()
         SharedState.ClassSettings.公文_中文一二三.Word_Font = New Word.Font With {.NameFarEast = "黑体", .Size = 16}
@@ -99,5 +99,14 @@ Public Class MainJobTests
         Assert.Equal(SharedState.ClassSettings.公文_中文一二三.Word_Paragraphs.Alignment, 文档.Paragraphs(1).Alignment)
         Assert.Equal(0, 文档.Range(1, 2).Font.Italic)
         Assert.NotEqual("黑体", 文档.Paragraphs(2).Range.Font.NameFarEast)
+
+        ' a selection outside the main text is refused with its message
+        Dim 页眉 = 文档.Sections(1).Headers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).Range
+        页眉.Select()
+        Using 应答 As New 消息框应答()
+            点击(主窗口._officeChineseOneTwoThreeButton)
+            Assert.Single(应答.标题)
+        End Using
+        Assert.NotEqual("黑体", 页眉.Font.NameFarEast)
     End Sub
 End Class
