@@ -191,6 +191,28 @@ Public Class CadTests
         Assert.Equal(Color.FromArgb(30, 40, 50).ToArgb(), CType(设置("CAD_背景颜色"), Color).ToArgb())
     End Sub
 
+    ''' <summary>Mono's Save wrote each string setting not yet set, and not yet in user.config, as "" (in user.config and in memory).
+    ''' In a domain of its own with a user.config of the test's own, the settings start from the code's defaults.</summary>
+    <Fact>
+    Public Sub 设置保存后_未读的文字设置不变()
+        Dim 原值 = Environment.GetEnvironmentVariable("XDG_DATA_HOME")
+        Environment.SetEnvironmentVariable("XDG_DATA_HOME", 目录)
+        Dim 域 = AppDomain.CreateDomain("设置", Nothing, AppDomain.CurrentDomain.SetupInformation)
+        Try
+            域.DoCallBack(AddressOf 保存后读出)
+            Assert.Equal("Excel_单元格 25", 域.GetData("读出"))
+        Finally
+            AppDomain.Unload(域)
+            Environment.SetEnvironmentVariable("XDG_DATA_HOME", 原值)
+        End Try
+    End Sub
+
+    Private Shared Sub 保存后读出()
+        设置("CAD_输出比例") = 2D
+        设置.Save() : 设置.Reload()
+        AppDomain.CurrentDomain.SetData("读出", 设置("CAD_单元格_图层名称") & " " & 设置("CAD_标准边框线条宽度"))
+    End Sub
+
     <Fact>
     Public Sub 没有打开的工作簿_提示后不画()
         设置("CAD_转化Excel表格") = True : 设置("CAD_限于选定区域") = False

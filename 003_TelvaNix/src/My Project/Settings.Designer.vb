@@ -22,6 +22,13 @@ Namespace My
             End Get
         End Property
 
+        ''' <summary>Sets every setting to its own value first: Mono's Save writes a setting that is not set (and not yet
+        ''' in user.config) as empty, and from then on it reads as empty.</summary>
+        Public Overrides Sub Save()
+            For Each p As Global.System.Configuration.SettingsProperty In Properties : Me(p.Name) = Me(p.Name) : Next
+            MyBase.Save()
+        End Sub
+
         <Global.System.Configuration.UserScopedSettingAttribute(),
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),
          Global.System.Configuration.DefaultSettingValueAttribute("0.5")>
