@@ -1,6 +1,5 @@
 Imports Autodesk.AutoCAD.Interop
 Imports Excel = Microsoft.Office.Interop.Excel
-Imports Office = Microsoft.Office.Core
 
 ''' <summary>
 ''' Excel to AutoCAD (job T6) as the main window runs it: the shared settings hold the Excel stand-in (oXL) with the
@@ -44,6 +43,13 @@ Public Class CadTests
         Dim 文件 = Path.Combine(目录, 图纸.Name & ".txt")
         If Not File.Exists(文件) Then Return New List(Of String)
         Return File.ReadAllLines(文件).Where(Function(l) l.StartsWith(种类 & " ")).ToList()
+    End Function
+
+    ''' <summary>A workbook file of the lines given, opened; its active sheet.</summary>
+    Private Function 工作簿(ParamArray 行 As String()) As Excel.Worksheet
+        Dim 文件 = Path.Combine(目录, "book.txt")
+        File.WriteAllLines(文件, 行)
+        Return WFS.oXL.Workbooks.Open(文件).ActiveSheet
     End Function
 
     ''' <summary>A workbook: title 标题 merged over A1:B1, filled yellow and centred; 1 and 2 in A2:B2; thin borders round all, B2's bottom dashed.</summary>
@@ -111,9 +117,8 @@ Public Class CadTests
         Dim 线 = 图元("AcDbPolyline")
         Assert.Equal({"(50.28,-27) (100.56,-27)", "(100.56,-13.5) (100.56,-27)", "(50.28,-13.5) (100.56,-13.5)", "(50.28,-13.5) (50.28,-27)"}, 线.Select(Function(l) l.Substring(l.IndexOf("points=") + 7)).ToArray())
 
-        ' Shapes: only the selected oval of the two is drawn (its fill and outline), and no cell again.
-        表.Shapes.AddShape(Office.MsoAutoShapeType.msoShapeRectangle, 10, 60, 40, 20)
-        表.Shapes.AddShape(Office.MsoAutoShapeType.msoShapeOval, 60, 60, 40, 20).Select()
+        ' Shapes of a workbook file that selects the oval of the two: only it is drawn (its fill and outline), and no cell again.
+        工作簿("<shape Rectangle 10 60 40 20>", "<shape Oval 60 60 40 20 name=椭圆>", "<select shapes 椭圆>")
         设置("CAD_转化Excel表格") = False
 
         工具.Init_Excel转CAD(WFS)
@@ -126,18 +131,9 @@ Public Class CadTests
 
     <Fact>
     Public Sub 图形画入图纸_矩形椭圆箭头线文本框和组合()
-        Dim 表 = WFS.oXL.Workbooks.Add().ActiveSheet
-        Dim 矩形 = 表.Shapes.AddShape(Office.MsoAutoShapeType.msoShapeRectangle, 10, 20, 100, 50)
-        Dim 椭圆 = 表.Shapes.AddShape(Office.MsoAutoShapeType.msoShapeOval, 150, 20, 80, 40)
-        椭圆.Fill.Visible = Office.MsoTriState.msoFalse
-        Dim 箭头线 = 表.Shapes.AddLine(10, 150, 110, 100)
-        箭头线.Line.Weight = 1.5
-        箭头线.Line.EndArrowheadStyle = Office.MsoArrowheadStyle.msoArrowheadTriangle
-        Dim 文本框 = 表.Shapes.AddTextbox(1, 250, 20, 120, 40)
-        文本框.TextFrame.Characters.Text = "说明文字"
-        Dim 甲 = 表.Shapes.AddShape(Office.MsoAutoShapeType.msoShapeRectangle, 10, 200, 40, 30)
-        Dim 乙 = 表.Shapes.AddShape(Office.MsoAutoShapeType.msoShapeRectangle, 60, 200, 40, 30)
-        Dim 组合 = 表.Shapes.Range(New String() {甲.Name, 乙.Name}).Group()
+        Dim 表 = 工作簿("<shape Rectangle 10 20 100 50>", "<shape Oval 150 20 80 40 fill=none>", "<shape line 10 150 110 100 line=1.5 end=Triangle>",
+                       "<shape textbox 250 20 120 40 text=说明文字>", "<shape Rectangle 10 200 40 30 name=甲>", "<shape Rectangle 60 200 40 30 name=乙>",
+                       "<shape group name=组合 items=甲,乙>")
         设置("CAD_转化Excel表格") = False : 设置("CAD_限于选定区域") = False
         设置("CAD_输出比例") = 2D : 设置("CAD_输出坐标X") = 100D : 设置("CAD_输出坐标Y") = 50D
 
@@ -162,7 +158,7 @@ Public Class CadTests
         Assert.Contains(线, Function(l) l.EndsWith("points=(120,-410) (200,-410) (200,-350) (120,-350)"))
         Assert.Contains(线, Function(l) l.EndsWith("points=(220,-410) (300,-410) (300,-350) (220,-350)"))
         Assert.Equal(5, 表.Shapes.Count)
-        Assert.Equal(2, 表.Shapes.Item(组合.Name).GroupItems.Count)
+        Assert.Equal(2, 表.Shapes.Item("组合").GroupItems.Count)
     End Sub
 
     <Fact>

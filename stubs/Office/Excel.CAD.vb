@@ -1,7 +1,9 @@
 ' Stand-in for Microsoft Excel (Microsoft.Office.Interop.Excel), the part the Excel-to-AutoCAD job reads: shapes with
 ' their auto-shape type, fill, line (weight, dash style, colour, arrowheads), text frame (text, font, alignment), nodes
 ' and groups; a cell's characters and font; a range's parent sheet; the window's frozen panes; and a selection of
-' shapes (Shape.Select / ShapeRange.Select), which Application.Selection then returns with its ShapeRange.
+' shapes (Shape.Select / ShapeRange.Select), which Application.Selection then returns with its ShapeRange; the workbook
+' file's shape lines (<shape …>, <select shapes …>), read on open and written on save and in the dump.
+Imports System.Text.RegularExpressions
 Imports Microsoft.Office.Core
 
 Namespace Microsoft.Office.Interop.Excel
@@ -331,6 +333,93 @@ Namespace Microsoft.Office.Interop.Excel
             Sheet.SelectionRange = New ShapeSelection(Sheet, Sheet.SelectionRange.AreaList, Me)
             Sheet.Activate()
         End Sub
+    End Class
+
+    Partial Public Class Worksheet
+        ''' <summary>Reads a shape line of the workbook file (stubs/README.md): "&lt;shape KIND X Y W H key=value …&gt;" adds a
+        ''' shape as Shapes.AddShape / AddLine / AddTextbox do, "&lt;shape group name=… items=A,B&gt;" groups shapes read
+        ''' before, "&lt;select shapes A,B&gt;" selects shapes. False for any other line.</summary>
+        Private Function DescribeShape(line As String) As Boolean
+            Dim m = Regex.Match(line, "^<select shapes (.+)>$")
+            If m.Success Then Shapes.Range(m.Groups(1).Value.Split(","c)).Select() : Return True
+            m = Regex.Match(line, "^<shape (\w+)((?: -?[0-9.]+){4})?(.*)>$")
+            If Not m.Success Then Return False
+            Dim inv = Globalization.CultureInfo.InvariantCulture, v = Pairs(m.Groups(3).Value), s As Shape
+            Dim p = m.Groups(2).Value.Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Select(Function(x) Single.Parse(x, inv)).ToArray()
+            Select Case m.Groups(1).Value
+                Case "group" : s = Shapes.Range(v("items").Split(","c)).Group()
+                Case "line" : s = Shapes.AddLine(p(0), p(1), p(2), p(3))
+                Case "textbox" : s = Shapes.AddTextbox(1, p(0), p(1), p(2), p(3))
+                Case Else : s = Shapes.AddShape(CType(EnumValue(GetType(MsoAutoShapeType), "msoShape", m.Groups(1).Value), MsoAutoShapeType), p(0), p(1), p(2), p(3))
+            End Select
+            For Each kv In v
+                Dim t = kv.Value
+                Select Case kv.Key
+                    Case "name" : s.Name = t
+                    Case "items"
+                    Case "fill" : If t = "none" Then s.Fill.Visible = MsoTriState.msoFalse Else s.Fill.ForeColor.RGB = Colour(t)
+                    Case "line" : If t = "none" Then s.Line.Visible = MsoTriState.msoFalse Else s.Line.Weight = Single.Parse(t, inv)
+                    Case "dash" : s.Line.DashStyle = EnumValue(GetType(MsoLineDashStyle), "msoLine", t)
+                    Case "color" : s.Line.ForeColor.RGB = Colour(t)
+                    Case "begin" : s.Line.BeginArrowheadStyle = EnumValue(GetType(MsoArrowheadStyle), "msoArrowhead", t)
+                    Case "end" : s.Line.EndArrowheadStyle = EnumValue(GetType(MsoArrowheadStyle), "msoArrowhead", t)
+                    Case "text" : s.TextValue = t
+                    Case "halign" : s.TextHAlign = EnumValue(GetType(XlHAlign), "xlHAlign", t)
+                    Case "valign" : s.TextVAlign = EnumValue(GetType(XlVAlign), "xlVAlign", t)
+                    Case Else : Throw New FormatException($"Unknown shape value '{kv.Key}' in: {line}")
+                End Select
+            Next
+            Return True
+        End Function
+
+        ''' <summary>The shape lines of the sheet (a group's shapes before the group), then the selected shapes.</summary>
+        Friend Function ShapeDescription() As IEnumerable(Of String)
+            Dim selected = TryCast(SelectionRange, ShapeSelection)
+            Return ShapeList.SelectMany(AddressOf ShapeLines).Concat(If(selected Is Nothing, {},
+                {"<select shapes " & String.Join(",", selected.ShapeRange.Cast(Of Shape)().Select(Function(s) s.Name)) & ">"}))
+        End Function
+
+        Private Function ShapeLines(s As Shape) As IEnumerable(Of String)
+            Dim n = Function(x As Single) " " & x.ToString(Globalization.CultureInfo.InvariantCulture)
+            Dim head = n(s.Left) & n(s.Top) & n(s.Width) & n(s.Height)
+            Select Case s.Type
+                Case MsoShapeType.msoGroup
+                    Return s.Members.SelectMany(AddressOf ShapeLines).Concat({$"<shape group{Pair("name", s.Name)}{Pair("items", String.Join(",", s.Members.Select(Function(x) x.Name)))}>"})
+                Case MsoShapeType.msoLine : head = "line" & n(s.NodeList(0).X) & n(s.NodeList(0).Y) & n(s.NodeList(1).X) & n(s.NodeList(1).Y)
+                Case MsoShapeType.msoTextBox : head = "textbox" & head
+                Case Else : head = EnumName(GetType(MsoAutoShapeType), "msoShape", s.AutoShapeType) & head
+            End Select
+            Dim v = Pair("name", s.Name)
+            If s.Fill.Visible = MsoTriState.msoFalse Then v &= Pair("fill", "none") Else If s.Fill.ForeColor.RGB <> &HFFFFFF Then v &= Pair("fill", Colour(s.Fill.ForeColor.RGB))
+            If s.Line.Visible = MsoTriState.msoFalse Then v &= Pair("line", "none") Else If s.Line.Weight <> 0.75 Then v &= Pair("line", s.Line.Weight.ToString(Globalization.CultureInfo.InvariantCulture))
+            If s.Line.DashStyle <> MsoLineDashStyle.msoLineSolid Then v &= Pair("dash", EnumName(GetType(MsoLineDashStyle), "msoLine", s.Line.DashStyle))
+            If s.Line.ForeColor.RGB <> 0 Then v &= Pair("color", Colour(s.Line.ForeColor.RGB))
+            If s.Line.BeginArrowheadStyle <> MsoArrowheadStyle.msoArrowheadNone Then v &= Pair("begin", EnumName(GetType(MsoArrowheadStyle), "msoArrowhead", s.Line.BeginArrowheadStyle))
+            If s.Line.EndArrowheadStyle <> MsoArrowheadStyle.msoArrowheadNone Then v &= Pair("end", EnumName(GetType(MsoArrowheadStyle), "msoArrowhead", s.Line.EndArrowheadStyle))
+            If s.TextValue <> "" Then v &= Pair("text", s.TextValue)
+            If s.TextHAlign <> XlHAlign.xlHAlignLeft Then v &= Pair("halign", EnumName(GetType(XlHAlign), "xlHAlign", s.TextHAlign))
+            If s.TextVAlign <> XlVAlign.xlVAlignTop Then v &= Pair("valign", EnumName(GetType(XlVAlign), "xlVAlign", s.TextVAlign))
+            Return {$"<shape {head}{v}>"}
+        End Function
+
+        ''' <summary>The enum value named prefix &amp; text (any case), and the name of a value without its prefix.</summary>
+        Private Shared Function EnumValue(type As Type, prefix As String, text As String) As Object
+            Return [Enum].Parse(type, prefix & text, True)
+        End Function
+
+        Private Shared Function EnumName(type As Type, prefix As String, value As Object) As String
+            Return [Enum].GetName(type, value).Substring(prefix.Length)
+        End Function
+
+        ''' <summary>"r,g,b" and an RGB colour (red in the low byte).</summary>
+        Private Shared Function Colour(text As String) As Integer
+            Dim c = text.Split(","c).Select(AddressOf Integer.Parse).ToArray()
+            Return c(0) Or c(1) << 8 Or c(2) << 16
+        End Function
+
+        Private Shared Function Colour(rgb As Integer) As String
+            Return $"{rgb And 255},{rgb >> 8 And 255},{rgb >> 16 And 255}"
+        End Function
     End Class
 
     ''' <summary>The selection while shapes are selected: it answers ShapeRange.</summary>

@@ -265,8 +265,9 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         ''' <summary>A file: "&lt;sheet Name&gt;" lines start sheets; "&lt;row N height=H&gt;", "&lt;column N width=W&gt;",
-        ''' "&lt;merge A1:B2&gt;", "&lt;pagebreak row N&gt;", "&lt;pagebreak column N&gt;" and "&lt;select A1:B2,D4&gt;" (which
-        ''' also makes its sheet the active one) describe the sheet; other lines are rows, cells split at tabs.</summary>
+        ''' "&lt;merge A1:B2&gt;", "&lt;pagebreak row N&gt;", "&lt;pagebreak column N&gt;", "&lt;format A1 key=value&gt;", the shape
+        ''' lines and "&lt;select A1:B2,D4&gt;" (which also makes its sheet the active one) describe the sheet; other lines are
+        ''' rows, cells split at tabs.</summary>
         Friend Sub Load(full As String)
             Dim sheet As Worksheet = Nothing, row = 0
             For Each line In File.ReadAllLines(full, Encoding.UTF8)
@@ -330,7 +331,7 @@ Namespace Microsoft.Office.Interop.Excel
                 For Each b In s.RowBreaks.OrderBy(Function(x) x) : w.AppendLine($"  page break before row {b}") : Next
                 For Each b In s.ColBreaks.OrderBy(Function(x) x) : w.AppendLine($"  page break before column {b}") : Next
                 w.AppendLine($"  selection {s.SelectionRange.Address}")
-                For Each sh In s.ShapeList : w.AppendLine($"  shape ""{sh.Name}"" {sh.Type} left={sh.Left} top={sh.Top} width={sh.Width} height={sh.Height}") : Next
+                For Each l In s.ShapeDescription() : w.AppendLine("  " & l) : Next
             Next
             Dim target = If(FullName <> "", FullName, IO.Path.Combine(Environment.CurrentDirectory, Name)) & ".dump.txt"
             File.WriteAllText(target, w.ToString(), New UTF8Encoding(False))
@@ -425,6 +426,7 @@ Namespace Microsoft.Office.Interop.Excel
 
         ''' <summary>Reads a line of the workbook file that describes the sheet (see Workbook.Load); False for a row of cells.</summary>
         Friend Function Describe(line As String) As Boolean
+            If DescribeShape(line) Then Return True
             Dim m = Regex.Match(line, "^<(row|column) (\w+) (?:height|width)=([0-9.]+)>$")
             Dim inv = Globalization.CultureInfo.InvariantCulture
             If m.Success Then
@@ -432,18 +434,24 @@ Namespace Microsoft.Office.Interop.Excel
                 If m.Groups(1).Value = "row" Then RowHeights(n) = Double.Parse(m.Groups(3).Value, inv) Else ColumnWidths(n) = Double.Parse(m.Groups(3).Value, inv)
                 Return True
             End If
-            m = Regex.Match(line, "^<(merge|select|pagebreak row|pagebreak column) ([^>]+)>$")
+            m = Regex.Match(line, "^<(merge|select|pagebreak row|pagebreak column|format) ([^ >]+)(.*)>$")
             If Not m.Success Then Return False
             Select Case m.Groups(1).Value
                 Case "merge" : Merges.AddRange(Excel.Range.Parse(Me, m.Groups(2).Value).AreaList)
                 Case "select" : SelectionRange = Excel.Range.Parse(Me, m.Groups(2).Value) : Book.mActiveSheet = Me
                 Case "pagebreak row" : RowBreaks.Add(CInt(m.Groups(2).Value))
                 Case "pagebreak column" : ColBreaks.Add(CInt(m.Groups(2).Value))
+                Case "format"
+                    For Each kv In Pairs(m.Groups(3).Value)
+                        Dim i As Integer
+                        Excel.Range.Parse(Me, m.Groups(2).Value).SetFormat(kv.Key, If(Integer.TryParse(kv.Value, i), i, Parse(kv.Value)))
+                    Next
             End Select
             Return True
         End Function
 
-        ''' <summary>The lines of the workbook file that describe the sheet: heights, widths, merges, page breaks, selection.</summary>
+        ''' <summary>The lines of the workbook file that describe the sheet: heights, widths, merges, page breaks, cell formats,
+        ''' selection, shapes.</summary>
         Friend Function Description() As IEnumerable(Of String)
             Dim inv = Globalization.CultureInfo.InvariantCulture
             Return RowHeights.OrderBy(Function(x) x.Key).Select(Function(x) $"<row {x.Key} height={x.Value.ToString(inv)}>").
@@ -451,7 +459,19 @@ Namespace Microsoft.Office.Interop.Excel
                 Concat(Merges.Select(Function(a) $"<merge {a}>")).
                 Concat(RowBreaks.OrderBy(Function(x) x).Select(Function(x) $"<pagebreak row {x}>")).
                 Concat(ColBreaks.OrderBy(Function(x) x).Select(Function(x) $"<pagebreak column {x}>")).
-                Concat({$"<select {SelectionRange.Address(False, False)}>"})
+                Concat(Cells_.Where(Function(kv) kv.Value.Format.Count > 0).OrderBy(Function(kv) kv.Key.Item1).ThenBy(Function(kv) kv.Key.Item2).
+                    Select(Function(kv) $"<format {Excel.Range.CellAddress(kv.Key.Item1, kv.Key.Item2)}{String.Concat(kv.Value.Format.Select(Function(f) Pair(f.Key, Convert.ToString(f.Value, inv))))}>")).
+                Concat({$"<select {SelectionRange.Address(False, False)}>"}).Concat(ShapeDescription())
+        End Function
+
+        ''' <summary>The key=value pairs of a line (a value with spaces in double quotes, which it cannot hold).</summary>
+        Friend Shared Function Pairs(text As String) As Dictionary(Of String, String)
+            Return Regex.Matches(text, "([\w.]+)=(?:""([^""]*)""|(\S+))").Cast(Of Match)().
+                ToDictionary(Function(m) m.Groups(1).Value, Function(m) If(m.Groups(2).Success, m.Groups(2).Value, m.Groups(3).Value))
+        End Function
+
+        Friend Shared Function Pair(key As String, value As String) As String
+            Return $" {key}=" & If(Regex.IsMatch(value, "^[^\s""]+$"), value, $"""{value}""")
         End Function
 
         Friend Shared Function Parse(text As String) As Object
