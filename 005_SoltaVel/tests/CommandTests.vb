@@ -17,15 +17,14 @@ Public Class 工具命令测试
 
     <Fact>
     Public Sub 表格工具_单元格边框行高导出和前后空行()
-        Dim 文档 = 打开("表前", "|  甲 |乙|", "|丙丁| |", "表后")
+        Dim 文档 = 打开("表前", "|  甲 |乙|", "|丙丁| |", "<borders DashSmallGap DashSmallGap>", "表后")
         Dim 表 = 文档.Tables(1)
         文档.Range(表.Cell(2, 1).Range.Start + 1, 表.Cell(2, 1).Range.Start + 1).InsertBefore(ChrW(11) & ChrW(11))
-        表.Borders(Word.WdBorderType.wdBorderTop).LineStyle = Word.WdLineStyle.wdLineStyleDashSmallGap
         表.Rows(1).HeightRule = Word.WdRowHeightRule.wdRowHeightExactly
         工具.INIT_Tools_表格工具_表格内空格空段空行清除(WFS)
         Assert.Equal({"甲", "乙", "丙" & ChrW(11) & "丁", ""}, {表.Cell(1, 1), 表.Cell(1, 2), 表.Cell(2, 1), 表.Cell(2, 2)}.Select(Function(c) c.Range.Text.Replace(vbCr & ChrW(7), "")).ToArray())
         工具.INIT_Tools_表格工具_清理表格中多余的虚线边框(WFS)
-        Assert.Equal(Word.WdLineStyle.wdLineStyleNone, 表.Borders(Word.WdBorderType.wdBorderTop).LineStyle)
+        Assert.Equal("清除虚线边框{6}处", 说明("清理虚线边框"))
         工具.INIT_Tools_表格工具_表格修复(WFS)
         Assert.Equal(Word.WdRowHeightRule.wdRowHeightAuto, 表.Rows(1).HeightRule)
         工具.INIT_Tools_表格工具_表格导出(WFS)
@@ -37,8 +36,7 @@ Public Class 工具命令测试
 
     <Fact>
     Public Sub 公式工具_选中公式_字体和文本对齐()
-        Dim 文档 = 打开("式为a+b=c止", "{{field EQ \f(1,2)|½}}", "普通段落")
-        文档.Content.OMaths.Add(文档.Range(2, 7))
+        Dim 文档 = 打开("式为{{omath a+b=c}}止", "{{field EQ \f(1,2)|½}}", "普通段落")
         工具.INIT_Tools_公式工具_选中公式(WFS)
         Assert.Equal(2, WFS.oWORD.Selection.Start)
         Assert.Equal(文档.Paragraphs(2).Range.End - 1, WFS.oWORD.Selection.End)
@@ -77,9 +75,8 @@ Public Class 工具命令测试
 
     <Fact>
     Public Sub 段落工具_浏览选中格式刷和反向选择()
-        Dim 文档 = 打开("第一章", "正文一{{field PAGE|1}}", "正文二", "要点")
+        Dim 文档 = 打开("第一章", "正文一{{field PAGE|1}}", "正文二", "<list ● 1>要点")
         文档.Paragraphs(1).OutlineLevel = Word.WdOutlineLevel.wdOutlineLevel1
-        文档.Paragraphs(4).Range.ListFormat.ListString = "●"
         工具.INIT_Tools_段落工具_浏览域(WFS)
         Assert.Equal(ChrW(19) & "PAGE", Left(WFS.oWORD.Selection.Text, 5))
         工具.INIT_Tools_段落工具_浏览项目符号和编号(WFS)
@@ -152,16 +149,13 @@ Public Class 工具命令测试
 
     <Fact>
     Public Sub 图形工具()
-        Dim 文档 = 打开("图前", "{{pic 100 80}}", "图后")
-        文档.InlineShapes(1).PictureFormat.Brightness = 0.8F
+        Dim 文档 = 打开("图前", "{{pic 100 80 0.8 0.5}}", "{{textbox 100 50|框内文字}}图后")
         工具.INIT_Tools_图形工具_亮度或对比度(WFS)
-        Assert.Equal(0.5F, 文档.InlineShapes(1).PictureFormat.Brightness)
+        Assert.Equal("亮度{80%}、对比度{50%}改为50%", 说明("亮度或对比度"))
         工具.INIT_Tools_图形工具_图形导出(WFS)
         Assert.Equal("{{pic 100 80}}", File.ReadAllLines(Path.Combine(目录, "doc_图形1.txt"))(0))
         工具.INIT_Tools_图形工具_嵌入式图形前后增删空行(WFS)
         Assert.Equal("图前" & vbCr & vbCr & ChrW(1) & vbCr & vbCr & "图后" & vbCr, 正文)
-        Dim 框 = 文档.Shapes.AddTextbox(1, 0, 0, 100, 50, 文档.Paragraphs(5).Range)
-        框.TextFrame.TextRange.Text = "框内文字" & vbCr
         工具.INIT_Tools_图形工具_文本框转文本(WFS)
         Assert.Equal(0, 文档.Shapes.Count)
         Assert.Equal("框内文字" & vbCr, 文档.Paragraphs(5).Range.Text)

@@ -1,6 +1,7 @@
 ' Stand-in for Microsoft Word (Microsoft.Office.Interop.Word): the document file format and the dump (stubs/README.md,
-' "Office"). A document file is UTF-8 text, one paragraph per line, with a few line forms for tables, breaks, headers
-' and footers, and {{...}} tokens for pictures, fields and line breaks. The dump lists the text with its formatting.
+' "Office"). A document file is UTF-8 text, one paragraph per line, with a few line forms for tables and their borders,
+' breaks, headers, footers and list numbers, and {{...}} tokens for pictures, fields, line breaks, equations and text
+' boxes. The dump lists the text with its formatting.
 Imports System.IO
 Imports System.Text
 Imports System.Text.RegularExpressions
@@ -8,7 +9,9 @@ Imports System.Text.RegularExpressions
 Namespace Microsoft.Office.Interop.Word
 
     Friend Module DocumentFile
-        Private ReadOnly Token As New Regex("\{\{(pic|field|br)( [^}]*)?\}\}")
+        Private ReadOnly Token As New Regex("\{\{(pic|field|br|omath|textbox)( [^}]*)?\}\}")
+        Private ReadOnly ListLine As New Regex("^<list (.+?) (\d+)>(.*)$")
+        Private ReadOnly BordersLine As New Regex("^<borders (\w+) (\w+)>$")
 
         ''' <summary>Reads a file into an empty document.</summary>
         Friend Sub Load(d As Document, path As String)
@@ -21,8 +24,13 @@ Namespace Microsoft.Office.Interop.Word
                     rows.Add(line.Substring(1, line.Length - 2).Split("|"c).ToList())
                     Continue For
                 End If
-                If rows.Count > 0 Then Table.Build(s, s.Length - 1, rows) : rows = New List(Of List(Of String))
+                If rows.Count > 0 Then
+                    Dim t = Table.Build(s, s.Length - 1, rows) : rows = New List(Of List(Of String))
+                    Dim b = BordersLine.Match(line)
+                    If b.Success Then t.Borders.OutsideLineStyle = LineStyle(b.Groups(1).Value) : t.Borders.InsideLineStyle = LineStyle(b.Groups(2).Value) : Continue For
+                End If
                 any = True
+                Dim list = ListLine.Match(line)
                 If line = "<page>" Then
                     s.Insert(s.Length - 1, ChrW(12) & vbCr)
                 ElseIf line = "<section>" Then
@@ -33,6 +41,11 @@ Namespace Microsoft.Office.Interop.Word
                     Dim hf = If(line.StartsWith("<header>"), pending.Headers, pending.Footers)(WdHeaderFooterIndex.wdHeaderFooterPrimary)
                     hf.LinkToPrevious = False
                     hf.Range.Text = line.Substring(8)
+                ElseIf list.Success Then
+                    Dim at = s.Length - 1
+                    AppendParagraph(s, list.Groups(3).Value)
+                    Dim f = New Range(s, at, at).ListFormat
+                    f.ListString = list.Groups(1).Value : f.ListLevelNumber = CInt(list.Groups(2).Value)
                 Else
                     AppendParagraph(s, line)
                 End If
@@ -43,8 +56,16 @@ Namespace Microsoft.Office.Interop.Word
             For Each kv In pending.Linked : d.LastSection.Linked(kv.Key) = kv.Value : Next
         End Sub
 
+        Private Function LineStyle(name As String) As WdLineStyle
+            Return [Enum].Parse(GetType(WdLineStyle), "wdLineStyle" & name, True)
+        End Function
+
+        Private Function Number(parts As String(), i As Integer, fallback As Single) As Single
+            Return If(parts.Length > i, Single.Parse(parts(i), Globalization.CultureInfo.InvariantCulture), fallback)
+        End Function
+
         Private Sub AppendParagraph(s As Story, line As String)
-            Dim pos = 0
+            Dim pos = 0, boxes As New List(Of Tuple(Of Integer, String))
             For Each m As Match In Token.Matches(line)
                 s.Insert(s.Length - 1, line.Substring(pos, m.Index - pos))
                 Dim arg = m.Groups(2).Value.Trim()
@@ -52,22 +73,32 @@ Namespace Microsoft.Office.Interop.Word
                     Case "br" : s.Insert(s.Length - 1, ChrW(11))
                     Case "pic"
                         Dim size = arg.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
-                        Dim shape As New InlineShape With {.Story = s}
-                        shape.Width = If(size.Length > 0, Single.Parse(size(0), Globalization.CultureInfo.InvariantCulture), 100)
-                        shape.Height = If(size.Length > 1, Single.Parse(size(1), Globalization.CultureInfo.InvariantCulture), 100)
+                        Dim shape As New InlineShape With {.Story = s, .Width = Number(size, 0, 100), .Height = Number(size, 1, 100)}
+                        If size.Length > 2 Then shape.PictureFormat.Brightness = Number(size, 2, 0.5F) : shape.PictureFormat.Contrast = Number(size, 3, 0.5F)
                         s.Insert(s.Length - 1, ChrW(1))
                         s.Chars(s.Length - 2).Tag = shape
                     Case "field"
                         Dim parts = arg.Split({"|"c}, 2)
                         Dim at = s.Length - 1
                         Field.Build(s, at, at, parts(0), If(parts.Length > 1, parts(1), ""), Field.TypeOfCode(parts(0)))
+                    Case "omath"
+                        Dim at = s.Length - 1
+                        s.Insert(at, arg)
+                        s.Document.Anchor(s.Document.OMathList, New OMath, New Range(s, at, at + arg.Length))
+                    Case "textbox" : boxes.Add(Tuple.Create(s.Length - 1, arg))
                 End Select
                 pos = m.Index + m.Length
             Next
             s.Insert(s.Length - 1, line.Substring(pos) & vbCr)
+            ' Anchored once the paragraph is in, so that the text added after them does not move them.
+            For Each b In boxes
+                Dim parts = b.Item2.Split({"|"c}, 2), size = parts(0).Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
+                Dim box = s.Document.Shapes.AddTextbox(1, 0, 0, Number(size, 0, 100), Number(size, 1, 100), New Range(s, b.Item1, b.Item1))
+                box.TextFrame.TextRange.Text = If(parts.Length > 1, parts(1), "").Replace("|", vbCr) & vbCr
+            Next
         End Sub
 
-        ''' <summary>Writes the document's text back in the file format (formatting goes to the dump only).</summary>
+        ''' <summary>Writes the document back in the file format (other formatting goes to the dump only).</summary>
         Friend Sub Save(d As Document, path As String)
             Dim lines As New List(Of String)
             Dim s = d.Main
@@ -81,10 +112,18 @@ Namespace Microsoft.Office.Interop.Word
                 Dim line As New StringBuilder
                 While i < sec.mEnd
                     Dim c = s.Text(i), info = s.Chars(i)
+                    Dim eq = d.OMathList.FirstOrDefault(Function(o) o.mRange.mStory Is s AndAlso o.mRange.mStart = i AndAlso o.mRange.mEnd > i AndAlso Not o.mRange.Text.Contains(vbCr))
+                    For Each b In d.ShapeList.Where(Function(x) info.Cell Is Nothing AndAlso x.Type = Core.MsoShapeType.msoTextBox AndAlso x.Anchor.mStory Is s AndAlso x.Anchor.mStart = i)
+                        line.Append(String.Format(Globalization.CultureInfo.InvariantCulture, "{{{{textbox {0} {1}|{2}}}}}", b.Width, b.Height, b.TextFrame.TextRange.Text.TrimEnd(ChrW(13)).Replace(vbCr, "|")))
+                    Next
                     If info.Cell IsNot Nothing Then
                         If c = ChrW(7) Then
                             If info.Cell.IsRowEnd Then
                                 lines.Add("|" & String.Join("|", row) & "|") : row.Clear()
+                                Dim b = info.Cell.Table.Borders
+                                If (i + 1 = s.Length OrElse s.Chars(i + 1).Cell?.Table IsNot info.Cell.Table) AndAlso (b.OutsideLineStyle <> WdLineStyle.wdLineStyleNone OrElse b.InsideLineStyle <> WdLineStyle.wdLineStyleNone) Then
+                                    lines.Add($"<borders {b.OutsideLineStyle.ToString().Substring(11)} {b.InsideLineStyle.ToString().Substring(11)}>")
+                                End If
                             Else
                                 row.Add(cellText.ToString().TrimEnd(ChrW(13))) : cellText.Clear()
                             End If
@@ -95,16 +134,21 @@ Namespace Microsoft.Office.Interop.Word
                         If line.Length > 0 Then lines.Add(line.ToString()) : line.Clear()
                         lines.Add("<section>")
                     ElseIf c = ChrW(13) Then
+                        Dim list = CStr(info.Para.GetValueOrDefault("ListString", ""))
+                        If list <> "" Then line.Insert(0, $"<list {list} {Math.Max(1, CInt(info.Para.GetValueOrDefault("ListLevel", 1)))}>")
                         lines.Add(If(line.ToString() = ChrW(12), "<page>", line.ToString())) : line.Clear()
                     ElseIf c = ChrW(11) Then
                         line.Append("{{br}}")
                     ElseIf TypeOf info.Tag Is InlineShape Then
-                        Dim p = DirectCast(info.Tag, InlineShape)
-                        line.Append(String.Format(Globalization.CultureInfo.InvariantCulture, "{{{{pic {0} {1}}}}}", p.Width, p.Height))
+                        Dim p = DirectCast(info.Tag, InlineShape), f = p.PictureFormat
+                        line.Append(String.Format(Globalization.CultureInfo.InvariantCulture, "{{{{pic {0} {1}" & If(f.Brightness <> 0.5F OrElse f.Contrast <> 0.5F, " {2} {3}", "") & "}}}}", p.Width, p.Height, f.Brightness, f.Contrast))
                     ElseIf c = ChrW(19) Then
                         Dim f = d.FieldsIn(s).First(Function(x) x.mStart = i)
                         line.Append("{{field " & f.Code.Text & "|" & f.Result.Text & "}}")
                         i = f.mEnd - 1
+                    ElseIf eq IsNot Nothing Then
+                        line.Append("{{omath " & eq.mRange.Text & "}}")
+                        i = eq.mRange.mEnd - 1
                     Else
                         line.Append(c)
                     End If
