@@ -57,6 +57,22 @@ Public Class CommandTests
     End Sub
 
     <Fact>
+    Public Sub Arbitrary_numbering_formats_the_numbered_paragraphs_by_its_default_settings()
+        ' a new user's settings: the code's defaults (a user.config of an earlier run may hold others)
+        For Each 项 As Configuration.SettingsProperty In Global.My.MySettings.Default.Properties
+            If 项.Name.StartsWith("VS_任意序号处理_") Then Global.My.MySettings.Default(项.Name) = Convert.ChangeType(项.DefaultValue, 项.PropertyType)
+        Next
+        Dim 文档 = 打开("1. 总则", "2. 范围", "正文内容。", "12. 附则")
+        ' the 中文_段落 preset switched on (设定格式 in the paragraph settings), in 黑体
+        SharedState.ClassSettings.中文_段落.Boolean_是否处理 = True
+        SharedState.ClassSettings.中文_段落.Word_Font = New Word.Font With {.NameFarEast = "黑体", .Size = 16}
+        运行(主窗口._anySequenceMenu)
+        Assert.Equal({"黑体", "黑体", "黑体"}, {1, 2, 4}.Select(Function(i) 文档.Paragraphs(i).Range.Font.NameFarEast))
+        Assert.NotEqual("黑体", 文档.Paragraphs(3).Range.Font.NameFarEast)
+        Assert.Equal(3, 行(主窗口._gListView1).Where(Function(r) r.Contains("√")).Count())
+    End Sub
+
+    <Fact>
     Public Sub Picture_conversions_run_while_the_controller_runs_them()
         Dim 文档 = 打开("图一{{pic 100 80}}", "图二{{pic 60 40}}")
         运行(主窗口._inlineToFloatingMenu)

@@ -214,7 +214,7 @@ Namespace My
 
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("0")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("3")>  _
         Public Property VS_任意序号处理_数值_首字符长度() As Integer
             Get
                 Return CType(Me("VS_任意序号处理_数值_首字符长度"),Integer)
@@ -226,7 +226,7 @@ Namespace My
 
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("0")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("1")>  _
         Public Property VS_任意序号处理_数值_分隔字符长度() As Integer
             Get
                 Return CType(Me("VS_任意序号处理_数值_分隔字符长度"),Integer)
@@ -250,7 +250,7 @@ Namespace My
 
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("1234567890")>  _
         Public Property VS_任意序号处理_首字符() As String
             Get
                 Return CType(Me("VS_任意序号处理_首字符"),String)
@@ -262,7 +262,7 @@ Namespace My
 
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute(".")>  _
         Public Property VS_任意序号处理_分割字符() As String
             Get
                 Return CType(Me("VS_任意序号处理_分割字符"),String)
