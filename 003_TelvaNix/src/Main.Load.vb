@@ -45,6 +45,7 @@ Partial Public Class Main
             If String.IsNullOrEmpty(SharedState.TextValue3) Then SharedState.TextValue3 = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "config.db3")
             .DB3创建默认配置(SharedState.TextValue3)
             .DB3读取全部参数(SharedState.TextValue3)
+            .Pub_Path_ConfigDB3 = SharedState.TextValue3
         End With
 
         图形裁剪尺寸NumericUpDown.Value = Convert.ToDecimal(My.Settings.VS_格式快速设置_图形裁剪尺寸)

@@ -73,6 +73,20 @@ Public Class CommandTests
     End Sub
 
     <Fact>
+    Public Sub Standard_check_reads_the_library_beside_the_config_file()
+        Dim 文档 = 打开("依据GB 50016-2014、GB 50016-2006和JGJ 3-2010。")
+        Dim 库 = Path.Combine(目录, "标准库.txt")
+        File.WriteAllLines(库, {"GB 50016-2014" & vbTab & "建筑设计防火规范", "GB/T 1.1-2009" & vbTab & "标准化工作导则"})
+        运行(主窗口._standardCheckMenu)
+        Dim 结果 = 行(主窗口._gListView1).Where(Function(r) r.StartsWith("标准库比对|")).Select(Function(r) r.Split("|"c)(2) & " " & r.Split("|"c)(3).Split("："c)(0))
+        Assert.Equal({"GB 50016-2014 一致", "GB 50016-2006 版本不符", "JGJ 3-2010 未收录"}, 结果)
+        Assert.Equal(Word.WdColorIndex.wdYellow, 文档.Range(16, 29).HighlightColorIndex)
+        File.Delete(库)
+        运行(主窗口._standardCheckMenu)
+        Assert.Equal(库 & "|标准库文件不存在", String.Join("|", 行(主窗口._gListView1).Last().Split("|"c).Skip(2).Take(2)))
+    End Sub
+
+    <Fact>
     Public Sub Picture_conversions_run_while_the_controller_runs_them()
         Dim 文档 = 打开("图一{{pic 100 80}}", "图二{{pic 60 40}}")
         运行(主窗口._inlineToFloatingMenu)
