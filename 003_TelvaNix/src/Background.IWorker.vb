@@ -11,6 +11,8 @@ Namespace Background
         Sub RunOneClickProcessing()
         ''' <summary>A9: the headers and footers of the document's sections.</summary>
         Sub ProcessSectionHeaders()
+        ''' <summary>The separator step of the one-click processing on the options of the separator dialog.</summary>
+        Sub ClearSeparators(ByVal 清除分隔符 As Boolean)
         ' The tool commands (Worker.Tools.vb).
         Sub Tools_任意序号处理()
         Sub Tools_批量处理引用_批量操作()

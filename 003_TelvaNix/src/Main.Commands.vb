@@ -174,11 +174,18 @@ Partial Public Class Main
         _backgroundController.Run(命令)
     End Sub
 
-    ''' <summary>
-    ''' The one-click processing on the selection (when the settings limit it to the selection and
-    ''' something is selected) or the whole document, timed from now.
-    ''' </summary>
+    ''' <summary>The one-click processing on its region, timed from now.</summary>
     Private Sub 一键处理(ByVal sender As Object, ByVal e As EventArgs)
+        设置选择区域()
+        _worker.BeginTime = Now
+        运行命令(Sub(w) w.RunOneClickProcessing())
+    End Sub
+
+    ''' <summary>
+    ''' The region of a job: the selection (when the settings limit it to the selection and
+    ''' something is selected) or the whole document.
+    ''' </summary>
+    Private Sub 设置选择区域()
         With SharedState.ClassSettings
             Dim 选择 As Microsoft.Office.Interop.Word.Selection = .oWORD.Selection
             If .Chk_限于选定区域 AndAlso 选择.Start < 选择.End Then
@@ -190,8 +197,6 @@ Partial Public Class Main
             .C_选择区域.Rng_开始点 = .W0.Range(.C_选择区域.Rng_选择范围.Start, .C_选择区域.Rng_选择范围.Start)
             .C_选择区域.Rng_结束点 = .W0.Range(.C_选择区域.Rng_选择范围.End, .C_选择区域.Rng_选择范围.End)
         End With
-        _worker.BeginTime = Now
-        运行命令(Sub(w) w.RunOneClickProcessing())
     End Sub
 
     ''' <summary>Stops the running command: the worker's steps see Running turn False.</summary>

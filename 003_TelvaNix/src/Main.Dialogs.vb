@@ -81,12 +81,15 @@ Partial Public Class Main
         框.Dispose()
     End Sub
 
-    ''' <summary>The separator options in their clearing form (the dialog's title and options follow the setting).</summary>
+    ''' <summary>The separator options in their clearing form (the dialog's title and options follow the setting); OK runs the separator step on them, on its region.</summary>
     Private Sub _clearSeparatorMenu1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _clearSeparatorMenu1.Click
         My.Settings.VS_预处理_清除分隔符 = True
         Dim 框 As New 预处理_查找或清除分隔符
-        框.ShowDialog(Me)
+        Dim 结果 = 框.ShowDialog(Me)
         框.Dispose()
+        If 结果 <> DialogResult.OK Then Exit Sub
+        设置选择区域()
+        运行命令(Sub(w) w.ClearSeparators(My.Settings.VS_预处理_清除分隔符))
     End Sub
 
     Private Sub _tableTitleTabMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _tableTitleTabMenu.Click

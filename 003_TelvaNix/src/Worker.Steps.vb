@@ -32,7 +32,7 @@ Partial Public Class Worker
         SharedState.GetReadyAction.FieldsToText(SharedState.ClassSettings, 转化)
     End Sub
 
-    Private Sub ClearSeparators(ByVal 清除分隔符 As Boolean)
+    Private Sub ClearSeparators(ByVal 清除分隔符 As Boolean) Implements Background.IWorker.ClearSeparators
         SharedState.OneKeyAction.ClearSeparators(SharedState.ClassSettings, 清除分隔符)
     End Sub
 
