@@ -57,6 +57,36 @@ Public Class CommandTests
     End Sub
 
     <Fact>
+    Public Sub Arbitrary_numbering_formats_the_numbered_paragraphs_by_its_default_settings()
+        ' a new user's settings: the code's defaults (a user.config of an earlier run may hold others)
+        For Each 项 As Configuration.SettingsProperty In Global.My.MySettings.Default.Properties
+            If 项.Name.StartsWith("VS_任意序号处理_") Then Global.My.MySettings.Default(项.Name) = Convert.ChangeType(项.DefaultValue, 项.PropertyType)
+        Next
+        Dim 文档 = 打开("1. 总则", "2. 范围", "正文内容。", "12. 附则")
+        ' the 中文_段落 preset switched on (设定格式 in the paragraph settings), in 黑体
+        SharedState.ClassSettings.中文_段落.Boolean_是否处理 = True
+        SharedState.ClassSettings.中文_段落.Word_Font = New Word.Font With {.NameFarEast = "黑体", .Size = 16}
+        运行(主窗口._anySequenceMenu)
+        Assert.Equal({"黑体", "黑体", "黑体"}, {1, 2, 4}.Select(Function(i) 文档.Paragraphs(i).Range.Font.NameFarEast))
+        Assert.NotEqual("黑体", 文档.Paragraphs(3).Range.Font.NameFarEast)
+        Assert.Equal(3, 行(主窗口._gListView1).Where(Function(r) r.Contains("√")).Count())
+    End Sub
+
+    <Fact>
+    Public Sub Standard_check_reads_the_library_beside_the_config_file()
+        Dim 文档 = 打开("依据GB 50016-2014、GB 50016-2006和JGJ 3-2010。")
+        Dim 库 = Path.Combine(目录, "标准库.txt")
+        File.WriteAllLines(库, {"GB 50016-2014" & vbTab & "建筑设计防火规范", "GB/T 1.1-2009" & vbTab & "标准化工作导则"})
+        运行(主窗口._standardCheckMenu)
+        Dim 结果 = 行(主窗口._gListView1).Where(Function(r) r.StartsWith("标准库比对|")).Select(Function(r) r.Split("|"c)(2) & " " & r.Split("|"c)(3).Split("："c)(0))
+        Assert.Equal({"GB 50016-2014 一致", "GB 50016-2006 版本不符", "JGJ 3-2010 未收录"}, 结果)
+        Assert.Equal(Word.WdColorIndex.wdYellow, 文档.Range(16, 29).HighlightColorIndex)
+        File.Delete(库)
+        运行(主窗口._standardCheckMenu)
+        Assert.Equal(库 & "|标准库文件不存在", String.Join("|", 行(主窗口._gListView1).Last().Split("|"c).Skip(2).Take(2)))
+    End Sub
+
+    <Fact>
     Public Sub Picture_conversions_run_while_the_controller_runs_them()
         Dim 文档 = 打开("图一{{pic 100 80}}", "图二{{pic 60 40}}")
         运行(主窗口._inlineToFloatingMenu)
@@ -228,6 +258,27 @@ Public Class CommandTests
         Assert.Equal("2 第二章内容", 文档.Sections(3).Headers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).Range.Text.Trim(ChrW(13)))
         Assert.Equal("页脚", 文档.Sections(3).Footers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).Range.Text.Trim(ChrW(13)))
         Assert.Equal(3, 行(主窗口._gListView1).Where(Function(r) r.StartsWith("章节结束")).Count())
+    End Sub
+
+    <Fact>
+    Public Sub Separator_dialog_OK_clears_the_ticked_breaks_Cancel_nothing()
+        Dim 文档 = 打开("正文一。", "<page>", "正文二{{br}}续行。", "第三段。")
+        Dim 原文 = 文档.Content.Text
+        For Each 按钮 In {"Cancel_Button", "OK_Button"}
+            Dim 脚本 = New 对话框脚本().然后("预处理_查找或清除分隔符", Sub(f)
+                                                                 对话框脚本.点击(f, "默认Button")
+                                                                 对话框脚本.控件(Of CheckBox)(f, "分节符CheckBox").Checked = False
+                                                                 对话框脚本.控件(Of CheckBox)(f, "换行符CheckBox").Checked = True
+                                                                 对话框脚本.点击(f, 按钮)
+                                                             End Sub)
+            主窗口._clearSeparatorMenu1.PerformClick()
+            脚本.确认完成()
+            Assert.True(DirectCast(SharedState.ClassSettings.mController, Background.Controller).WaitIdle(20000))
+            If 按钮 = "Cancel_Button" Then Assert.Equal({原文, "0"}, {文档.Content.Text, 主窗口._gListView1.Items.Count.ToString})
+        Next
+        Assert.Equal("正文一。" & vbCr & vbCr & vbCr & "正文二" & vbCr & "续行。" & vbCr & "第三段。" & vbCr, 文档.Content.Text)
+        Assert.Equal({"清除分页符^m|已清除", "清除换行符^l|已清除"}, 行(主窗口._gListView1).Select(Function(r) r.Split("|"c)(0) & "|" & r.Split("|"c)(3)))
+        Assert.Equal("完成", 主窗口._mainStatusLabel.Text)
     End Sub
 
     ''' <summary>Answers the rule requests on the server's address (hostIp) with the text, as a rule server that accepts the user.</summary>
