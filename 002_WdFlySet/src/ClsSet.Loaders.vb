@@ -8,7 +8,7 @@ Partial Public Class ClsSet
     ''' row per preset, found by 名称. 数字_5Ji comes first, since a preset without a row is made
     ''' from it. A table from an older version that lacks columns is read by
     ''' 加快DB3单个字体段落样式读取, which has a default for each missing column. When the Style
-    ''' table is absent no preset changes. mController must be set: the readers report to it.
+    ''' table is absent no preset changes; else 段落样式加载后_统一修正处理特征 ends the load. mController must be set: the readers report to it.
     ''' </summary>
     Public Sub 最快DB3所有字体段落格式加载(ByVal dir As String)
         Try
@@ -194,6 +194,7 @@ Partial Public Class ClsSet
                 公文_备注 = 读取(公文_备注)
                 公文_表标题 = 读取(公文_表标题)
                 公文_图标题 = 读取(公文_图标题)
+                段落样式加载后_统一修正处理特征()
             End If
             conn.Close()
         Catch ex As Exception
