@@ -63,8 +63,7 @@ Public Class CommandTests
             If 项.Name.StartsWith("VS_任意序号处理_") Then Global.My.MySettings.Default(项.Name) = Convert.ChangeType(项.DefaultValue, 项.PropertyType)
         Next
         Dim 文档 = 打开("1. 总则", "2. 范围", "正文内容。", "12. 附则")
-        ' the 中文_段落 preset switched on (设定格式 in the paragraph settings), in 黑体
-        SharedState.ClassSettings.中文_段落.Boolean_是否处理 = True
+        ' the 中文_段落 preset as loaded (the load switches it on), in 黑体
         SharedState.ClassSettings.中文_段落.Word_Font = New Word.Font With {.NameFarEast = "黑体", .Size = 16}
         运行(主窗口._anySequenceMenu)
         Assert.Equal({"黑体", "黑体", "黑体"}, {1, 2, 4}.Select(Function(i) 文档.Paragraphs(i).Range.Font.NameFarEast))
