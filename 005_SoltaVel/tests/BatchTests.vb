@@ -32,10 +32,12 @@ Public Class 批量处理测试
 
     <Fact>
     Public Sub 合并多个文档_第二个文件接在第一个之后()
+        文件("乙.txt", "乙文件：旧词两处，旧词", "|丙|丁|", "|戊|己|")
         工具.INIT_Tools_批量处理_合并多个文档(WFS)
         Dim 合并后 = Directory.GetFiles(目录, "合并后_*").Where(Function(f) Not f.EndsWith(".dump.txt")).Single()
         Dim 内容 = File.ReadAllText(合并后)
         Assert.True(内容.IndexOf("甲文件") >= 0 AndAlso 内容.IndexOf("乙文件") > 内容.IndexOf("甲文件"), 内容)
+        Assert.Contains("|丙|丁|" & vbLf & "|戊|己|", 内容.Replace(vbCrLf, vbLf))
     End Sub
 
     <Fact>

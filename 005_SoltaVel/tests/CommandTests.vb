@@ -51,9 +51,9 @@ Public Class 工具命令测试
 
     <Fact>
     Public Sub 特殊工具_按节拆分和标准库比对()
-        Dim 文档 = 打开("第一节依据GB 50016-2014和GB/T 1.1—2009", "<section>", "第二节依据JGJ 130-2011")
+        Dim 文档 = 打开("第一节依据GB 50016-2014和GB/T 1.1—2009", "|甲|乙|丙|", "|丁|戊|己|", "<section>", "第二节依据JGJ 130-2011")
         工具.INIT_Tools_特殊工具_文档拆分(WFS)
-        Assert.Equal("第一节依据GB 50016-2014和GB/T 1.1—2009", File.ReadAllLines(Path.Combine(目录, "doc_拆分1.txt"))(0))
+        Assert.Equal({"第一节依据GB 50016-2014和GB/T 1.1—2009", "|甲|乙|丙|", "|丁|戊|己|"}, File.ReadAllLines(Path.Combine(目录, "doc_拆分1.txt")).Take(3).ToArray())
         Assert.Equal("第二节依据JGJ 130-2011", File.ReadAllLines(Path.Combine(目录, "doc_拆分2.txt"))(0))
         File.WriteAllLines(Path.Combine(目录, "标准库.txt"), {"GB 50016-2014" & vbTab & "建筑设计防火规范", "GB/T 1.1-2020" & vbTab & "标准化工作导则"})
         工具.INIT_Tools_特殊工具_标准库比对(WFS)
@@ -90,8 +90,10 @@ Public Class 工具命令测试
         正文二.Characters(1).Font.Bold = True
         工具.INIT_Tools_段落工具_选中各种段落(WFS)
         Assert.Equal({文档.Paragraphs(2).Range.Start, 文档.Content.End}, {WFS.oWORD.Selection.Start, WFS.oWORD.Selection.End})
+        正文二.HighlightColorIndex = Word.WdColorIndex.wdYellow
         正文二.Select()
         工具.INIT_Tools_段落工具_自动格式刷(WFS)
+        Assert.Equal(Word.WdColorIndex.wdNoHighlight, 文档.Paragraphs(4).Range.HighlightColorIndex)
         Assert.Equal(Word.WdParagraphAlignment.wdAlignParagraphCenter, 文档.Paragraphs(4).Alignment)
         Assert.Equal(-1, 文档.Paragraphs(2).Range.Font.Bold)
         Assert.NotEqual(Word.WdParagraphAlignment.wdAlignParagraphCenter, 文档.Paragraphs(1).Alignment)

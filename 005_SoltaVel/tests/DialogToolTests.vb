@@ -54,14 +54,28 @@ Public Class 选项对话框工具测试
     End Sub
 
     <Fact>
+    Public Sub 字符批量替换_依次处理每一处都标出并替换()
+        Dim 文档 = 打开("Middle paragraph ab.cd ab.cd", "second para ab.")
+        Dim 应答 As New 对话框应答(Sub(f)
+                                  选(f, "替换模式RadioButton") : 选(f, "字符串整体处理RadioButton") : 选(f, "依次处理RadioButton")
+                                  勾(f, "替换编号限于段前固定字符数以内CheckBox", False)
+                                  对话框应答.控件(Of ComboBox)(f, "原字符串ComboBox").Text = "ab"
+                                  对话框应答.控件(Of ComboBox)(f, "替换字符串ComboBox").Text = "XY"
+                              End Sub)
+        工具.INIT_Tools_专用工具_单字符批量替换(WFS)
+        Assert.Equal("Middle paragraph XY.cd XY.cd" & vbCr & "second para XY." & vbCr, 正文)
+        Assert.Equal({Word.WdColorIndex.wdBrightGreen, Word.WdColorIndex.wdBrightGreen, Word.WdColorIndex.wdBrightGreen}, {文档.Range(17, 19).HighlightColorIndex, 文档.Range(23, 25).HighlightColorIndex, 文档.Range(41, 43).HighlightColorIndex})
+    End Sub
+
+    <Fact>
     Public Sub 上下标处理_列出的字符改为上标和下标()
-        Dim 文档 = 打开("面积10m2，排放CO2，压力5PA。")
+        Dim 文档 = 打开("面积10m2，排放CO2，压力5PA，重10KG、5KW。")
         ' a field's code is not seen while field codes are hidden, as in Word: its PAGE stays
         文档.Fields.Add(文档.Range(0, 0), Word.WdFieldType.wdFieldPage)
         Dim 应答 As New 对话框应答(Sub(f)
                                   勾(f, "上标字符CheckBox", True) : 勾(f, "下标字符CheckBox", True)
                                   勾(f, "固定格式CheckBox", False) : 勾(f, "专用文件处理CheckBox", False) : 勾(f, "统一单位符号CheckBox", True)
-                                  对话框应答.控件(Of ComboBox)(f, "统一单位符号ComboBox").Text = "Pa"
+                                  对话框应答.控件(Of ComboBox)(f, "统一单位符号ComboBox").Text = "kg,kW,Pa"
                                   对话框应答.控件(Of ComboBox)(f, "上标字符ComboBox").Text = "m2"
                                   对话框应答.控件(Of ComboBox)(f, "下标字符ComboBox").Text = "CO2"
                               End Sub)
@@ -72,7 +86,7 @@ Public Class 选项对话框工具测试
         Assert.Equal(-1, 文档.Range(正文起点 + 11, 正文起点 + 12).Font.Subscript)
         Assert.Equal(0, 文档.Range(正文起点 + 4, 正文起点 + 5).Font.Superscript)
         Assert.Equal("PAGE", 文档.Fields(1).Code.Text.Trim())
-        Assert.EndsWith("5Pa。" & vbCr, 正文)
+        Assert.EndsWith("5Pa，重10kg、5kW。" & vbCr, 正文)
     End Sub
 
     <Fact>

@@ -313,6 +313,9 @@ Namespace Microsoft.Office.Interop.Word
                 scope = New Range(story, wins.Min(Function(w) w.Item1), wins.Max(Function(w) w.Item2))
             End If
             Dim text = story.Text.ToString()
+            ' As the Replace button of Word's dialog: a ReplaceOne whose owner is still the last hit, and still matches, replaces that hit.
+            If replaceOne AndAlso continuing AndAlso Owner.mStart = lastStart AndAlso Owner.mEnd = lastEnd AndAlso
+               Matches(story, text, lastStart, lastEnd).Any(Function(h) h.Item1 = lastStart AndAlso h.Item2 = lastEnd) Then wins.Insert(0, Tuple.Create(lastStart, lastEnd))
             For Each w In wins
                 Dim ms = Matches(story, text, w.Item1, w.Item2).ToList()
                 If ms.Count = 0 Then Continue For

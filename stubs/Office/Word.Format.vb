@@ -62,13 +62,14 @@ Namespace Microsoft.Office.Interop.Word
             Target.Document?.Touch()
         End Sub
 
-        ''' <summary>The keys set on this bag (own values) or the keys of the first slot (bound).</summary>
+        ''' <summary>The keys set on this bag (own values) or the keys of the first slot (bound); the highlight is the range's
+        ''' own (Range.HighlightColorIndex), as in Word, and no Font value: a Font read, duplicated or assigned carries none.</summary>
         Friend Function SetValues() As Dictionary(Of String, Object)
             If Target Is Nothing Then Return New Dictionary(Of String, Object)(Own)
             Dim s = Slots()
             If s.Count = 0 OrElse SlotValues(s(0)) Is Nothing Then Return New Dictionary(Of String, Object)
             Dim result As New Dictionary(Of String, Object)
-            For Each k In SlotValues(s(0)).Keys.ToList()
+            For Each k In SlotValues(s(0)).Keys.Where(Function(x) x <> "HighlightColorIndex").ToList()
                 result(k) = Value(k)
             Next
             Return result
@@ -81,6 +82,12 @@ Namespace Microsoft.Office.Interop.Word
                 Return Application.Current()
             End Get
         End Property
+
+        ''' <summary>Takes the own values of another bag (a copy of a table or cell) and returns itself.</summary>
+        Friend Function OwnFrom(source As FormatBag) As FormatBag
+            For Each kv In source.Own : Own(kv.Key) = kv.Value : Next
+            Return Me
+        End Function
 
         Friend Sub CopyFrom(source As FormatBag)
             For Each kv In source.SetValues()

@@ -94,8 +94,11 @@ Namespace Microsoft.Office.Interop.Word
             Dim keepsMark = mEnd > b AndAlso s IsNot Nothing AndAlso s.EndsWith(vbCr)
             If keepsMark Then s = s.Substring(0, s.Length - 1)
             If basis Is Nothing AndAlso b > a Then basis = mStory.Chars(a).CopyFormat()
+            ' As in Word, a range that encloses the replaced text spans the new text (the insertion would move a start at a past it).
+            Dim enclosing = mStory.LiveRanges().Where(Function(r) b > a AndAlso r.mStart = a AndAlso r.mEnd >= b).ToList()
             mStory.Remove(a, b)
             mStory.Insert(a, If(s, ""), basis)
+            enclosing.ForEach(Sub(r) r.mStart = a)
             mStart = a
             mEnd = a + If(s, "").Length + If(keepsMark, 1, 0)
         End Sub
@@ -202,6 +205,11 @@ Namespace Microsoft.Office.Interop.Word
             End Get
             Set(v As Range)
                 Dim chars = v.mStory.Chars.GetRange(v.mStart, v.mEnd - v.mStart).ToList()
+                ' A table that the source holds whole goes with it as a copy (the source keeps its own); cells held in part stay text.
+                Dim copies As New Dictionary(Of FormatBag, FormatBag)
+                For Each t In chars.Where(Function(c) c.Cell IsNot Nothing).Select(Function(c) c.Cell.Table).Distinct().ToList()
+                    If Enumerable.Count(chars, Function(c) c.Cell?.Table Is t) = Enumerable.Count(t.Story.Chars, Function(c) c.Cell?.Table Is t) Then copies(t) = (New Table With {.Story = mStory}).OwnFrom(t)
+                Next
                 Replace(v.Text)
                 For i = 0 To chars.Count - 1
                     mStory.Chars(mStart + i).Font = chars(i).Font
@@ -212,6 +220,11 @@ Namespace Microsoft.Office.Interop.Word
                         Dim copy As New InlineShape With {.Type = picture.Type, .AlternativeText = picture.AlternativeText, .Story = mStory}
                         For Each kv In picture.Own : copy.Own(kv.Key) = kv.Value : Next
                         mStory.Chars(mStart + i).Tag = copy
+                    End If
+                    Dim cell = chars(i).Cell
+                    If cell IsNot Nothing AndAlso copies.ContainsKey(cell.Table) Then
+                        If Not copies.ContainsKey(cell) Then copies(cell) = (New Cell With {.Table = copies(cell.Table), .IsRowEnd = cell.IsRowEnd}).OwnFrom(cell)
+                        mStory.Chars(mStart + i).Cell = copies(cell)
                     End If
                 Next
             End Set

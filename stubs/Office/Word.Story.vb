@@ -44,7 +44,7 @@ Namespace Microsoft.Office.Interop.Word
             Live.Add(New WeakReference(Of Range)(r))
         End Sub
 
-        Private Iterator Function LiveRanges() As IEnumerable(Of Range)
+        Friend Iterator Function LiveRanges() As IEnumerable(Of Range)
             For Each w In Live.ToArray()
                 Dim r As Range = Nothing
                 If w.TryGetTarget(r) Then Yield r
