@@ -261,7 +261,7 @@ Public Class CommandTests
 
     <Fact>
     Public Sub Separator_dialog_OK_clears_the_ticked_breaks_Cancel_nothing()
-        Dim 文档 = 打开("正文一。", "<page>", "正文二{{br}}续行。", "第三段。")
+        Dim 文档 = 打开("正文一。", "<page>", "正文二{{br}}续行。", "<section>", "第三段。")
         Dim 原文 = 文档.Content.Text
         For Each 按钮 In {"Cancel_Button", "OK_Button"}
             Dim 脚本 = New 对话框脚本().然后("预处理_查找或清除分隔符", Sub(f)
@@ -275,7 +275,7 @@ Public Class CommandTests
             Assert.True(DirectCast(SharedState.ClassSettings.mController, Background.Controller).WaitIdle(20000))
             If 按钮 = "Cancel_Button" Then Assert.Equal({原文, "0"}, {文档.Content.Text, 主窗口._gListView1.Items.Count.ToString})
         Next
-        Assert.Equal("正文一。" & vbCr & vbCr & vbCr & "正文二" & vbCr & "续行。" & vbCr & "第三段。" & vbCr, 文档.Content.Text)
+        Assert.Equal("正文一。" & vbCr & vbCr & vbCr & "正文二" & vbCr & "续行。" & vbCr & ChrW(12) & "第三段。" & vbCr, 文档.Content.Text)
         Assert.Equal({"清除分页符^m|已清除", "清除换行符^l|已清除"}, 行(主窗口._gListView1).Select(Function(r) r.Split("|"c)(0) & "|" & r.Split("|"c)(3)))
         Assert.Equal("完成", 主窗口._mainStatusLabel.Text)
     End Sub

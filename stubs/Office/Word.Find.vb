@@ -189,6 +189,10 @@ Namespace Microsoft.Office.Interop.Word
         End Function
 
         Private Function CharOk(story As Story, i As Integer) As Boolean
+            ' ^m finds a page break and ^b a section break, both chr 12 (with wildcards ^m finds both)
+            If story.Text(i) = ChrW(12) Then
+                If If(TypeOf story.Chars(i).Tag Is Section, Not MatchWildcards AndAlso Text.Contains("^m"), Text.Contains("^b")) Then Return False
+            End If
             If Not Format Then Return True
             Dim c = story.Chars(i), v As Object = Nothing
             For Each kv In Font.Own
