@@ -78,4 +78,19 @@ Partial Public Class ClsSet
     ''' </summary>
     Public Sub Set_中间检测判断过程()
     End Sub
+
+    ''' <summary>
+    ''' Sets the region the jobs work in (C_选择区域): the selection when the job is limited to it
+    ''' (Chk_限于选定区域) and something is selected, else the whole document; with its start and end
+    ''' points and the part before it.
+    ''' </summary>
+    Public Sub 设置选择区域()
+        Dim 选择 As Word.Selection = oWORD.Selection
+        With C_选择区域
+            .Rng_选择范围 = If(Chk_限于选定区域 AndAlso 选择.Start < 选择.End, W0.Range(选择.Start, 选择.End), W0.Range)
+            .Rng_前部范围 = W0.Range(0, .Rng_选择范围.Start)
+            .Rng_开始点 = W0.Range(.Rng_选择范围.Start, .Rng_选择范围.Start)
+            .Rng_结束点 = W0.Range(.Rng_选择范围.End, .Rng_选择范围.End)
+        End With
+    End Sub
 End Class

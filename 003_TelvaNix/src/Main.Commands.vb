@@ -176,27 +176,9 @@ Partial Public Class Main
 
     ''' <summary>The one-click processing on its region, timed from now.</summary>
     Private Sub 一键处理(ByVal sender As Object, ByVal e As EventArgs)
-        设置选择区域()
+        SharedState.ClassSettings.设置选择区域()
         _worker.BeginTime = Now
         运行命令(Sub(w) w.RunOneClickProcessing())
-    End Sub
-
-    ''' <summary>
-    ''' The region of a job: the selection (when the settings limit it to the selection and
-    ''' something is selected) or the whole document.
-    ''' </summary>
-    Private Sub 设置选择区域()
-        With SharedState.ClassSettings
-            Dim 选择 As Microsoft.Office.Interop.Word.Selection = .oWORD.Selection
-            If .Chk_限于选定区域 AndAlso 选择.Start < 选择.End Then
-                .C_选择区域.Rng_选择范围 = .W0.Range(选择.Start, 选择.End)
-            Else
-                .C_选择区域.Rng_选择范围 = .W0.Range
-            End If
-            .C_选择区域.Rng_前部范围 = .W0.Range(0, .C_选择区域.Rng_选择范围.Start)
-            .C_选择区域.Rng_开始点 = .W0.Range(.C_选择区域.Rng_选择范围.Start, .C_选择区域.Rng_选择范围.Start)
-            .C_选择区域.Rng_结束点 = .W0.Range(.C_选择区域.Rng_选择范围.End, .C_选择区域.Rng_选择范围.End)
-        End With
     End Sub
 
     ''' <summary>Stops the running command: the worker's steps see Running turn False.</summary>

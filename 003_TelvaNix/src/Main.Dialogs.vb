@@ -88,7 +88,7 @@ Partial Public Class Main
         Dim 结果 = 框.ShowDialog(Me)
         框.Dispose()
         If 结果 <> DialogResult.OK Then Exit Sub
-        设置选择区域()
+        SharedState.ClassSettings.设置选择区域()
         运行命令(Sub(w) w.ClearSeparators(My.Settings.VS_预处理_清除分隔符))
     End Sub
 

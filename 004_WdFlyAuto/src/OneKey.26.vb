@@ -37,13 +37,7 @@ Partial Public Class OneKey
         VS_任意序号处理_首字符 = 首字符
         VS_任意序号处理_分割字符 = 分割字符
         VS_任意序号处理_特征字符 = 特征字符
-        With WFS.C_选择区域
-            Dim 选择 As Microsoft.Office.Interop.Word.Selection = WFS.oWORD.Selection
-            .Rng_选择范围 = If(WFS.Chk_限于选定区域 AndAlso 选择.Start < 选择.End, WFS.W0.Range(选择.Start, 选择.End), WFS.W0.Range)
-            .Rng_前部范围 = WFS.W0.Range(0, .Rng_选择范围.Start)
-            .Rng_开始点 = WFS.W0.Range(.Rng_选择范围.Start, .Rng_选择范围.Start)
-            .Rng_结束点 = WFS.W0.Range(.Rng_选择范围.End, .Rng_选择范围.End)
-        End With
+        WFS.设置选择区域()
         Auto_序号工具_任意序号处理主程序()
     End Sub
 

@@ -16,24 +16,12 @@ Partial Public Class Tools
     End Sub
 
     ''' <summary>
-    ''' The region the jobs work in (WFS.C_选择区域): the selection of the locked document when the
-    ''' options limit the job to it and something is selected, else the whole document; with its
-    ''' start and end points and the part before it. Set after the option dialog, which may change
-    ''' Chk_限于选定区域.
+    ''' The region the jobs work in (WFS.设置选择区域), when a document is locked. Set after the option
+    ''' dialog, which may change Chk_限于选定区域.
     ''' </summary>
     Private Sub 子程序_设置选择区域()
         If WFS.W0 Is Nothing Then Exit Sub
-        With WFS.C_选择区域
-            Dim 选择 As Microsoft.Office.Interop.Word.Selection = WFS.oWORD.Selection
-            If WFS.Chk_限于选定区域 AndAlso 选择.Start < 选择.End Then
-                .Rng_选择范围 = WFS.W0.Range(选择.Start, 选择.End)
-            Else
-                .Rng_选择范围 = WFS.W0.Range
-            End If
-            .Rng_前部范围 = WFS.W0.Range(0, .Rng_选择范围.Start)
-            .Rng_开始点 = WFS.W0.Range(.Rng_选择范围.Start, .Rng_选择范围.Start)
-            .Rng_结束点 = WFS.W0.Range(.Rng_选择范围.End, .Rng_选择范围.End)
-        End With
+        WFS.设置选择区域()
     End Sub
 
 #Region "专用工具"
