@@ -37,7 +37,10 @@ namespace DAO.Tests
             rows.Columns.Add("value");
             rows.Rows.Add("theme", "dark");
             rows.Rows.Add("font", "宋体 'bold'");
+            DataTable none = rows.Clone();
+            none.TableName = "keypair_none";
             DataSet ds = new DataSet();
+            ds.Tables.Add(none);
             ds.Tables.Add(rows);
             Assert.Equal(2, SQLite.dao.INSERTS(ds));
             Assert.Equal("宋体 'bold'", Value("font"));

@@ -81,6 +81,8 @@ namespace DAO.Model
             StringBuilder sb = new StringBuilder();
             foreach (DataTable dt in ds.Tables)
             {
+                if (dt.Rows.Count == 0)
+                    continue;
                 sb.Clear();
                 sb.Append("INSERT INTO " + dt.TableName + "(");
                 foreach (DataColumn item in dt.Columns)
