@@ -11,7 +11,7 @@ using Xunit;
 namespace DAO.Tests
 {
     /// <summary>
-    /// D1, D2, D4: DAO against the running server stand-in, as the sign-in window uses it.
+    /// DAO against the running server stand-in, as the sign-in window uses it.
     /// </summary>
     public class ServerTests
     {

@@ -10,7 +10,7 @@ using Xunit;
 namespace DAO.Tests
 {
     /// <summary>
-    /// D5: server keywords, template files and the app settings.
+    /// Server keywords, template files and the app settings.
     /// </summary>
     public class SettingsTests
     {

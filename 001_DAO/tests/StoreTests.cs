@@ -6,7 +6,7 @@ using Xunit;
 namespace DAO.Tests
 {
     /// <summary>
-    /// D3: the local key/value store keypair in sys.db3 (working folder), through SQLite.dao.
+    /// The local key/value store keypair in sys.db3 (working folder), through SQLite.dao.
     /// </summary>
     public class StoreTests
     {

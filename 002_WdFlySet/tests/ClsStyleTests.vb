@@ -8,7 +8,7 @@ Imports System.Threading
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' The font and paragraph format dialog (job S2), driven through its controls once it is shown by
+''' The font and paragraph format dialog, driven through its controls once it is shown by
 ''' 字体和段落格式, on settings made by DB3创建默认配置 and a Word stand-in document.
 ''' </summary>
 Public Class ClsStyleTests

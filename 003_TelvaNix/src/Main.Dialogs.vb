@@ -10,11 +10,11 @@ Namespace TelvaNix
 Partial Public Class Main
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>The extraction of formats from the document (Worker ApplyFormattingPasses, issue 11).</summary>
+    ''' <summary>The extraction of formats from the document (Worker ApplyFormattingPasses).</summary>
     Partial Private Sub ExtractFormats()
     End Sub
 
-    ''' <summary>The section header/footer job (Worker ProcessSectionHeaders, issue 11).</summary>
+    ''' <summary>The section header/footer job (Worker ProcessSectionHeaders).</summary>
     Partial Private Sub RunSectionHeaders()
     End Sub
 

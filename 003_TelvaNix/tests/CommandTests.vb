@@ -2,7 +2,7 @@ Imports System.Diagnostics
 Imports App.Workspace
 Imports TelvaNix
 
-''' <summary>A5, A7–A9: the worker's commands started from the main window and run through its controller.</summary>
+''' <summary>The worker's commands started from the main window and run through its controller.</summary>
 Public Class CommandTests
     Inherits 程序测试
 

@@ -81,7 +81,7 @@ Friend Class 对话框脚本
 End Class
 
 ''' <summary>
-''' The dialogs of A6 and A10, each opened from its control in the main window (or from the dialog
+''' The paragraph layout dialog and the format dialogs, each opened from its control in the main window (or from the dialog
 ''' that opens it), changed through its controls and answered; the settings are read back from
 ''' ClsSet and, reloaded, from the config .db3.
 ''' </summary>

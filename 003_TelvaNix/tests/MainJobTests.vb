@@ -1,7 +1,7 @@
 Imports App.Workspace
 Imports TelvaNix
 
-''' <summary>A2–A4, T4: the main window's own jobs on the Word stand-in, started from their controls.</summary>
+''' <summary>The main window's own jobs on the Word stand-in, started from their controls.</summary>
 Public Class MainJobTests
     Inherits 程序测试
 

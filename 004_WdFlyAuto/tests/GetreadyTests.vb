@@ -5,7 +5,7 @@ Imports Word = Microsoft.Office.Interop.Word
 Public Class GetreadyTests
 
     <Fact>
-    Public Sub W5_comments_revisions_fields_empty_paragraphs()
+    Public Sub Comments_revisions_fields_empty_paragraphs()
         Dim settings = TestDocument.Attach("第{{field PAGE|1}}页", "", "", "见{{field HYPERLINK ""http://a""|链接}}", "", "末段")
         Dim doc = settings.W0
         doc.Comments.Add(doc.Paragraphs(1).Range, "批注")
@@ -31,7 +31,7 @@ Public Class GetreadyTests
     End Sub
 
     <Fact>
-    Public Sub W5_empty_paragraphs_found_without_removing()
+    Public Sub Empty_paragraphs_found_without_removing()
         Dim settings = TestDocument.Attach("甲段", "", "", "乙段", "", "丙段")
 
         Call New Getready().RemoveEmptyParagraphs(settings, False)
@@ -44,7 +44,7 @@ Public Class GetreadyTests
     End Sub
 
     <Fact>
-    Public Sub W5_hidden_and_white_text_found_and_deleted()
+    Public Sub Hidden_and_white_text_found_and_deleted()
         Dim settings = TestDocument.Attach("可见隐藏可见", "白字在此")
         Dim doc = settings.W0
         doc.Range(2, 4).Font.Hidden = True
@@ -59,7 +59,7 @@ Public Class GetreadyTests
     End Sub
 
     <Fact>
-    Public Sub W5_leading_and_trailing_spaces_trimmed()
+    Public Sub Leading_and_trailing_spaces_trimmed()
         Dim settings = TestDocument.Attach("首段", "  甲段  ", "　乙段" & vbTab)
         settings.C_企业化设置.清除空格_包括制表符 = True
         settings.C_企业化设置.清除空格_包括段落尾部 = True

@@ -1,7 +1,7 @@
 Imports WdFlyAuto
 Imports Word = Microsoft.Office.Interop.Word
 
-''' <summary>W1–W4, the layout jobs, through the public steps the worker calls.</summary>
+''' <summary>The layout jobs, through the public steps the worker calls.</summary>
 Public Class OneKeyTests
 
     ''' <summary>Answers the paragraph rule request on the rule server's address (App.config hostIp) with the rules.</summary>
@@ -33,7 +33,7 @@ Public Class OneKeyTests
     End Function
 
     <Fact>
-    Public Sub W1_paragraph_layout_classifies_headings_from_the_rules()
+    Public Sub Paragraph_layout_classifies_headings_from_the_rules()
         Dim settings = HeadingDocument()
         settings.C_用户.UserType = 2
         Using server = RuleServer(vbCr & "1|⊕(1)(2)(3)|3||(1)测试标" & vbCr)
@@ -49,7 +49,7 @@ Public Class OneKeyTests
     End Sub
 
     <Fact>
-    Public Sub W4_separators_found_then_cleared()
+    Public Sub Separators_found_then_cleared()
         Dim settings = TestDocument.Attach("第一段正文", "<page>", "第二段正文")
         settings.C_企业化设置.分隔符处理_分页符 = True
         settings.数字_5Ji = TestDocument.Preset("数字_5Ji", "宋体", 12, Word.WdParagraphAlignment.wdAlignParagraphJustify)
@@ -66,7 +66,7 @@ Public Class OneKeyTests
     End Sub
 
     <Fact>
-    Public Sub W1_one_click_paragraph_layout_also_lays_out_tables()
+    Public Sub One_click_paragraph_layout_also_lays_out_tables()
         Dim settings = HeadingDocument()
         settings.W0.Range(settings.W0.Range.End - 1, settings.W0.Range.End - 1).InsertAfter(vbCr & "表尾正文。")
         settings.W0.Tables.Add(settings.W0.Paragraphs(3).Range, 2, 2)

@@ -2,7 +2,7 @@ Imports Autodesk.AutoCAD.Interop
 Imports Excel = Microsoft.Office.Interop.Excel
 
 ''' <summary>
-''' Excel to AutoCAD (job T6) as the main window runs it: the shared settings hold the Excel stand-in (oXL) with the
+''' Excel to AutoCAD as the main window runs it: the shared settings hold the Excel stand-in (oXL) with the
 ''' test's workbook, SoltaVel's settings are as Form_CAD leaves them, and CAD.Init_Excel转CAD draws into a fresh drawing
 ''' of the running AutoCAD stand-in, which the test reads back from the list the drawing writes.
 ''' </summary>

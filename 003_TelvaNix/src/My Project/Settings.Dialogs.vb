@@ -1,4 +1,4 @@
-' The settings of the dialogs (issue 12): the special-symbol fix of the format panel
+' The settings of the dialogs: the special-symbol fix of the format panel
 ' (格式板_修复特殊符号, also on a tab of 格式_手动快速处理设置) and the separator dialog's mode. Defaults
 ' are those of the dialogs' own 默认 buttons. The other part of this class, My Project/Settings.Designer.vb,
 ' holds the Default instance.
