@@ -8,7 +8,7 @@ Namespace TelvaNix
 Partial Public Class Main
     Inherits System.Windows.Forms.Form
 
-    ' The names Main.3.vb uses for the designer's controls; each points at the same control as its twin.
+    ' The names Main.ChoiceTabStops.vb uses for the designer's controls; each points at the same control as its twin.
     Friend 选择题调整段落制表位TextBox As System.Windows.Forms.TextBox
     Friend 选择题调整段落制表位Button As System.Windows.Forms.Button
     Friend 选择题ABC加各种空格CheckBox As System.Windows.Forms.CheckBox
@@ -175,7 +175,7 @@ Partial Public Class Main
         Me._mainToolStripContainer.SuspendLayout()
         Me.SuspendLayout()
         '
-        ' the names Main.vb, Main.2.vb and Main.3.vb use for the designer's controls: one control each
+        ' the names Main.vb, Main.ShapeBorder.vb and Main.ChoiceTabStops.vb use for the designer's controls: one control each
         '
         Me.上部裁剪Button = Me._cropTopButton
         Me.下部裁剪Button = Me._cropBottomButton
@@ -640,7 +640,7 @@ Partial Public Class Main
         Me._cropBySmallRadio.AutoSize = True
         Me._tableLayoutPanel1.Controls.AddRange(New System.Windows.Forms.Control() {Me._label48, Me.图形裁剪尺寸NumericUpDown, Me._cropSingleRadio, Me._cropBySmallRadio, Me._cropTopButton, Me._cropBottomButton, Me._cropLeftButton, Me._cropRightButton})
         '
-        ' 图形边框 (Main.2.vb): line style, width and colour of the selected pictures' border
+        ' 图形边框 (Main.ShapeBorder.vb): line style, width and colour of the selected pictures' border
         '
         Me._label31.Name = "_label31"
         Me._label31.Text = "线型"
@@ -669,7 +669,7 @@ Partial Public Class Main
         Me._shapeDeleteBorderButton.UseVisualStyleBackColor = True
         Me._tableLayoutPanel2.Controls.AddRange(New System.Windows.Forms.Control() {Me._label31, Me._shapeBorderStyleCombo, Me._label44, Me.图形边框粗细ComboBox, Me._label47, Me._shapeBorderColorButton, Me._shapeSetBorderButton, Me._shapeDeleteBorderButton})
         '
-        ' 试卷 (Main.3.vb): tab stops of the choice-question paragraphs
+        ' 试卷 (Main.ChoiceTabStops.vb): tab stops of the choice-question paragraphs
         '
         Me._label53.Name = "_label53"
         Me._label53.Text = "制表位(厘米，以#分隔)"
@@ -701,7 +701,7 @@ Partial Public Class Main
         Me._choiceTabFixIndent2Check.AutoSize = True
         Me._tableLayoutPanel3.Controls.AddRange(New System.Windows.Forms.Control() {Me._label53, Me._choiceAdjustTabTextBox, Me._choiceAdjustTabButton, Me._choiceAbcSpacesCheck, Me._choiceAbcDoubleParenCheck, Me._choiceAbcSingleParenCheck, Me._label50, Me._choiceTabUnifyCombo, Me._choiceTabFixIndent2Check})
         '
-        ' the handlers of Main.vb, Main.2.vb and Main.3.vb
+        ' the handlers of Main.vb, Main.ShapeBorder.vb and Main.ChoiceTabStops.vb
         '
         AddHandler Me._cropTopButton.Click, AddressOf Me.上部裁剪Button_Click
         AddHandler Me._cropBottomButton.Click, AddressOf Me.BottomCropButtonClick

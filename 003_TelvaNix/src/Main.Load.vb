@@ -17,7 +17,7 @@ Partial Public Class Main
     ''' <summary>The licence check of the signed-in user.</summary>
     Private ReadOnly n As New 授权
 
-    ' Word wildcard patterns of the choice-question passes (Main.3.vb): the separator of several tab
+    ' Word wildcard patterns of the choice-question passes (Main.ChoiceTabStops.vb): the separator of several tab
     ' stops, an option letter with or without its bracket, blanks, the punctuation after a letter and
     ' the paragraph mark. A wildcard search matches case, so the letter sets hold both cases.
     Private Const 制表位分隔符_井号 As String = "#"

@@ -1,6 +1,6 @@
 '------------------------------------------------------------------------------
 ' The program's user settings (My.Settings): the main window's picture crop size and the
-' choice-question tab stop options. Names and types follow their use in Main.vb and Main.3.vb.
+' choice-question tab stop options. Names and types follow their use in Main.vb and Main.ChoiceTabStops.vb.
 '------------------------------------------------------------------------------
 
 Option Strict On
