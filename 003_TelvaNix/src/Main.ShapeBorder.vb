@@ -21,7 +21,7 @@ Partial Public Class Main
     ''' after a double style, falls back to 0.5 pt. This table is repeated in ApplyBorder and
     ''' ClearBorder and must stay identical.
     ''' </summary>
-    Private Sub OnBorderWidthChanged(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub OnBorderWidthChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         On Error Resume Next
         Dim S As String = Me.图形边框粗细ComboBox.Text
         Select Case S
@@ -52,7 +52,7 @@ Partial Public Class Main
     ''' Empty or unlisted style text falls back to a single line, and only "无" yields no line. The
     ''' same mapping is repeated in ApplyBorder.
     ''' </summary>
-    Private Sub OnBorderStyleChanged(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub OnBorderStyleChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         On Error Resume Next
         Dim S As String = Me.图形边框线型ComboBox.Text
         Select Case S
@@ -99,7 +99,7 @@ Partial Public Class Main
     ''' The button's BackColor is the stored border colour. The dialog opens on the current colour,
     ''' and Cancel leaves it unchanged.
     ''' </summary>
-    Private Sub PickBorderColor(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub PickBorderColor(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim FrmColorDialog As New System.Windows.Forms.ColorDialog
         FrmColorDialog.AnyColor = True
         FrmColorDialog.SolidColorOnly = True
@@ -110,7 +110,7 @@ Partial Public Class Main
         End If
     End Sub
 
-    Private Sub ApplyBorder(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub ApplyBorder(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' The check comes before the error handler. While Chk_Run is true, this returns at once
         ' and never calls ApplyShapeBorder.
         If SharedState.ClassSettings.Chk_Run Then Exit Sub
@@ -161,7 +161,7 @@ Partial Public Class Main
         Me.ApplyShapeBorder(True)
     End Sub
 
-    Private Sub ClearBorder(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub ClearBorder(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If SharedState.ClassSettings.Chk_Run Then Exit Sub
         On Error Resume Next
         Dim S As String = Me.图形边框粗细ComboBox.Text

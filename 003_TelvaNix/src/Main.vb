@@ -28,7 +28,7 @@ Partial Public Class Main
     ''' Crops the selected inline pictures, or those in the first paragraph of the selection when
     ''' none are selected. Nothing happens, not even saving the amount, unless VBA is 3.
     ''' </summary>
-    Private Sub 上部裁剪Button_Click(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub 上部裁剪Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If VBA = 3 Then
 
             ' Errors are resumed past, so the lines that restore the button colour and clear
@@ -137,7 +137,7 @@ Partial Public Class Main
     ''' Unlike the other three directions, the selected-pictures branch here has no eight-picture
     ''' limit.
     ''' </summary>
-    Private Sub BottomCropButtonClick(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub BottomCropButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If VBA = 3 Then
 
 
@@ -210,7 +210,7 @@ Partial Public Class Main
     ''' <summary>
     ''' Same flow as the top crop, but the reference is the smallest width.
     ''' </summary>
-    Private Sub LeftCropButtonClick(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub LeftCropButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If VBA = 3 Then
 
             On Error Resume Next
@@ -288,7 +288,7 @@ Partial Public Class Main
     ''' Same flow as the left crop, with the smallest width as the reference and the same
     ''' eight-picture limit.
     ''' </summary>
-    Private Sub RightCropButtonClick(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub RightCropButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If VBA = 3 Then
 
 

@@ -8,7 +8,7 @@ Partial Public Class 格式_自定义标题
     ''' change to one is needed in all fourteen. Each handler refreshes only its own checkbox, and
     ''' the others keep whatever they last showed.
     ''' </summary>
-    Private Sub SelectFormat12(ByVal e As System.Object, ByVal o As System.EventArgs) Handles 自定义扩展12Button.Click
+    Private Sub SelectFormat12(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 自定义扩展12Button.Click
 
 
         ' The assignment comes first so the ClassSettings handed to 字体和段落格式 already carries
@@ -46,7 +46,7 @@ Partial Public Class 格式_自定义标题
     ''' <summary>
     ''' Same steps as extension 12. Only the extension, button and checkbox differ.
     ''' </summary>
-    Private Sub SelectFormat13(ByVal e As System.Object, ByVal o As System.EventArgs) Handles 自定义扩展13Button.Click
+    Private Sub SelectFormat13(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 自定义扩展13Button.Click
 
 
         ' Set before the call below, as in extension 12, so the call sees extension 13 as current.
@@ -70,7 +70,7 @@ Partial Public Class 格式_自定义标题
             End If
         End With
     End Sub
-    Private Sub SelectFormat14(ByVal e As System.Object, ByVal o As System.EventArgs) Handles 自定义扩展14Button.Click
+    Private Sub SelectFormat14(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 自定义扩展14Button.Click
 
 
         SharedState.ClassSettings.Public_当前使用的格式 = SharedState.ClassSettings.自定义扩展14
@@ -90,7 +90,7 @@ Partial Public Class 格式_自定义标题
             End If
         End With
     End Sub
-    Private Sub SelectFormat15(ByVal e As System.Object, ByVal o As System.EventArgs) Handles 自定义扩展15Button.Click
+    Private Sub SelectFormat15(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 自定义扩展15Button.Click
 
 
         SharedState.ClassSettings.Public_当前使用的格式 = SharedState.ClassSettings.自定义扩展15
@@ -110,7 +110,7 @@ Partial Public Class 格式_自定义标题
             End If
         End With
     End Sub
-    Private Sub SelectFormat16(ByVal e As System.Object, ByVal o As System.EventArgs) Handles 自定义扩展16Button.Click
+    Private Sub SelectFormat16(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 自定义扩展16Button.Click
 
 
         SharedState.ClassSettings.Public_当前使用的格式 = SharedState.ClassSettings.自定义扩展16
@@ -130,7 +130,7 @@ Partial Public Class 格式_自定义标题
             End If
         End With
     End Sub
-    Private Sub SelectFormat17(ByVal e As System.Object, ByVal o As System.EventArgs) Handles 自定义扩展17Button.Click
+    Private Sub SelectFormat17(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 自定义扩展17Button.Click
 
 
         SharedState.ClassSettings.Public_当前使用的格式 = SharedState.ClassSettings.自定义扩展17
@@ -150,7 +150,7 @@ Partial Public Class 格式_自定义标题
             End If
         End With
     End Sub
-    Private Sub SelectFormat18(ByVal e As System.Object, ByVal o As System.EventArgs) Handles 自定义扩展18Button.Click
+    Private Sub SelectFormat18(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 自定义扩展18Button.Click
 
 
         SharedState.ClassSettings.Public_当前使用的格式 = SharedState.ClassSettings.自定义扩展18
@@ -170,7 +170,7 @@ Partial Public Class 格式_自定义标题
             End If
         End With
     End Sub
-    Private Sub SelectFormat19(ByVal e As System.Object, ByVal o As System.EventArgs) Handles 自定义扩展19Button.Click
+    Private Sub SelectFormat19(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 自定义扩展19Button.Click
 
 
         SharedState.ClassSettings.Public_当前使用的格式 = SharedState.ClassSettings.自定义扩展19
@@ -190,7 +190,7 @@ Partial Public Class 格式_自定义标题
             End If
         End With
     End Sub
-    Private Sub SelectFormat20(ByVal e As System.Object, ByVal o As System.EventArgs) Handles 自定义扩展20Button.Click
+    Private Sub SelectFormat20(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 自定义扩展20Button.Click
 
 
         SharedState.ClassSettings.Public_当前使用的格式 = SharedState.ClassSettings.自定义扩展20
@@ -210,7 +210,7 @@ Partial Public Class 格式_自定义标题
             End If
         End With
     End Sub
-    Private Sub SelectFormat21(ByVal e As System.Object, ByVal o As System.EventArgs) Handles 自定义扩展21Button.Click
+    Private Sub SelectFormat21(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 自定义扩展21Button.Click
 
 
         SharedState.ClassSettings.Public_当前使用的格式 = SharedState.ClassSettings.自定义扩展21
@@ -230,7 +230,7 @@ Partial Public Class 格式_自定义标题
             End If
         End With
     End Sub
-    Private Sub SelectFormat22(ByVal e As System.Object, ByVal o As System.EventArgs) Handles 自定义扩展22Button.Click
+    Private Sub SelectFormat22(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 自定义扩展22Button.Click
 
 
         SharedState.ClassSettings.Public_当前使用的格式 = SharedState.ClassSettings.自定义扩展22
@@ -250,7 +250,7 @@ Partial Public Class 格式_自定义标题
             End If
         End With
     End Sub
-    Private Sub SelectFormat23(ByVal e As System.Object, ByVal o As System.EventArgs) Handles 自定义扩展23Button.Click
+    Private Sub SelectFormat23(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 自定义扩展23Button.Click
 
 
         SharedState.ClassSettings.Public_当前使用的格式 = SharedState.ClassSettings.自定义扩展23
@@ -270,7 +270,7 @@ Partial Public Class 格式_自定义标题
             End If
         End With
     End Sub
-    Private Sub SelectFormat24(ByVal e As System.Object, ByVal o As System.EventArgs) Handles 自定义扩展24Button.Click
+    Private Sub SelectFormat24(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 自定义扩展24Button.Click
 
 
         SharedState.ClassSettings.Public_当前使用的格式 = SharedState.ClassSettings.自定义扩展24
@@ -290,7 +290,7 @@ Partial Public Class 格式_自定义标题
             End If
         End With
     End Sub
-    Private Sub SelectFormat25(ByVal e As System.Object, ByVal o As System.EventArgs) Handles 自定义扩展25Button.Click
+    Private Sub SelectFormat25(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 自定义扩展25Button.Click
 
 
         SharedState.ClassSettings.Public_当前使用的格式 = SharedState.ClassSettings.自定义扩展25

@@ -6,7 +6,7 @@ Partial Class 自动排版_段落排版
     ''' Shows the state of the 数字_2Ji level on its check box. The ten handlers below repeat these
     ''' steps, each for its own level and box.
     ''' </summary>
-    Private Sub OnNumber2CheckedChanged(ByVal e As Object, ByVal o As System.EventArgs) Handles 数字_2JiButton.Click
+    Private Sub OnNumber2Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 数字_2JiButton.Click
         ' The current format is assigned before the ClsStyle call, so that call receives
         ' ClassSettings already pointing at this level.
         App.Workspace.SharedState.ClassSettings.Public_当前使用的格式 = App.Workspace.SharedState.ClassSettings.数字_2Ji
@@ -27,7 +27,7 @@ Partial Class 自动排版_段落排版
         ' Checked.
         If App.Workspace.SharedState.ClassSettings.Public_当前使用的格式.Boolean_忽略处理 Or App.Workspace.SharedState.ClassSettings.Public_当前使用的格式.Boolean_模糊处理 Then TPh.CheckState = CheckState.Indeterminate
     End Sub
-    Private Sub OnNumber3CheckedChanged(ByVal e As Object, ByVal o As System.EventArgs) Handles 数字_3JiButton.Click
+    Private Sub OnNumber3Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 数字_3JiButton.Click
         App.Workspace.SharedState.ClassSettings.Public_当前使用的格式 = App.Workspace.SharedState.ClassSettings.数字_3Ji
         Dim a = New WdFlySet.ClsStyle
         a.字体和段落格式(App.Workspace.SharedState.ClassSettings, App.Workspace.SharedState.TextValue3)
@@ -38,7 +38,7 @@ Partial Class 自动排版_段落排版
         TPh.Checked = App.Workspace.SharedState.ClassSettings.Public_当前使用的格式.Boolean_是否处理
         If App.Workspace.SharedState.ClassSettings.Public_当前使用的格式.Boolean_忽略处理 Or App.Workspace.SharedState.ClassSettings.Public_当前使用的格式.Boolean_模糊处理 Then TPh.CheckState = CheckState.Indeterminate
     End Sub
-    Private Sub OnNumber4CheckedChanged(ByVal e As Object, ByVal o As System.EventArgs) Handles _fourLevelNumberButton.Click
+    Private Sub OnNumber4Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles _fourLevelNumberButton.Click
         App.Workspace.SharedState.ClassSettings.Public_当前使用的格式 = App.Workspace.SharedState.ClassSettings.数字_4Ji
         Dim a = New WdFlySet.ClsStyle
         a.字体和段落格式(App.Workspace.SharedState.ClassSettings, App.Workspace.SharedState.TextValue3)
@@ -49,7 +49,7 @@ Partial Class 自动排版_段落排版
         TPh.Checked = App.Workspace.SharedState.ClassSettings.Public_当前使用的格式.Boolean_是否处理
         If App.Workspace.SharedState.ClassSettings.Public_当前使用的格式.Boolean_忽略处理 Or App.Workspace.SharedState.ClassSettings.Public_当前使用的格式.Boolean_模糊处理 Then TPh.CheckState = CheckState.Indeterminate
     End Sub
-    Private Sub OnNumber123CheckedChanged(ByVal e As Object, ByVal o As System.EventArgs) Handles _arabic123Button.Click
+    Private Sub OnNumber123Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles _arabic123Button.Click
         App.Workspace.SharedState.ClassSettings.Public_当前使用的格式 = App.Workspace.SharedState.ClassSettings.数字_123
         Dim a = New WdFlySet.ClsStyle
         a.字体和段落格式(App.Workspace.SharedState.ClassSettings, App.Workspace.SharedState.TextValue3)
@@ -60,7 +60,7 @@ Partial Class 自动排版_段落排版
         TPh.Checked = App.Workspace.SharedState.ClassSettings.Public_当前使用的格式.Boolean_是否处理
         If App.Workspace.SharedState.ClassSettings.Public_当前使用的格式.Boolean_忽略处理 Or App.Workspace.SharedState.ClassSettings.Public_当前使用的格式.Boolean_模糊处理 Then TPh.CheckState = CheckState.Indeterminate
     End Sub
-    Private Sub OnSingleParenNumber123CheckedChanged(ByVal e As Object, ByVal o As System.EventArgs) Handles 数字_单圆括号123Button.Click
+    Private Sub OnSingleParenNumber123Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 数字_单圆括号123Button.Click
         App.Workspace.SharedState.ClassSettings.Public_当前使用的格式 = App.Workspace.SharedState.ClassSettings.数字_单圆括号123
         Dim a = New WdFlySet.ClsStyle
         a.字体和段落格式(App.Workspace.SharedState.ClassSettings, App.Workspace.SharedState.TextValue3)
@@ -71,7 +71,7 @@ Partial Class 自动排版_段落排版
         TPh.Checked = App.Workspace.SharedState.ClassSettings.Public_当前使用的格式.Boolean_是否处理
         If App.Workspace.SharedState.ClassSettings.Public_当前使用的格式.Boolean_忽略处理 Or App.Workspace.SharedState.ClassSettings.Public_当前使用的格式.Boolean_模糊处理 Then TPh.CheckState = CheckState.Indeterminate
     End Sub
-    Private Sub OnDoubleParenNumber123CheckedChanged(ByVal e As Object, ByVal o As System.EventArgs) Handles _doubleParenNumberButton.Click
+    Private Sub OnDoubleParenNumber123Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles _doubleParenNumberButton.Click
         App.Workspace.SharedState.ClassSettings.Public_当前使用的格式 = App.Workspace.SharedState.ClassSettings.数字_双圆括号123
         Dim a = New WdFlySet.ClsStyle
         a.字体和段落格式(App.Workspace.SharedState.ClassSettings, App.Workspace.SharedState.TextValue3)
@@ -82,7 +82,7 @@ Partial Class 自动排版_段落排版
         TPh.Checked = App.Workspace.SharedState.ClassSettings.Public_当前使用的格式.Boolean_是否处理
         If App.Workspace.SharedState.ClassSettings.Public_当前使用的格式.Boolean_忽略处理 Or App.Workspace.SharedState.ClassSettings.Public_当前使用的格式.Boolean_模糊处理 Then TPh.CheckState = CheckState.Indeterminate
     End Sub
-    Private Sub OnDoubleBracketNumber123CheckedChanged(ByVal e As Object, ByVal o As System.EventArgs) Handles _doubleBracketNumberButton.Click
+    Private Sub OnDoubleBracketNumber123Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles _doubleBracketNumberButton.Click
         App.Workspace.SharedState.ClassSettings.Public_当前使用的格式 = App.Workspace.SharedState.ClassSettings.数字_双方括号123
         Dim a = New WdFlySet.ClsStyle
         a.字体和段落格式(App.Workspace.SharedState.ClassSettings, App.Workspace.SharedState.TextValue3)
@@ -93,7 +93,7 @@ Partial Class 自动排版_段落排版
         TPh.Checked = App.Workspace.SharedState.ClassSettings.Public_当前使用的格式.Boolean_是否处理
         If App.Workspace.SharedState.ClassSettings.Public_当前使用的格式.Boolean_忽略处理 Or App.Workspace.SharedState.ClassSettings.Public_当前使用的格式.Boolean_模糊处理 Then TPh.CheckState = CheckState.Indeterminate
     End Sub
-    Private Sub OnChineseNumber123CheckedChanged(ByVal e As Object, ByVal o As System.EventArgs) Handles _chineseOneTwoThreeButton.Click
+    Private Sub OnChineseNumber123Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles _chineseOneTwoThreeButton.Click
         App.Workspace.SharedState.ClassSettings.Public_当前使用的格式 = App.Workspace.SharedState.ClassSettings.中文_一二三
         Dim a = New WdFlySet.ClsStyle
         a.字体和段落格式(App.Workspace.SharedState.ClassSettings, App.Workspace.SharedState.TextValue3)
@@ -104,7 +104,7 @@ Partial Class 自动排版_段落排版
         TPh.Checked = App.Workspace.SharedState.ClassSettings.Public_当前使用的格式.Boolean_是否处理
         If App.Workspace.SharedState.ClassSettings.Public_当前使用的格式.Boolean_忽略处理 Or App.Workspace.SharedState.ClassSettings.Public_当前使用的格式.Boolean_模糊处理 Then TPh.CheckState = CheckState.Indeterminate
     End Sub
-    Private Sub OnSingleParenChineseNumberCheckedChanged(ByVal e As Object, ByVal o As System.EventArgs) Handles _chineseSingleParenButton.Click
+    Private Sub OnSingleParenChineseNumberClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles _chineseSingleParenButton.Click
         App.Workspace.SharedState.ClassSettings.Public_当前使用的格式 = App.Workspace.SharedState.ClassSettings.中文_单圆括号一二三
         Dim a = New WdFlySet.ClsStyle
         a.字体和段落格式(App.Workspace.SharedState.ClassSettings, App.Workspace.SharedState.TextValue3)
@@ -115,7 +115,7 @@ Partial Class 自动排版_段落排版
         TPh.Checked = App.Workspace.SharedState.ClassSettings.Public_当前使用的格式.Boolean_是否处理
         If App.Workspace.SharedState.ClassSettings.Public_当前使用的格式.Boolean_忽略处理 Or App.Workspace.SharedState.ClassSettings.Public_当前使用的格式.Boolean_模糊处理 Then TPh.CheckState = CheckState.Indeterminate
     End Sub
-    Private Sub OnDoubleParenChineseNumberCheckedChanged(ByVal e As Object, ByVal o As System.EventArgs) Handles _chineseDoubleParenButton.Click
+    Private Sub OnDoubleParenChineseNumberClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles _chineseDoubleParenButton.Click
         App.Workspace.SharedState.ClassSettings.Public_当前使用的格式 = App.Workspace.SharedState.ClassSettings.中文_双圆括号一二三
         Dim a = New WdFlySet.ClsStyle
         a.字体和段落格式(App.Workspace.SharedState.ClassSettings, App.Workspace.SharedState.TextValue3)
@@ -126,7 +126,7 @@ Partial Class 自动排版_段落排版
         TPh.Checked = App.Workspace.SharedState.ClassSettings.Public_当前使用的格式.Boolean_是否处理
         If App.Workspace.SharedState.ClassSettings.Public_当前使用的格式.Boolean_忽略处理 Or App.Workspace.SharedState.ClassSettings.Public_当前使用的格式.Boolean_模糊处理 Then TPh.CheckState = CheckState.Indeterminate
     End Sub
-    Private Sub OnDoubleBracketChineseNumberCheckedChanged(ByVal e As Object, ByVal o As System.EventArgs) Handles 中文_双方括号一二三Button.Click
+    Private Sub OnDoubleBracketChineseNumberClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles 中文_双方括号一二三Button.Click
         App.Workspace.SharedState.ClassSettings.Public_当前使用的格式 = App.Workspace.SharedState.ClassSettings.中文_双方括号一二三
         Dim a = New WdFlySet.ClsStyle
         a.字体和段落格式(App.Workspace.SharedState.ClassSettings, App.Workspace.SharedState.TextValue3)
@@ -141,22 +141,22 @@ Partial Class 自动排版_段落排版
     ''' A form shown with ShowDialog is not disposed when it closes. Each of these dialog handlers
     ''' therefore disposes it after ShowDialog returns.
     ''' </summary>
-    Private Sub OnFootnoteEndnoteFormatClick(ByVal e As Object, ByVal o As EventArgs) Handles _footnoteEndnoteButton.Click
+    Private Sub OnFootnoteEndnoteFormatClick(ByVal sender As Object, ByVal e As EventArgs) Handles _footnoteEndnoteButton.Click
         Dim 框 = New 格式_脚注尾注
         框.ShowDialog()
         框.Dispose()
     End Sub
-    Private Sub OnBulletFormatClick(ByVal e As Object, ByVal o As EventArgs) Handles 项目符号Button.Click
+    Private Sub OnBulletFormatClick(ByVal sender As Object, ByVal e As EventArgs) Handles 项目符号Button.Click
         Dim 框 = New 格式_项目符号
         框.ShowDialog()
         框.Dispose()
     End Sub
-    Private Sub OnNoteFigureHeaderFooterFormatClick(ByVal e As Object, ByVal o As EventArgs) Handles _thesisModeButton.Click
+    Private Sub OnNoteFigureHeaderFooterFormatClick(ByVal sender As Object, ByVal e As EventArgs) Handles _thesisModeButton.Click
         Dim 框 = New 格式_附注图页眉页脚等样式
         框.ShowDialog()
         框.Dispose()
     End Sub
-    Private Sub OnAmbiguousNumberFormatClick(ByVal e As Object, ByVal o As EventArgs) Handles _ambiguousNumberButton.Click
+    Private Sub OnAmbiguousNumberFormatClick(ByVal sender As Object, ByVal e As EventArgs) Handles _ambiguousNumberButton.Click
         Dim 框 = New 格式_歧义编号
         框.ShowDialog()
         框.Dispose()
@@ -167,7 +167,7 @@ Partial Class 自动排版_段落排版
     ''' whatever Str_特征字符串 holds once it is done. They are read from ClassSettings rather than from
     ''' the dialog, so disposing the dialog first does not affect them.
     ''' </summary>
-    Private Sub OnSectionIdSeparatorFormatClick(ByVal e As Object, ByVal o As EventArgs) Handles 章节标识分隔符杂项Button.Click
+    Private Sub OnSectionIdSeparatorFormatClick(ByVal sender As Object, ByVal e As EventArgs) Handles 章节标识分隔符杂项Button.Click
         Dim 框 = New 格式_章节标识分隔符杂项
         框.ShowDialog()
         框.Dispose()
@@ -175,7 +175,7 @@ Partial Class 自动排版_段落排版
         中文_第X章CheckBox.Text = App.Workspace.SharedState.ClassSettings.中文_第X章.Str_特征字符串
         中文_第X节CheckBox.Text = App.Workspace.SharedState.ClassSettings.中文_第X节.Str_特征字符串
     End Sub
-    Private Sub OnLetterAndCircleFormatClick(ByVal e As Object, ByVal o As EventArgs) Handles _letterCircleButton.Click
+    Private Sub OnLetterAndCircleFormatClick(ByVal sender As Object, ByVal e As EventArgs) Handles _letterCircleButton.Click
         Dim 框 = New 格式_字母和圈字
         框.ShowDialog()
         框.Dispose()
@@ -186,26 +186,26 @@ Partial Class 自动排版_段落排版
     ''' returns. The caller can tell save, load, extract and export apart only by ParamSaveMode, so
     ''' each of the four handlers sets both values.
     ''' </summary>
-    Private Sub OnSaveParametersClick(ByVal e As Object, ByVal o As EventArgs) Handles _saveParametersMenuItem.Click
+    Private Sub OnSaveParametersClick(ByVal sender As Object, ByVal e As EventArgs) Handles _saveParametersMenuItem.Click
         Me.DialogResult = DialogResult.Retry
         ' Only the save handler calls 清零 before setting the mode. Load, extract and export do not
         ' call it.
         Call 清零()
         App.Workspace.SharedState.ParamSaveMode = WdFlySet.E_参数保存方式.保存
     End Sub
-    Private Sub OnLoadParametersClick(ByVal e As Object, ByVal o As EventArgs) Handles _loadParametersMenuItem.Click
+    Private Sub OnLoadParametersClick(ByVal sender As Object, ByVal e As EventArgs) Handles _loadParametersMenuItem.Click
         Me.DialogResult = DialogResult.Retry
         App.Workspace.SharedState.ParamSaveMode = WdFlySet.E_参数保存方式.加载
     End Sub
-    Private Sub OnExtractParametersClick(ByVal e As Object, ByVal o As EventArgs) Handles _extractTemplateMenuItem.Click
+    Private Sub OnExtractParametersClick(ByVal sender As Object, ByVal e As EventArgs) Handles _extractTemplateMenuItem.Click
         Me.DialogResult = DialogResult.Retry
         App.Workspace.SharedState.ParamSaveMode = WdFlySet.E_参数保存方式.提取
     End Sub
-    Private Sub OnExportParametersClick(ByVal e As Object, ByVal o As EventArgs) Handles _outputExampleMenuItem.Click
+    Private Sub OnExportParametersClick(ByVal sender As Object, ByVal e As EventArgs) Handles _outputExampleMenuItem.Click
         Me.DialogResult = DialogResult.Retry
         App.Workspace.SharedState.ParamSaveMode = WdFlySet.E_参数保存方式.输出
     End Sub
-    Private Sub OnPageSetupClick(ByVal e As Object, ByVal o As EventArgs) Handles _pageSetupButton.Click
+    Private Sub OnPageSetupClick(ByVal sender As Object, ByVal e As EventArgs) Handles _pageSetupButton.Click
         Dim 框 = New 格式_页面设置
         框.ShowDialog()
         框.Dispose()
