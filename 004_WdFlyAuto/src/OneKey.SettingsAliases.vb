@@ -2,7 +2,7 @@ Imports WdFlySet
 Imports Word = Microsoft.Office.Interop.Word
 
 ''' <summary>
-''' OneKey.21.vb and 3.2________.vb were written against a base class that held the settings
+''' OneKey.RestoreHighlightsByName.vb and OneKey.RestoreHighlightsByFlags.vb were written against a base class that held the settings
 ''' itself; these names reach the same members of WFS. The VS_格式字体_ flags select which saved
 ''' formats 恢复突出显示保存的字体格式 restores.
 ''' </summary>

@@ -2,7 +2,7 @@ Option Strict On
 Option Explicit On
 
 ' The settings of this library that the VS_ option fields of OneKey and Getready are named after.
-' The public wrappers (OneKey.26.vb, Getready.9.vb) copy them into the fields before a job runs.
+' The public wrappers (OneKey.EntryPoints.vb, Getready.EntryPoints.vb) copy them into the fields before a job runs.
 
 Namespace My
 
