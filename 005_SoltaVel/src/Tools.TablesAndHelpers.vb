@@ -3,7 +3,7 @@ Imports Word = Microsoft.Office.Interop.Word
 Imports System.Text.RegularExpressions
 
 ''' <summary>
-''' 表格工具 without a body elsewhere, and the helpers the tools of Tools.33 to Tools.40 share: the
+''' 表格工具 without a body elsewhere, and the helpers the tools of this file, Tools.EquationsAndSpecial, Tools.ChecksAndParagraphs, Tools.CleanupRulesColors and Tools.GraphicsAndBrowsers share: the
 ''' progress step, deleting the spans of a pattern, writing a range to a file beside the document,
 ''' and keeping one empty paragraph before and after an object.
 ''' </summary>
