@@ -1,5 +1,5 @@
 ' Designer part of ClsStyle: creates, places and fills the dialog's controls (the font and paragraph
-' format dialog for WFS.Public_当前使用的格式). Tabs, item lists and ranges follow what ClsStyle.3/5/6 read and set.
+' format dialog for WFS.Public_当前使用的格式). Tabs, item lists and ranges follow what ClsStyle.FillControls, ClsStyle.WordFormatsAndPresets and ClsStyle.ControlEvents read and set.
 Partial Class ClsStyle
     Inherits System.Windows.Forms.Form
 
