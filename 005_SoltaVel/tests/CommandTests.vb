@@ -1,6 +1,6 @@
 Imports Word = Microsoft.Office.Interop.Word
 
-''' <summary>The tool commands of Tools.33 to Tools.37, each through its INIT_ wrapper as the worker starts it, read back from the document, the files beside it or the log.</summary>
+''' <summary>The tool commands of Tools.TablesAndHelpers, Tools.EquationsAndSpecial, Tools.ChecksAndParagraphs, Tools.CleanupRulesColors and Tools.GraphicsAndBrowsers, each through its INIT_ wrapper as the worker starts it, read back from the document, the files beside it or the log.</summary>
 Public Class 工具命令测试
     Inherits 带配置的工具测试
 

@@ -1,4 +1,5 @@
-' Stand-in for Microsoft Word (Microsoft.Office.Interop.Word): the members the 005_SoltaVel tools of Tools.33 to Tools.37
+' Stand-in for Microsoft Word (Microsoft.Office.Interop.Word): the members the 005_SoltaVel tools of Tools.TablesAndHelpers.vb
+' and the files beside it that share its helpers
 ' call, on the model of the other Word.*.vb files. A row keeps its height rule, a picture its brightness and contrast
 ' (Word's normal is 0.5), a text box its text (a story of its own). CopyAsPicture and PasteSpecial as a picture replace
 ' the range by an inline picture the size of the page's text area. CommandBars.ExecuteMso records the command it ran
