@@ -124,7 +124,7 @@ Partial Public Class Form_CAD
     ''' <summary>
     ''' 窗口载入
     ''' </summary>
-    Private Sub 图形输出到CAD_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Form_CAD_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim lineOffset As Integer = 100
 
         Me.Controls.Add(WdFlySet.Win32Api.addline(Me, lineOffset))

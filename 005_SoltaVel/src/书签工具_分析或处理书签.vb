@@ -28,7 +28,7 @@ Public Class 书签工具_分析或处理书签
         Close()
     End Sub
 
-    Private Sub 辅助工具_分析或处理书签_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub 书签工具_分析或处理书签_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Controls.Add(Win32Api.addline(Me, 100))
         Me.限于选定区域CheckBox.Enabled = WFS.C_企业化设置.Boolean_是否开启选定区域
         With My.Settings

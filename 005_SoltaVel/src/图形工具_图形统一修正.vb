@@ -49,7 +49,7 @@ Public Class 图形工具_图形统一修正
         Me.Close()
     End Sub
 
-    Private Sub 合作伙伴_图形裁剪_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub 图形工具_图形统一修正_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Me.Controls.Add(addline(Me, 100))
 
         限于选定区域CheckBox.Enabled = WFS.C_企业化设置.Boolean_是否开启选定区域

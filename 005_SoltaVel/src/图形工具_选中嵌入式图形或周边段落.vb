@@ -28,7 +28,7 @@ Public Class 图形工具_选中嵌入式图形或周边段落
         Me.Close()
     End Sub
 
-    Private Sub 图形工具_选中文档中嵌入式图形周边段落_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub 图形工具_选中嵌入式图形或周边段落_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Controls.Add(Win32Api.addline(Me, 100))
         限于选定区域CheckBox.Enabled = WFS.C_企业化设置.Boolean_是否开启选定区域
         Dim 设置 As My.MySettings = My.Settings

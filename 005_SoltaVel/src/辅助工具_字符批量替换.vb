@@ -111,7 +111,7 @@ Public Class 辅助工具_字符批量替换
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub
-    Private Sub 标识符替换_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub 辅助工具_字符批量替换_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Controls.Add(WdFlySet.Win32Api.addline(Me, 100))
         ' Restore order matters. Giving 原字符串ComboBox a text that equals one of its items selects
         ' that item and fires 原字符串_SelectedIndexChanged, which overwrites the target box. The
