@@ -41,11 +41,11 @@ Partial Public Class Getready
                     ' Type code 13 is logged in the unprocessed colour, and every other field in
                     ' the default or warning colour.
                     If aField.Type = 13 Then
-                        WFS.mController.排版ListView(WFS.Cout_PB, "突出显示域", oS.Information(3).ToString, oS.Range.Text, "类型{" & a_type & "};代码{" & aField.Code.Text & "}", "", 111, WFS.Col_未处理颜色)
+                        WFS.mController.排版ListView(WFS.Cout_PB, "突出显示域", oS.Information(Word.WdInformation.wdActiveEndPageNumber).ToString, oS.Range.Text, "类型{" & a_type & "};代码{" & aField.Code.Text & "}", "", 111, WFS.Col_未处理颜色)
                     ElseIf InStr("EMBEDwdFieldEmbed", a_type) > 0 Then
-                        WFS.mController.排版ListView(WFS.Cout_PB, "突出显示域", oS.Information(3).ToString, oS.Range.Text, "类型{" & a_type & "};代码{" & aField.Code.Text & "}", "", 111, WFS.Col_警告颜色)
+                        WFS.mController.排版ListView(WFS.Cout_PB, "突出显示域", oS.Information(Word.WdInformation.wdActiveEndPageNumber).ToString, oS.Range.Text, "类型{" & a_type & "};代码{" & aField.Code.Text & "}", "", 111, WFS.Col_警告颜色)
                     Else
-                        WFS.mController.排版ListView(WFS.Cout_PB, "突出显示域", oS.Information(3).ToString, oS.Range.Text, "类型{" & a_type & "};代码{" & aField.Code.Text & "}", "", 111, WFS.Col_默认颜色)
+                        WFS.mController.排版ListView(WFS.Cout_PB, "突出显示域", oS.Information(Word.WdInformation.wdActiveEndPageNumber).ToString, oS.Range.Text, "类型{" & a_type & "};代码{" & aField.Code.Text & "}", "", 111, WFS.Col_默认颜色)
                     End If
                 Else
                     ' On cancel, the fields already highlighted, including the current one, keep
@@ -104,9 +104,9 @@ Partial Public Class Getready
                     oS.Font.Superscript = 0
 
                     oS.Font.Subscript = 0
-                    WFS.mController.排版ListView(WFS.Cout_PB, "{初始化域格式,段首}", oS.Information(3).ToString, Left(oS.Paragraphs(1).Range.Text, 15), "类型{" & a_type & "};代码{" & aField.Code.Text & "};文本{" & aField.Result.Text & "}", "", 111, WFS.Col_表格颜色)
+                    WFS.mController.排版ListView(WFS.Cout_PB, "{初始化域格式,段首}", oS.Information(Word.WdInformation.wdActiveEndPageNumber).ToString, Left(oS.Paragraphs(1).Range.Text, 15), "类型{" & a_type & "};代码{" & aField.Code.Text & "};文本{" & aField.Result.Text & "}", "", 111, WFS.Col_表格颜色)
                 Else
-                    WFS.mController.排版ListView(WFS.Cout_PB, "{初始化域格式,段中}", oS.Information(3).ToString, Left(oS.Paragraphs(1).Range.Text, 15), "类型{" & a_type & "};代码{" & aField.Code.Text & "};文本{" & aField.Result.Text & "}", "", 111, WFS.Col_未处理颜色)
+                    WFS.mController.排版ListView(WFS.Cout_PB, "{初始化域格式,段中}", oS.Information(Word.WdInformation.wdActiveEndPageNumber).ToString, Left(oS.Paragraphs(1).Range.Text, 15), "类型{" & a_type & "};代码{" & aField.Code.Text & "};文本{" & aField.Result.Text & "}", "", 111, WFS.Col_未处理颜色)
                 End If
 
                 If WFS.mController.Running Then
@@ -143,7 +143,7 @@ Partial Public Class Getready
             If WFS.mController.Running Then
                 ' Code and Result are read before Unlink, because Unlink replaces the field with
                 ' its result text.
-                WFS.mController.排版ListView(WFS.Cout_PB, "域转文本", oS.Information(3).ToString, oS.Range.Text, "√，类型{" & field_type & "};代码{" & field0.Code.Text & "};文本{" & field0.Result.Text & "}", "", 111, WFS.Col_默认颜色)
+                WFS.mController.排版ListView(WFS.Cout_PB, "域转文本", oS.Information(Word.WdInformation.wdActiveEndPageNumber).ToString, oS.Range.Text, "√，类型{" & field_type & "};代码{" & field0.Code.Text & "};文本{" & field0.Result.Text & "}", "", 111, WFS.Col_默认颜色)
                 field0.Unlink()
             Else
                 WFS.mController.Completed(True)

@@ -25,19 +25,19 @@ Partial Public Class OneKey
                 lsSlection.Range.HighlightColorIndex = 3
             End If
             lsSlection = Nothing
-            WFS.mController.排版ListView(WFS.Cout_PB, "公式", lsRange1.Information(3).ToString(), _
+            WFS.mController.排版ListView(WFS.Cout_PB, "公式", lsRange1.Information(Word.WdInformation.wdActiveEndPageNumber).ToString(), _
                  lsRange1.Text, "√，突出显示公式", "", 23, WFS.中文_公式.Color_颜色)
             '判断段落间距是否为固定值，如果是则改用公式格式的行距
             If lsRange1.ParagraphFormat.LineSpacingRule = 4 Then
                 lsRange1.ParagraphFormat.LineSpacingRule = WFS.中文_公式.Word_Paragraphs.LineSpacingRule
-                WFS.mController.排版ListView(WFS.Cout_PB, "警告！", lsRange1.Information(3).ToString(), _
+                WFS.mController.排版ListView(WFS.Cout_PB, "警告！", lsRange1.Information(Word.WdInformation.wdActiveEndPageNumber).ToString(), _
                  lsRange1.Text, "警告:包含Word公式,已自动调整段落间距", "", 1, WFS.Col_警告颜色)
             End If
         Else
             ' Information(12) is wdWithInTable; formulas inside tables are only reported and left
             ' unformatted.
-            If CBool(lsRange1.Information(12)) Then  ' 检查所选区域或项目是否在表格内。中。
-                WFS.mController.排版ListView(WFS.Cout_PB, "公式", lsRange1.Information(3).ToString(), _
+            If CBool(lsRange1.Information(Word.WdInformation.wdWithInTable)) Then  ' 检查所选区域或项目是否在表格内。中。
+                WFS.mController.排版ListView(WFS.Cout_PB, "公式", lsRange1.Information(Word.WdInformation.wdActiveEndPageNumber).ToString(), _
                                                      lsRange1.Text, "√，公式在表格内", "", 23, WFS.Col_未处理颜色)
             ElseIf InStr(Right(lsRange1.Text, 2), ")") > 0 Or _
                 InStr(Right(lsRange1.Text, 2), "）") > 0 Then
@@ -49,16 +49,16 @@ Partial Public Class OneKey
                 Myarr(1) = "("
                 指定段落表格标题处理(WFS.中文_公式.Boolean_是否处理, lsRange, Myarr, WFS.中文_公式, WFS.C_表格与图形处理.公式_对齐方式, New String() {"", ""}, True)
             ElseIf InStr(lsRange.Text, ")") > 0 Or InStr(lsRange.Text, "）") > 0 Then  '可能公式
-                WFS.mController.排版ListView(WFS.Cout_PB, "公式", lsRange1.Information(3).ToString(), _
+                WFS.mController.排版ListView(WFS.Cout_PB, "公式", lsRange1.Information(Word.WdInformation.wdActiveEndPageNumber).ToString(), _
                                 lsRange1.Text, " √，公式可能在文档中", "", 23, WFS.Col_未处理颜色)
 
             Else
-                WFS.mController.排版ListView(WFS.Cout_PB, "公式", lsRange1.Information(3).ToString(), _
+                WFS.mController.排版ListView(WFS.Cout_PB, "公式", lsRange1.Information(Word.WdInformation.wdActiveEndPageNumber).ToString(), _
                     lsRange1.Text, "√，公式未编号", "", 23, WFS.Col_未处理颜色)
             End If
             If lsRange1.ParagraphFormat.LineSpacingRule = Word.WdLineSpacing.wdLineSpaceExactly Then
                 lsRange1.ParagraphFormat.LineSpacingRule = WFS.中文_公式.Word_Paragraphs.LineSpacingRule
-                WFS.mController.排版ListView(WFS.Cout_PB, "警告！", lsRange1.Information(3).ToString(), _
+                WFS.mController.排版ListView(WFS.Cout_PB, "警告！", lsRange1.Information(Word.WdInformation.wdActiveEndPageNumber).ToString(), _
                  lsRange1.Text, "警告:包含Word公式,已自动调整段落间距", "", 1, WFS.Col_警告颜色)
             End If
         End If
@@ -97,8 +97,8 @@ Partial Public Class OneKey
                     If WFS.mController.Running Then
                         ' Progress is the current page over the page count, e.g. page 3 of 12
                         ' gives 25.
-                        WFS.mController.SetPercent(CType(CType(.Information(3), Integer) / _
-                                            CType(.Information(4), Integer) * 100, Integer))
+                        WFS.mController.SetPercent(CType(CType(.Information(Word.WdInformation.wdActiveEndPageNumber), Integer) / _
+                                            CType(.Information(Word.WdInformation.wdNumberOfPagesInDocument), Integer) * 100, Integer))
                         WFS.mController.Display("自定义字符排版...")
 
                     Else
@@ -109,7 +109,7 @@ Partial Public Class OneKey
                     End If
 
                     myRange = .Paragraphs(1).Range
-                    If Not CBool(.Information(12)) Then  ' 检查所选区域或项目是否在表格内。中。
+                    If Not CBool(.Information(Word.WdInformation.wdWithInTable)) Then  ' 检查所选区域或项目是否在表格内。中。
                         Try
                             Int_对象ASC码 = Asc(myRange.Characters(1).Text)
                             Str_对象 = myRange.Characters(1).Text
