@@ -361,7 +361,7 @@ Partial Public Class ClsSet
             格式.Style_段尾有标点时处理格式 = E_StyleIndex.正文处理
         End If
 
-        k = get_db3value(mytable, " Style_序号连续出现时处理格式")
+        k = get_db3value(mytable, "Style_序号连续出现时处理格式")
         If k > 0 Then
             格式.Style_序号连续出现时处理格式 = CInt(mytable.Rows(myIndex)(k))
         Else
