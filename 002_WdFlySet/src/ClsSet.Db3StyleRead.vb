@@ -698,7 +698,7 @@ Partial Public Class ClsSet
                         Case "小数点"
                             myAlignment = Word.WdTabAlignment.wdAlignTabDecimal
                         Case "竖线"
-                            myAlignment = Word.WdTabAlignment.wdAlignTabList
+                            myAlignment = Word.WdTabAlignment.wdAlignTabBar
                         Case "条"
                             myAlignment = Word.WdTabAlignment.wdAlignTabBar
                         Case Else '"左对齐"

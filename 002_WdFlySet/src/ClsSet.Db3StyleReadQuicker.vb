@@ -528,7 +528,7 @@ Partial Public Class ClsSet
                                 Case Is = "小数点"
                                     st = WdTabAlignment.wdAlignTabDecimal
                                 Case Is = "竖线"
-                                    st = WdTabAlignment.wdAlignTabList
+                                    st = WdTabAlignment.wdAlignTabBar
                                 Case Is = "条"
                                     st = WdTabAlignment.wdAlignTabBar
                                 Case Else

@@ -221,7 +221,7 @@ Partial Public Class ClsSet
                     Try
                         ' Rules 3 and 4 store points as they are. Other rules store a line
                         ' multiple, which Word expects in points at 12 per line, so 1.5 becomes
-                        ' 18. An unreadable value falls back to 22 or 1.
+                        ' 18. An unreadable value falls back to 22 or 12.
                         If .LineSpacingRule = 3 Or .LineSpacingRule = 4 Then
                             .LineSpacing = CSng(mytable.Rows(样式所在行)(Style_字段索引(15)))
                         Else
@@ -231,7 +231,7 @@ Partial Public Class ClsSet
                         If .LineSpacingRule = 3 Or .LineSpacingRule = 4 Then
                             .LineSpacing = 22
                         Else
-                            .LineSpacing = 1
+                            .LineSpacing = 12
                         End If
                     End Try
                     .AutoAdjustRightIndent = CInt(mytable.Rows(样式所在行)(Style_字段索引(16)))
@@ -267,7 +267,7 @@ Partial Public Class ClsSet
                                 Case "小数点"
                                     Str_段落制表位对齐 = 3
                                 Case "竖线"
-                                    Str_段落制表位对齐 = 6
+                                    Str_段落制表位对齐 = 4
                                 Case "条"
                                     Str_段落制表位对齐 = 4
                                 Case Else

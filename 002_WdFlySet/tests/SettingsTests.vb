@@ -64,6 +64,9 @@ Public Class SettingsTests
         s.C_表格与图形处理.表格外边框颜色 = Color.FromArgb(255, 10, 20, 30)
         s.数字_2Ji.Str_特征字符串 = "1.1"
         s.数字_2Ji.Word_Paragraphs.Alignment = Word.WdParagraphAlignment.wdAlignParagraphCenter
+        s.数字_2Ji.Boolean_段落添加制表位 = True
+        s.数字_2Ji.Str_段落制表位位置 = "2"
+        s.数字_2Ji.Str_段落制表位对齐 = "竖线"
         s.DB3保存参数_企业化设置(db)
         s.DB3保存参数_章与节(db)
         s.DB3保存参数_工具(db)
@@ -85,6 +88,7 @@ Public Class SettingsTests
         Assert.Equal(Color.FromArgb(255, 10, 20, 30).ToArgb(), back.C_表格与图形处理.表格外边框颜色.ToArgb())
         Assert.Equal("1.1", back.数字_2Ji.Str_特征字符串)
         Assert.Equal(Word.WdParagraphAlignment.wdAlignParagraphCenter, back.数字_2Ji.Word_Paragraphs.Alignment)
+        Assert.Equal(Word.WdTabAlignment.wdAlignTabBar, back.数字_2Ji.Word_Paragraphs.TabStops(1).Alignment)
     End Sub
 
     <Fact>
