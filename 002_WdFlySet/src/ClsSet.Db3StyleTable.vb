@@ -356,15 +356,16 @@ Partial Public Class ClsSet
                 System.Data.SQLite.SQLiteConnection.CreateFile(dir)
             End If
 
-            Dim conn = New SQLiteConnection("Data Source=" & dir)
+            Using conn As New SQLiteConnection("Data Source=" & dir)
             If conn.State <> ConnectionState.Open Then
                 conn.Open()
             End If
 
-            Dim cmd As New SQLiteCommand()
+            Using cmd As New SQLiteCommand()
             cmd.Connection = conn
-            ' The drop and create run before the transaction begins, so the old rows are already
-            ' gone if saving the presets then fails.
+            ' One transaction around the drop, create and all inserts lets the rows reach the file
+            ' together at Commit instead of one write per row, and keeps the old rows if saving fails.
+            Using tx As System.Data.Common.DbTransaction = conn.BeginTransaction()
             cmd.CommandText = "drop table if exists Style"
             cmd.ExecuteNonQuery()
             ' ID is INTEGER PRIMARY KEY, so SQLite assigns it and the INSERT leaves it out. The
@@ -377,18 +378,16 @@ Partial Public Class ClsSet
             ' this column order. The text is set once here and reused for every preset row.
             cmd.CommandText = "INSERT INTO  Style(名称,对齐方式,大纲级别,文本对齐方式,左缩进磅,右缩进磅,字符左缩进,字符右缩进,首行缩进磅,字符首行缩进,段前间距磅,段后间距磅,段前间距,段后间距,行距规则, 行距,自动调整右缩进,不对齐文档网格,孤行控制,与下段同页,段中不分页,段前分页,取消行号,取消断字, 按中文习惯控制首尾字符, 允许西文在单词中间换行, 允许标点将溢出边界,允许行首标点压缩,自动调整中文与西文的间距,自动调整中文与数字的间距,Color_颜色,Str_Font_西文字体,Str_Font_序号西文字体,Font_中文字体,Font_序号中文字体,Boolean_是否显示,Boolean_是否处理,Boolean_忽略处理,Boolean_模糊处理,Boolean_序号单独处理,Len_判断长度,Boolean_是否分节,Boolean_段落包含域时处理格式, Boolean_与样式关联,Str_特征字符串,Boolean_自动修正序号后空格,Str_序号后空格, Boolean_修正序号要求分隔符,Boolean_序号连续出现时处理格式,Boolean_段尾有标点时处理格式, Str_段尾标点,Boolean_保留上标, Boolean_保留下标,Boolean_保留斜体,Boolean_保留下划线, Boolean_保留加粗,Boolean_保留删除线,Boolean_首个编号分节,Boolean_颜色不同,Boolean_字号不同,Boolean_中文不同,Boolean_段落右对齐不处理,Boolean_段落居中对齐不处理,Boolean_段落小于等于设定字号不处理,Boolean_段落大于等于设定字号不处理,Sng_段落小于等于设定字号值,Sng_段落大于等于设定字号值,Boolean_段落包含1至2级大纲不处理,Style_段落超过长度时处理格式,Style_段尾有标点时处理格式,Style_序号连续出现时处理格式,Style_段落包含域时处理格式,Str_段落制表位位置,Str_段落制表位对齐,Boolean_段落添加制表位,Boolean_段落为选择题类型,Boolean_序号前修正制表位,Boolean_选择题按长度自动排列,Boolean_选择题强制为一行排列,Boolean_选择题强制为一列排列)values(?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)"
 
-            Dim tx As System.Data.Common.DbTransaction
-            ' One transaction around all inserts lets the rows reach the file together at Commit
-            ' instead of one write per row.
-            tx = conn.BeginTransaction()
             所有结构保存(cmd)
-            ' 所有结构保存 catches its own errors, so Commit still runs after a failed preset and keeps
-            ' the rows written before it.
+            ' 所有结构保存 rethrows its errors, so Commit only runs when every preset was written.
             tx.Commit()
+            End Using
             cmd.Dispose()
+            End Using
             If conn.State = ConnectionState.Open Then
                 conn.Close()
             End If
+            End Using
         Catch ex As Exception
 
             MsgBox("DB3所有字体段落格式保存失败，" & vbCrLf & ex.Message, MsgBoxStyle.SystemModal, "提示")
@@ -577,9 +576,10 @@ Partial Public Class ClsSet
             DB3单个字体段落样式保存(cmd, 公文_图标题)
 
         Catch ex As Exception
-            ' The first preset that throws stops all later ones. The presets written before it
-            ' stay in the transaction and are committed by the caller.
+            ' The first preset that throws stops all later ones. The error is passed on so the
+            ' caller does not commit a partial table.
             MsgBox(ex.Message & vbLf & "所有结构保存出错，软件已经升级，请另存参数再启动程序，www.docformat.example！", MsgBoxStyle.SystemModal, "提示")
+            Throw
         End Try
     End Sub
 End Class
