@@ -374,7 +374,8 @@ Partial Public Class ClsSet
         OLD提取结构 = 格式
     End Function
     Public Function BAKFontExists(ByVal FontName As String) As Boolean '检测字体是否存在
-        Dim font As New System.Drawing.Font("宋体", 9)
-        BAKFontExists = StrComp(FontName, font.Name, CompareMethod.Text) = 0
+        Using font As New System.Drawing.Font(FontName, 9)
+            BAKFontExists = StrComp(FontName, font.Name, CompareMethod.Text) = 0
+        End Using
     End Function
 End Class
