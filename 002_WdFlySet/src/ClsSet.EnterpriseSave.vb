@@ -39,6 +39,7 @@ Partial Public Class ClsSet
         ' collection.
         Dim C As New SQLiteCommand '数据库命令
         C.Connection = CB
+        Try
 
         ' The table is dropped and rebuilt on every save. The file therefore only ever holds the
         ' current preset, with no history. Column additions or removals in the CREATE statement
@@ -309,9 +310,9 @@ Partial Public Class ClsSet
         C.Parameters.Add("@清除空格_段首全角数字转化为半角数字", DbType.Int32).Value = Me.C_企业化设置.清除空格_段首全角数字转化为半角数字
         C.Parameters.Add("@清除空格_段首特殊符号统一", DbType.Int32).Value = Me.C_企业化设置.清除空格_段首特殊符号统一
 
+        C.Parameters.Add("@一键处理_检查隐藏或白色文字", DbType.Int32).Value = Me.C_企业化设置.一键处理_检查隐藏或白色文字
         C.Parameters.Add("@一键处理_检查隐藏文字", DbType.Int32).Value = Me.C_企业化设置.一键处理_检查隐藏文字
         C.Parameters.Add("@一键处理_检查白色文字", DbType.Int32).Value = Me.C_企业化设置.一键处理_检查白色文字
-        C.Parameters.Add("@一键处理_检查隐藏或白色文字", DbType.Int32).Value = Me.C_企业化设置.一键处理_检查隐藏或白色文字
         C.Parameters.Add("@一键处理_空段落清除", DbType.Int32).Value = Me.C_企业化设置.一键处理_空段落清除
         ' This is a count rather than an on/off flag, even though it shares the int type with the
         ' switches around it.
@@ -433,6 +434,11 @@ Partial Public Class ClsSet
         C.ExecuteNonQuery()
         ' The preset row becomes durable in the file only at this commit.
         sqlTran.Commit()
+        Finally
+            ' Disposing the connection also rolls back a transaction that was not committed.
+            C.Dispose()
+            CB.Dispose()
+        End Try
 
     End Sub
 

@@ -54,6 +54,9 @@ Public Class SettingsTests
         LoadAll(s, db)
         s.C_企业化设置.一键处理_空段落清除 = True
         s.C_企业化设置.插入目录_自定义目录格式 = False
+        s.C_企业化设置.一键处理_检查隐藏或白色文字 = False
+        s.C_企业化设置.一键处理_检查隐藏文字 = True
+        s.C_企业化设置.一键处理_检查白色文字 = True
         s.C_章与节.章识别次字 = "回"
         s.C_工具.批量替换_查找字符串 = "甲乙"
         s.C_页面设置.A4竖向_纸张高度 = 280
@@ -78,6 +81,8 @@ Public Class SettingsTests
         LoadAll(back, db)
         Assert.True(back.C_企业化设置.一键处理_空段落清除)
         Assert.False(back.C_企业化设置.插入目录_自定义目录格式)
+        Assert.False(back.C_企业化设置.一键处理_检查隐藏或白色文字)
+        Assert.True(back.C_企业化设置.一键处理_检查白色文字)
         Assert.Equal("回", back.C_章与节.章识别次字)
         Assert.Equal("甲乙", back.C_工具.批量替换_查找字符串)
         Assert.Equal(280, CInt(back.C_页面设置.A4竖向_纸张高度))
