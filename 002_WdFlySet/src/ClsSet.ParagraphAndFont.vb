@@ -240,9 +240,11 @@ Partial Public Class ClsSet
             ' Worked number: 2 character units gives 0.352 cm, about 9.98 pt.
             .LeftIndent = WdApp.CentimetersToPoints(.CharacterUnitLeftIndent * 0.176)
             .RightIndent = WdApp.CentimetersToPoints(.CharacterUnitRightIndent * 0.176)
+            WdApp.Quit()
             ' Point-based spacing is zeroed, so only the unit-based values restored here take
             ' effect.
             .FirstLineIndent = 0
+            .CharacterUnitFirstLineIndent = str2(4)
             .SpaceBefore = 0
             .SpaceBeforeAuto = 0
             .SpaceAfter = 0
