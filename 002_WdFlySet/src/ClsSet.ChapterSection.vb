@@ -17,8 +17,8 @@ Partial Public Class ClsSet
     ''' being raised.
     ''' </summary>
     Sub DB3读取参数_章与节(ByVal dir As String, ByVal WFS1 As ClsSet)
-        Dim mycon As System.Data.SQLite.SQLiteConnection
-        Dim mycom As System.Data.SQLite.SQLiteCommand
+        Dim mycon As System.Data.SQLite.SQLiteConnection = Nothing
+        Dim mycom As System.Data.SQLite.SQLiteCommand = Nothing
         Try
             ' A missing file is created empty, so the table check below finds nothing and no
             ' setting changes.
@@ -141,6 +141,9 @@ Partial Public Class ClsSet
             ' Fields read before the failure keep their new values and the rest keep their old
             ' ones. SystemModal keeps the message above other windows.
             MsgBox(ex.Message & vbLf & "读取章节参数出错，软件已经升级，请另存参数再启动程序，www.docsetup.example！", MsgBoxStyle.SystemModal, "提示")
+        Finally
+            If mycom IsNot Nothing Then mycom.Dispose()
+            If mycon IsNot Nothing Then mycon.Dispose()
         End Try
     End Sub
     ''' <summary>
@@ -149,11 +152,13 @@ Partial Public Class ClsSet
     ''' </summary>
     Sub DB3保存参数_章与节(ByVal dir As String)
         Dim mycon As System.Data.SQLite.SQLiteConnection
-        Dim mycom As System.Data.SQLite.SQLiteCommand
+        Dim mycom As System.Data.SQLite.SQLiteCommand = Nothing
+        Dim mytrans As Data.Common.DbTransaction = Nothing
         If Not File.Exists(dir) Then
             System.Data.SQLite.SQLiteConnection.CreateFile(dir)
         End If
         mycon = New System.Data.SQLite.SQLiteConnection("Data Source=" & dir)
+        Try
         If mycon.State <> ConnectionState.Open Then
             mycon.Open()
         End If
@@ -180,7 +185,7 @@ Partial Public Class ClsSet
         mycom.CommandText = mycom.CommandText & ")values(?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)"
         ' The commit comes after the single insert, so the insert and the commit must stay in this
         ' order.
-        Dim mytrans As Data.Common.DbTransaction = mycon.BeginTransaction
+        mytrans = mycon.BeginTransaction
         '顺序不能错
         mycom.Parameters.Add("@篇识别首字", DbType.String).Value = C_章与节.篇识别首字
         mycom.Parameters.Add("@篇识别次字", DbType.String).Value = C_章与节.篇识别次字
@@ -231,6 +236,11 @@ Partial Public Class ClsSet
         mycom.Parameters.Add("@中文_双圆括号一二三高级别模糊判断", DbType.Int32).Value = C_歧义编号.中文_双圆括号一二三高级别模糊判断
         mycom.ExecuteNonQuery()
         mytrans.Commit()
+        Finally
+            If mytrans IsNot Nothing Then mytrans.Dispose()
+            If mycom IsNot Nothing Then mycom.Dispose()
+            mycon.Dispose()
+        End Try
     End Sub
 #End Region
 End Class
