@@ -19,6 +19,7 @@ Partial Public Class ClsSet
     ''' to the defaults in the Catch block.
     ''' </summary>
     Sub DB3读取参数_工具(ByVal dir As String)
+        Dim sqlconn As SQLiteConnection = Nothing
         Try
 
             If Not File.Exists(dir) Then
@@ -27,7 +28,7 @@ Partial Public Class ClsSet
                 SQLiteConnection.CreateFile(dir)
             End If
 
-            Dim sqlconn As New SQLiteConnection("Data Source=" + dir)
+            sqlconn = New SQLiteConnection("Data Source=" + dir)
 
             If sqlconn.State <> ConnectionState.Open Then
                 sqlconn.Open()
@@ -606,6 +607,8 @@ Partial Public Class ClsSet
             C_工具.上下标设置_排除前方字符比对文件 = ""
             C_工具.上下标设置_排除后方字符比对文件 = ""
             C_工具.上下标设置_突出显示颜色 = 3
+        Finally
+            If sqlconn IsNot Nothing Then sqlconn.Dispose()
         End Try
 
     End Sub
