@@ -17,8 +17,10 @@ Partial Public Class ClsSet
         If Not File.Exists(dir) Then
             SQLiteConnection.CreateFile(dir)
         End If
-        Dim cmdCreate As SQLiteCommand
+        Dim cmdCreate As SQLiteCommand = Nothing
+        Dim sqlTrans1 As DbTransaction = Nothing
         Dim cnn As New SQLiteConnection("Data Source=" & dir)
+        Try
         If cnn.State <> ConnectionState.Open Then
             cnn.Open()
         End If
@@ -39,7 +41,7 @@ Partial Public Class ClsSet
         cmdCreate.CommandText = "INSERT INTO  Tools(批量替换_批量列表字符串,批量替换_快捷配置名称,批量替换_查找字符串,批量替换_查找格式,批量替换_替换字符串,批量替换_替换格式,批量替换_选中的TAB序号,批量替换_通用选中的项目序号,批量替换_定制选中的项目序号,批量替换_突出显示颜色,批量替换_段落长度限制,批量替换_目标位置限制,批量替换模式_替换模式,批量替换模式_字符串逐个分析,批量替换模式_前限制,批量替换模式_后限制,批量替换模式_依次处理,批量替换模式_使用通配符,批量替换模式_整字匹配,批量替换模式_区分大小写,批量替换模式_区分全半角,批量替换_限制长度外有效,批量替换_限制位置外有效,批量替换_表格区域,批量替换_非表格区域,上下标设置_统一单位符号处理,上下标设置_上标处理,上下标设置_整字匹配上标字符,上下标设置_区分大小写上标字符,上下标设置_区分全半角上标字符,上下标设置_下标处理,上下标设置_整字匹配下标字符,上下标设置_区分大小写下标字符,上下标设置_区分全半角下标字符,上下标设置_参考文献处理,上下标设置_科学计数处理,上下标设置_比对文件处理,上下标设置_整字匹配比对文件,上下标设置_区分大小写比对文件,上下标设置_区分全半角比对文件,上下标设置_尾注上标处理,上下标设置_脚注上标处理,上下标设置_表格区域,上下标设置_非表格区域,上下标设置_统一单位符号字符,上下标设置_排除前方字符统一单位符号,上下标设置_排除后方字符统一单位符号,上下标设置_上标字符,上下标设置_排除前方字符上标字符,上下标设置_排除后方字符上标字符,上下标设置_下标字符,上下标设置_排除前方字符下标字符,上下标设置_排除后方字符下标字符,上下标设置_参考文献字符,上下标设置_排除前方字符参考文献,上下标设置_排除后方字符参考文献,上下标设置_科学计数字符,上下标设置_排除前方字符科学计数,上下标设置_排除后方字符科学计数,上下标设置_比对文件,上下标设置_排除前方字符比对文件,上下标设置_排除后方字符比对文件,上下标设置_突出显示颜色)values(?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)"
         ' Only the INSERT runs inside this transaction. The drop and create above have already
         ' taken effect, so a failed insert leaves the table present but empty.
-        Dim sqlTrans1 As DbTransaction = cnn.BeginTransaction()
+        sqlTrans1 = cnn.BeginTransaction()
         ' Each Add must stay at the same position as its column in the INSERT list. Moving one
         ' line silently stores values in the wrong columns, or fails on a type mismatch.
         cmdCreate.Parameters.Add("@批量替换_批量列表字符串", DbType.String).Value = Me.C_工具.批量替换_批量列表字符串
@@ -114,6 +116,11 @@ Partial Public Class ClsSet
         cmdCreate.ExecuteNonQuery()
         ' Nothing from the insert is persisted until this commit.
         sqlTrans1.Commit()
+        Finally
+            If sqlTrans1 IsNot Nothing Then sqlTrans1.Dispose()
+            If cmdCreate IsNot Nothing Then cmdCreate.Dispose()
+            cnn.Dispose()
+        End Try
     End Sub
 
 End Class
