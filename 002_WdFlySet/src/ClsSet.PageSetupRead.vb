@@ -23,6 +23,7 @@ Partial Public Class ClsSet
     ''' C_页面设置 keeps whatever it held before the call.
     ''' </summary>
     Public Sub DB3读取参数_页面设置(ByVal dir As String)
+        Dim m_dbConnection As SQLiteConnection = Nothing
         Try
             ' A missing file is created empty. It then has no Page table, so the read below
             ' changes nothing.
@@ -30,7 +31,6 @@ Partial Public Class ClsSet
                 SQLiteConnection.CreateFile(dir)
             End If
 
-            Dim m_dbConnection As SQLiteConnection
             Dim cmd1 As SQLiteCommand
             Dim objVal As Object
             Dim Sql表是否存在 As String
@@ -282,15 +282,15 @@ Partial Public Class ClsSet
                     C_页面设置.A3竖向_纸张高度 = dt.Rows(0).Item(RowIndex)
                 Else
                     ' The A3 defaults use the sheet's 297 and 420 sizes. The left and right
-                    ' margins are 40 instead of 30. With defaults, the usable width is 420 - 80 =
-                    ' 340 and the height is 297 - 55 = 242.
-                    C_页面设置.A3竖向_纸张高度 = 297
+                    ' margins are 40 instead of 30. With defaults, the usable width is 297 - 80 =
+                    ' 217 and the height is 420 - 55 = 365.
+                    C_页面设置.A3竖向_纸张高度 = 420
                 End If
                 RowIndex = get_db3value(dt, "A3竖向_纸张宽度")
                 If RowIndex > 0 Then
                     C_页面设置.A3竖向_纸张宽度 = dt.Rows(0).Item(RowIndex)
                 Else
-                    C_页面设置.A3竖向_纸张宽度 = 420
+                    C_页面设置.A3竖向_纸张宽度 = 297
                 End If
                 RowIndex = get_db3value(dt, "A3竖向_页面上边距")
                 If RowIndex > 0 Then
@@ -384,15 +384,15 @@ Partial Public Class ClsSet
                 If RowIndex > 0 Then
                     C_页面设置.A3横向_纸张高度 = dt.Rows(0).Item(RowIndex)
                 Else
-                    ' Height and width here default to 420 and 297. The margins are the same as A3
+                    ' Height and width here default to 297 and 420. The margins are the same as A3
                     ' portrait.
-                    C_页面设置.A3横向_纸张高度 = 420
+                    C_页面设置.A3横向_纸张高度 = 297
                 End If
                 RowIndex = get_db3value(dt, "A3横向_纸张宽度")
                 If RowIndex > 0 Then
                     C_页面设置.A3横向_纸张宽度 = dt.Rows(0).Item(RowIndex)
                 Else
-                    C_页面设置.A3横向_纸张宽度 = 297
+                    C_页面设置.A3横向_纸张宽度 = 420
                 End If
                 RowIndex = get_db3value(dt, "A3横向_页面上边距")
                 If RowIndex > 0 Then
@@ -489,6 +489,10 @@ Partial Public Class ClsSet
             ' their new values and later fields keep their old ones, so the structure can be a mix
             ' of both.
             MsgBox(ex.Message & vbLf & "读取页面参数出错，软件已经升级，请另存参数再启动程序，WWW.SAMPLESITE.EXAMPLE！", MsgBoxStyle.SystemModal, "提示")
+        Finally
+            If m_dbConnection IsNot Nothing Then
+                m_dbConnection.Dispose()
+            End If
         End Try
     End Sub
 
