@@ -14,7 +14,7 @@ Partial Public Class ClsSet
             '如果不存在,创建数据库
             Data.SQLite.SQLiteConnection.CreateFile(dir)
         End If
-        Dim conn As New Data.SQLite.SQLiteConnection("Data Source=" & dir)
+        Using conn As New Data.SQLite.SQLiteConnection("Data Source=" & dir)
         ' A newly constructed connection starts closed, so this always opens it.
         If conn.State <> Data.ConnectionState.Open Then conn.Open()
         Dim cmd As New Data.SQLite.SQLiteCommand
@@ -40,7 +40,7 @@ Partial Public Class ClsSet
         cmd.CommandText = "INSERT INTO  Page(A4竖向_纸张高度,A4竖向_纸张宽度,A4竖向_页面上边距,A4竖向_页面下边距,A4竖向_页面左边距,A4竖向_页面右边距,A4竖向_页眉边距,A4竖向_页脚边距,A4竖向_文档行网格,A4竖向_文档字符网格,A4竖向_装订线边距,A4竖向_分栏间距,A4竖向_使用页面设置,A4竖向_使用文档行网格,A4竖向_使用文档字符网格,A4竖向_使用分栏间距,A4横向_纸张高度,A4横向_纸张宽度,A4横向_页面上边距,A4横向_页面下边距,A4横向_页面左边距,A4横向_页面右边距,A4横向_页眉边距,A4横向_页脚边距,A4横向_文档行网格,A4横向_文档字符网格,A4横向_装订线边距,A4横向_分栏间距,A4横向_使用页面设置,A4横向_使用文档行网格,A4横向_使用文档字符网格,A4横向_使用分栏间距,A3竖向_纸张高度,A3竖向_纸张宽度,A3竖向_页面上边距,A3竖向_页面下边距,A3竖向_页面左边距,A3竖向_页面右边距,A3竖向_页眉边距,A3竖向_页脚边距,A3竖向_文档行网格,A3竖向_文档字符网格,A3竖向_装订线边距,A3竖向_分栏间距,A3竖向_使用页面设置,A3竖向_使用文档行网格,A3竖向_使用文档字符网格,A3竖向_使用分栏间距,A3横向_纸张高度,A3横向_纸张宽度,A3横向_页面上边距,A3横向_页面下边距,A3横向_页面左边距,A3横向_页面右边距,A3横向_页眉边距,A3横向_页脚边距,A3横向_文档行网格,A3横向_文档字符网格,A3横向_装订线边距,A3横向_分栏间距,A3横向_使用页面设置,A3横向_使用文档行网格,A3横向_使用文档字符网格,A3横向_使用分栏间距 )values(?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)"
         ' The transaction covers only the insert; the drop and create above have already run by
         ' this point.
-        Dim s1 = conn.BeginTransaction
+        Using s1 = conn.BeginTransaction
 
         cmd.Parameters.Add("A4竖向_纸张高度", DbType.Decimal).Value = C_页面设置.A4竖向_纸张高度
         cmd.Parameters.Add("A4竖向_纸张宽度", DbType.Decimal).Value = C_页面设置.A4竖向_纸张宽度
@@ -112,8 +112,10 @@ Partial Public Class ClsSet
         ' Inserts the single row that holds all four layouts.
         cmd.ExecuteNonQuery()
         s1.Commit()
+        End Using
 
 #End Region
+        End Using
 
 
     End Sub
