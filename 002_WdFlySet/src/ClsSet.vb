@@ -21,12 +21,14 @@ Partial Public Class ClsSet
 
         Dim m_dbConnection As SQLiteConnection
         m_dbConnection = New SQLiteConnection("Data Source=" & dir) '连接数据库
+        Dim cmd As SQLiteCommand = Nothing
+        Dim sda As SQLiteDataAdapter = Nothing
+        Try
 
         If m_dbConnection.State <> ConnectionState.Open Then
             m_dbConnection.Open()
         End If
 
-        Dim cmd As SQLiteCommand
         cmd = New SQLiteCommand
         cmd.Connection = m_dbConnection
         ' Matches on name alone, so a schema object of any type called Com passes. SQLite's =
@@ -43,7 +45,7 @@ Partial Public Class ClsSet
             ' All rows are loaded but only Rows(0) is ever read, so the table needs at least
             ' one row. On an empty table Rows(0) throws, and only the two Try blocks below
             ' catch that.
-            Dim sda As New SQLiteDataAdapter("select * from  Com", m_dbConnection)
+            sda = New SQLiteDataAdapter("select * from  Com", m_dbConnection)
             Dim ds As New DataSet
             ' Fill stores the result under the name Com, which is the key used to fetch the
             ' table on the next lines.
@@ -885,6 +887,12 @@ Partial Public Class ClsSet
             End If
 
         End If
+
+        Finally
+            If sda IsNot Nothing Then sda.Dispose()
+            If cmd IsNot Nothing Then cmd.Dispose()
+            m_dbConnection.Dispose()
+        End Try
 
     End Sub
 
