@@ -363,7 +363,7 @@ Partial Public Class ClsStyle
                     Me.段中不分页CheckBox.Checked = .KeepTogether
                     Me.段前分页CheckBox.Checked = .PageBreakBefore
                     Me.取消行号CheckBox.Checked = (.NoLineNumber)
-                    Me.取消断字CheckBox.Checked = .Hyphenation
+                    Me.取消断字CheckBox.Checked = Not CBool(.Hyphenation)
                     Me.按中文习惯控制首尾字符CheckBox.Checked = .FarEastLineBreakControl
                     ' WordWrap True means no breaks inside western words, which is the opposite of
                     ' this checkbox, hence the Not.

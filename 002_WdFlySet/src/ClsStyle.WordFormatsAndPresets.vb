@@ -137,7 +137,7 @@ Partial Public Class ClsStyle
             .KeepTogether = 段中不分页CheckBox.Checked
             .PageBreakBefore = 段前分页CheckBox.Checked
             .NoLineNumber = 取消行号CheckBox.Checked
-            .Hyphenation = 取消断字CheckBox.Checked
+            .Hyphenation = Not 取消断字CheckBox.Checked
             .FarEastLineBreakControl = 按中文习惯控制首尾字符CheckBox.Checked
             ' This checkbox is inverted: allowing Western words to break sets WordWrap off.
             .WordWrap = Not 允许西文在单词中间换行CheckBox.Checked
