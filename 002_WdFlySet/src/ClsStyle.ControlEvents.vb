@@ -432,8 +432,9 @@ Partial Public Class ClsStyle
                 Return 最终颜色
             End With
         Catch ex As Exception
-            ' Any failure reading from Word also yields Color.Empty.
-            Return Nothing
+            ' Any failure reading from Word is shown, and the picker keeps its current colour.
+            MsgBox(ex.Message, MsgBoxStyle.SystemModal, "提示")
+            Return 颜色ColorPicker.Color
         End Try
     End Function
 
