@@ -411,7 +411,7 @@ Partial Public Class Win32Api
             End If
 
             If iEndNum = 0 Then
-                iEndNum = 格式字符串.Length
+                iEndNum = 格式字符串.Length + 1
             End If
 
             strReturn = Mid(格式字符串, iStartNum, iEndNum - iStartNum).Trim
@@ -440,6 +440,9 @@ Partial Public Class Win32Api
             iEndNum = InStr(iStartNum, 格式字符串, ",")
             If iEndNum = 0 Then
                 iEndNum = InStr(iStartNum + 1, 格式字符串, " ")
+            End If
+            If iEndNum = 0 Then
+                iEndNum = 格式字符串.Length + 1
             End If
 
             strColor = Mid(格式字符串, iStartNum, iEndNum - iStartNum).Trim
@@ -582,7 +585,8 @@ Partial Public Class Win32Api
                 WordColor = ColorTranslator.FromWin32(RGB(0, 255, 255))
             Case 12 '紫色A
                 WordColor = ColorTranslator.FromWin32(RGB(128, 0, 128))
-            Case 8
+            Case 8 '白色
+                WordColor = ColorTranslator.FromWin32(RGB(255, 255, 255))
             Case 7 '黄色
                 WordColor = ColorTranslator.FromWin32(RGB(255, 255, 0))
             Case Else '白色
@@ -607,7 +611,7 @@ Partial Public Class Win32Api
                         .C_选择区域.Count_Tables_范围 = .C_选择区域.Obj_Tables.Count
                     End If
                 Catch
-                    WFS.C_选择区域.Rng_选择范围 = WFS.W0.Range
+                    .C_选择区域.Rng_选择范围 = WFS1.W0.Range
                     .C_选择区域.Count_Tables_前部 = 0 '<修改>表格
                     .C_选择区域.Count_Tables_范围 = WFS1.W0.Range.Tables.Count '<修改>表格
                     .C_选择区域.Obj_Tables = WFS1.W0.Range.Tables
@@ -633,7 +637,7 @@ Partial Public Class Win32Api
                         .C_选择区域.Count_InlineShapes_范围 = .C_选择区域.Obj_InlineShapes.Count
                     End If
                 Catch
-                    WFS.C_选择区域.Rng_选择范围 = WFS.W0.Range
+                    .C_选择区域.Rng_选择范围 = WFS1.W0.Range
                     .C_选择区域.Count_InlineShapes_前部 = 0 '<修改>标准图形
                     .C_选择区域.Count_InlineShapes_范围 = WFS1.W0.Range.InlineShapes.Count '<修改>标准图形
                     .C_选择区域.Obj_InlineShapes = WFS1.W0.Range.InlineShapes '<修改>标准图形
@@ -659,7 +663,7 @@ Partial Public Class Win32Api
                         .C_选择区域.Count_Shapes_范围 = .C_选择区域.Obj_Shapes.Count
                     End If
                 Catch
-                    WFS.C_选择区域.Rng_选择范围 = WFS.W0.Range
+                    .C_选择区域.Rng_选择范围 = WFS1.W0.Range
                     .C_选择区域.Count_Shapes_前部 = 0 '<修改>浮动图形
                     .C_选择区域.Count_Shapes_范围 = WFS1.W0.Range.ShapeRange.Count '<修改>浮动图形
                     .C_选择区域.Obj_Shapes = WFS1.W0.Range.ShapeRange '<修改>浮动图形
@@ -685,7 +689,7 @@ Partial Public Class Win32Api
                         .C_选择区域.Count_Sections_范围 = .C_选择区域.Obj_Sections.Count
                     End If
                 Catch
-                    WFS.C_选择区域.Rng_选择范围 = WFS.W0.Range
+                    .C_选择区域.Rng_选择范围 = WFS1.W0.Range
                     .C_选择区域.Count_Sections_前部 = 0 '<修改>节
                     .C_选择区域.Count_Sections_范围 = WFS1.W0.Range.Sections.Count '<修改>节
                     .C_选择区域.Obj_Sections = WFS1.W0.Range.Sections '<修改>节
@@ -711,7 +715,7 @@ Partial Public Class Win32Api
                         .C_选择区域.Count_Fields_范围 = .C_选择区域.Obj_Fields.Count
                     End If
                 Catch
-                    WFS.C_选择区域.Rng_选择范围 = WFS.W0.Range
+                    .C_选择区域.Rng_选择范围 = WFS1.W0.Range
                     .C_选择区域.Count_Fields_前部 = 0 '<修改>域
                     .C_选择区域.Count_Fields_范围 = WFS1.W0.Range.Fields.Count '<修改>域
                     .C_选择区域.Obj_Fields = WFS1.W0.Range.Fields '<修改>域
@@ -737,7 +741,7 @@ Partial Public Class Win32Api
                         .C_选择区域.Count_Hyperlinks_范围 = .C_选择区域.Obj_Hyperlinks.Count
                     End If
                 Catch
-                    WFS.C_选择区域.Rng_选择范围 = WFS.W0.Range
+                    .C_选择区域.Rng_选择范围 = WFS1.W0.Range
                     .C_选择区域.Count_Hyperlinks_前部 = 0 '<修改>超链接
                     .C_选择区域.Count_Hyperlinks_范围 = WFS1.W0.Range.Hyperlinks.Count '<修改>超链接
                     .C_选择区域.Obj_Hyperlinks = WFS1.W0.Range.Hyperlinks '<修改>超链接
@@ -763,7 +767,7 @@ Partial Public Class Win32Api
                         .C_选择区域.Count_Frames_范围 = .C_选择区域.Obj_Frames.Count
                     End If
                 Catch
-                    WFS.C_选择区域.Rng_选择范围 = WFS.W0.Range
+                    .C_选择区域.Rng_选择范围 = WFS1.W0.Range
                     .C_选择区域.Count_Frames_前部 = 0 '<修改>文本框
                     .C_选择区域.Count_Frames_范围 = WFS1.W0.Range.Frames.Count '<修改>文本框
                     .C_选择区域.Obj_Frames = WFS1.W0.Range.Frames '<修改>文本框
@@ -789,7 +793,7 @@ Partial Public Class Win32Api
                         .C_选择区域.Count_Footnotes_范围 = .C_选择区域.Obj_Footnotes.Count
                     End If
                 Catch
-                    WFS.C_选择区域.Rng_选择范围 = WFS.W0.Range
+                    .C_选择区域.Rng_选择范围 = WFS1.W0.Range
                     .C_选择区域.Count_Footnotes_前部 = 0 '<修改>脚注
                     .C_选择区域.Count_Footnotes_范围 = WFS1.W0.Range.Footnotes.Count '<修改>脚注
                     .C_选择区域.Obj_Footnotes = WFS1.W0.Range.Footnotes '<修改>脚注
@@ -815,7 +819,7 @@ Partial Public Class Win32Api
                         .C_选择区域.Count_Endnotes_范围 = .C_选择区域.Obj_Endnotes.Count
                     End If
                 Catch
-                    WFS.C_选择区域.Rng_选择范围 = WFS.W0.Range
+                    .C_选择区域.Rng_选择范围 = WFS1.W0.Range
                     .C_选择区域.Count_Endnotes_前部 = 0 '<修改>尾注
                     .C_选择区域.Count_Endnotes_范围 = WFS1.W0.Range.Endnotes.Count '<修改>尾注
                     .C_选择区域.Obj_Endnotes = WFS1.W0.Range.Endnotes '<修改>尾注
@@ -841,7 +845,7 @@ Partial Public Class Win32Api
                         .C_选择区域.Count_ListParagraphs_范围 = .C_选择区域.Obj_ListParagraphs.Count
                     End If
                 Catch
-                    WFS.C_选择区域.Rng_选择范围 = WFS.W0.Range
+                    .C_选择区域.Rng_选择范围 = WFS1.W0.Range
                     .C_选择区域.Count_ListParagraphs_前部 = 0 '<修改>段落
                     .C_选择区域.Count_ListParagraphs_范围 = WFS1.W0.Range.ListParagraphs.Count '<修改>段落
                     .C_选择区域.Obj_ListParagraphs = WFS1.W0.Range.ListParagraphs '<修改>段落
@@ -867,7 +871,7 @@ Partial Public Class Win32Api
                         .C_选择区域.Count_Comments_范围 = .C_选择区域.Obj_Comments.Count
                     End If
                 Catch
-                    WFS.C_选择区域.Rng_选择范围 = WFS.W0.Range
+                    .C_选择区域.Rng_选择范围 = WFS1.W0.Range
                     .C_选择区域.Count_Comments_前部 = 0 '<修改>批注
                     .C_选择区域.Count_Comments_范围 = WFS1.W0.Range.Comments.Count '<修改>批注
                     .C_选择区域.Obj_Comments = WFS1.W0.Range.Comments '<修改>批注
@@ -893,7 +897,7 @@ Partial Public Class Win32Api
                         .C_选择区域.Count_Revisions_范围 = .C_选择区域.Obj_Revisions.Count
                     End If
                 Catch
-                    WFS.C_选择区域.Rng_选择范围 = WFS.W0.Range
+                    .C_选择区域.Rng_选择范围 = WFS1.W0.Range
                     .C_选择区域.Count_Revisions_前部 = 0 '<修改>修订
                     .C_选择区域.Count_Revisions_范围 = WFS1.W0.Range.Revisions.Count '<修改>修订
                     .C_选择区域.Obj_Revisions = WFS1.W0.Range.Revisions '<修改>修订
@@ -1134,7 +1138,7 @@ Partial Public Class Win32Api
                         .Characters.First.Text = String.Empty '对于联机情况，有浮动图形或标准图形即，ShapeRange.Count >=1
                     End If
                 Catch
-
+                    Exit Do
                 End Try
 
             Loop
@@ -1148,7 +1152,7 @@ Partial Public Class Win32Api
                         .Characters.Last.Previous.Text = String.Empty '对于联机情况，有浮动图形或标准图形即，ShapeRange.Count >=1
                     End If
                 Catch
-
+                    Exit Do
                 End Try
             Loop
 
