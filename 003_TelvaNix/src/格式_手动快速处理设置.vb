@@ -71,10 +71,10 @@ Partial Class 格式_手动快速处理设置
         格式板_修复特殊符号5CheckBox.Checked = False
         格式板_修复特殊符号西文CheckBox.Checked = False
         格式板_修复特殊符号中文CheckBox.Checked = False
-        格式板_修复特殊符号1ASCWTextBox.Text = ",　，"
-        格式板_修复特殊符号2ASCWTextBox.Text = ";；"
-        格式板_修复特殊符号3ASCWTextBox.Text = "！："
-        格式板_修复特殊符号4ASCWTextBox.Text = "？＞＜"
+        格式板_修复特殊符号1ASCWTextBox.Text = "44,12288,65292"
+        格式板_修复特殊符号2ASCWTextBox.Text = "59,65307"
+        格式板_修复特殊符号3ASCWTextBox.Text = "65281,65306"
+        格式板_修复特殊符号4ASCWTextBox.Text = "65311,65310,65308"
         格式板_修复特殊符号5ASCWTextBox.Text = ""
         格式板_修复特殊符号1字体ComboBox.Text = "宋体"
         格式板_修复特殊符号2字体ComboBox.Text = "微软雅黑"

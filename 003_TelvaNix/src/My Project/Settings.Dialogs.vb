@@ -162,7 +162,7 @@ Namespace My
         End Property
 
         <Global.System.Configuration.UserScopedSettingAttribute(),
-         Global.System.Configuration.DefaultSettingValueAttribute(",　，")>
+         Global.System.Configuration.DefaultSettingValueAttribute("44,12288,65292")>
         Public Property VS_格式板_修复特殊符号1ASCW() As String
             Get
                 Return CType(Me("VS_格式板_修复特殊符号1ASCW"), String)
@@ -173,7 +173,7 @@ Namespace My
         End Property
 
         <Global.System.Configuration.UserScopedSettingAttribute(),
-         Global.System.Configuration.DefaultSettingValueAttribute(";；")>
+         Global.System.Configuration.DefaultSettingValueAttribute("59,65307")>
         Public Property VS_格式板_修复特殊符号2ASCW() As String
             Get
                 Return CType(Me("VS_格式板_修复特殊符号2ASCW"), String)
@@ -184,7 +184,7 @@ Namespace My
         End Property
 
         <Global.System.Configuration.UserScopedSettingAttribute(),
-         Global.System.Configuration.DefaultSettingValueAttribute("！：")>
+         Global.System.Configuration.DefaultSettingValueAttribute("65281,65306")>
         Public Property VS_格式板_修复特殊符号3ASCW() As String
             Get
                 Return CType(Me("VS_格式板_修复特殊符号3ASCW"), String)
@@ -195,7 +195,7 @@ Namespace My
         End Property
 
         <Global.System.Configuration.UserScopedSettingAttribute(),
-         Global.System.Configuration.DefaultSettingValueAttribute("？＞＜")>
+         Global.System.Configuration.DefaultSettingValueAttribute("65311,65310,65308")>
         Public Property VS_格式板_修复特殊符号4ASCW() As String
             Get
                 Return CType(Me("VS_格式板_修复特殊符号4ASCW"), String)
