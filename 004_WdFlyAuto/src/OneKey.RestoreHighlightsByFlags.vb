@@ -140,7 +140,7 @@ Partial Public Class OneKey
                             ' Paragraphs are skipped while they still contain fields, so a whole
                             ' table of contents is passed over in one go.
                             Do While .Paragraphs(1).Range.Fields.Count > 0
-                                .MoveDown(Unit:=WdUnits.wdParagraph, Count:=1, Extend:=WdMovementType.wdMove)
+                                If .MoveDown(Unit:=WdUnits.wdParagraph, Count:=1, Extend:=WdMovementType.wdMove) = 0 Then Exit Do
                             Loop
                         Else
                             .MoveRight(Unit:=WdUnits.wdCharacter, Count:=1, Extend:=WdMovementType.wdMove)
@@ -168,7 +168,7 @@ Partial Public Class OneKey
             End With
         Catch ex As Exception
             MsgBox(ex.Message & vbLf & "1.突出显示恢复字体终止,请重新打开要处理的Word文档并锁定文档" & vbLf & "2.可能需要重新启动Word和软件！" & _
-                   vbLf & "3.如果Word被意外关闭或挂机,强烈建议将文档分成几部分单独处理,再用批量处理工具合并", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal + MsgBoxStyle.Question)
+                   vbLf & "3.如果Word被意外关闭或挂机,强烈建议将文档分成几部分单独处理,再用批量处理工具合并", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal)
         End Try
     End Sub
 
