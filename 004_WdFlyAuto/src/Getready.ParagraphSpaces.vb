@@ -23,7 +23,7 @@ Partial Public Class Getready
                     ' character directly followed by the paragraph mark.
                     .Text = "[" & 尾部空格字符 & "]" & Chr(13)
                     .Forward = True
-                    .Wrap = Word.WdFindWrap.wdFindContinue
+                    .Wrap = Word.WdFindWrap.wdFindStop
                     .Format = False
                     .MatchCase = False
                     .MatchWholeWord = False
@@ -154,12 +154,13 @@ Partial Public Class Getready
             WFS.mController.设置总完成量("请最小化Word以提高速度")
             WFS.mController.Display("清段首特殊字符2/3...")
             WFS.C_选择区域.Rng_开始点.Select()
-            With WFS.C_选择区域.Rng_选择范围
+            Pri_SelectRange = WFS.oWORD.Selection
+            With Pri_SelectRange
                 .Find.ClearFormatting()
                 With .Find
                     .Text = "[^13^n^m^l][" & 空格和特殊字符 & "]"
                     .Forward = True
-                    .Wrap = Word.WdFindWrap.wdFindContinue
+                    .Wrap = Word.WdFindWrap.wdFindStop
                     .Format = False
                     .MatchCase = False
                     .MatchWholeWord = False
@@ -204,7 +205,7 @@ Partial Public Class Getready
                 Loop
                 .Find.ClearFormatting()
                 .Find.Text = ""
-            End With 'C_选择区域.Rng_选择范围        
+            End With 'Pri_SelectRange
             Pri_SelectRange = Nothing
             pRange = Nothing
         Catch ex As Exception
