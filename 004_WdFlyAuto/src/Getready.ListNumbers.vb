@@ -36,9 +36,9 @@ Partial Public Class Getready
                     ' moves the Selection onto the match.
                     .text = "[" & 尾部空格字符 & "]" & vbCr
                     .Forward = True
-                    ' The search wraps around the document, so in selection mode the InRange check
-                    ' below is what stops it outside the range.
-                    .Wrap = Microsoft.Office.Interop.Word.WdFindWrap.wdFindContinue
+                    ' The search stops at the document end; in selection mode the InRange check
+                    ' below stops it outside the range.
+                    .Wrap = Microsoft.Office.Interop.Word.WdFindWrap.wdFindStop
                     .Format = False
                     .MatchCase = False
                     .MatchWholeWord = False
@@ -103,8 +103,8 @@ Partial Public Class Getready
                             End If
                         Else
                             If WFS.C_企业化设置.清除空格_表格 Then
-                                I = 0
                                 For Each eachParagraph In .Tables(1).Range.Paragraphs
+                                    I = 0 : LngAsc = String.Empty
                                     WDR = eachParagraph.Range
                                     For J = WDR.Characters.Count - 1 To 1 Step -1
                                         Char_Chr = WDR.Characters(J).Text
@@ -144,8 +144,9 @@ Partial Public Class Getready
                         ' Moves past the current paragraph so the same paragraph mark is not
                         ' matched again.
                         .MoveDown(Unit:=WdUnits.wdParagraph, Count:=1, Extend:=WdMovementType.wdMove)
-                    Catch
-                        ' Any Word error ends the scan quietly. Find is still cleared below.
+                    Catch ex As Exception
+                        ' Any Word error ends the scan and is listed. Find is still cleared below.
+                        WFS.mController.排版ListView(WFS.Cout_PB, "清段尾特殊字符", "", "[" & 尾部空格字符 & "] 清除中断", ex.Message & "", "", 1, WFS.Col_警告颜色)
                         Exit While
                     End Try
                 End While
@@ -201,7 +202,7 @@ Partial Public Class Getready
             Next
 
         Catch ex As Exception
-            MsgBox(ex.Message & vbLf & "，检查自动编号错误！", MsgBoxStyle.SystemModal Or MsgBoxStyle.Question Or MsgBoxStyle.Critical)
+            MsgBox(ex.Message & vbLf & "，检查自动编号错误！", MsgBoxStyle.SystemModal Or MsgBoxStyle.Critical)
         End Try
 
     End Sub
@@ -218,9 +219,15 @@ Partial Public Class Getready
         WFS.mController.Display("转化自动编号,请等待...")
         ' The count is taken before conversion. Afterwards the numbering is plain text, so 查找自动编号
         ' finds nothing once this has run.
-        WFS.mController.排版ListView(WFS.Cout_PB, "转化自动编号", "", "自动编号转文本编号", "√，共{" & WFS.W0.Lists.Count & "}组", "", 111, WFS.Col_默认颜色)
+        Dim mCount As Integer = WFS.W0.Lists.Count
         ' Converts the numbering in the whole document, not only in the selected range.
+        Err.Clear()
         WFS.W0.Content.ListFormat.ConvertNumbersToText()
+        If Err.Number = 0 Then
+            WFS.mController.排版ListView(WFS.Cout_PB, "转化自动编号", "", "自动编号转文本编号", "√，共{" & mCount & "}组", "", 111, WFS.Col_默认颜色)
+        Else
+            WFS.mController.排版ListView(WFS.Cout_PB, "转化自动编号", "", "自动编号转文本编号", "转换失败：" & Err.Description, "", 111, WFS.Col_警告颜色)
+        End If
 
     End Sub
     Private Sub GetReady_预处理_查找域()
@@ -263,7 +270,7 @@ Partial Public Class Getready
             End With
 
         Catch ex As Exception
-            MsgBox(ex.Message & vbLf & "，查找域错误！", MsgBoxStyle.SystemModal Or MsgBoxStyle.Question Or MsgBoxStyle.Critical)
+            MsgBox(ex.Message & vbLf & "，查找域错误！", MsgBoxStyle.SystemModal Or MsgBoxStyle.Critical)
         End Try
 
 
