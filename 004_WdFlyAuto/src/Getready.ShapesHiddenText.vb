@@ -52,6 +52,7 @@ Partial Public Class Getready
                 WFS.oWORD.Browser.Target = Word.WdBrowseTarget.wdBrowsePage
                 WFS.oWORD.Browser.Next()
                 SelStart = sels.End
+                If SelStart = start Then SelStart = selend
                 AA = WFS.W0.Range(start, SelStart)
 
 
@@ -88,8 +89,8 @@ Partial Public Class Getready
                             WFS.mController.排版ListView(WFS.Cout_PB, "嵌入式图形(InLineShape)", PageIndex.ToString, "高{" & InsShpTmp.Height & "×宽{" & InsShpTmp.Width & "}", "第" & PageIndex & "页,共{" & InlineShapecount & "}图,包含较大图形", "", 1, WFS.Col_未处理颜色)
                         Else
                             ' Inline shapes of 42 points or taller are always listed as unhandled;
-                            ' smaller ones are listed only when this option is set.
-                            If VS_图形分析_只显示有疑问嵌入式图形分析结果 Then
+                            ' smaller ones are listed only when this option is not set.
+                            If Not VS_图形分析_只显示有疑问嵌入式图形分析结果 Then
                                 WFS.mController.排版ListView(WFS.Cout_PB, "嵌入式图形(InLineShape)", PageIndex.ToString, "高{" & InsShpTmp.Height & "×宽{" & InsShpTmp.Width & "}", "第" & PageIndex & "页,共{" & InlineShapecount & "}图", "", 111, WFS.Col_默认颜色)
                             End If
                         End If
@@ -97,8 +98,8 @@ Partial Public Class Getready
                 End If
                 '开始都一样,会死循环的,如果崩溃就不再查找了！！
                 If start = SelStart Then SelStart = selend
-                ' The next page begins where this one ended. If browsing did not advance, start
-                ' equals SelStart and the line above has already ended the loop.
+                ' The next page begins where this one ended. If browsing did not advance, SelStart
+                ' was set to selend, so the last page is analysed and the loop ends.
                 start = sels.End
             End While
             sels = Nothing
@@ -125,7 +126,7 @@ Partial Public Class Getready
                     .Text = ""
                     .Replacement.Text = ""
                     .Forward = True
-                    .Wrap = Word.WdFindWrap.wdFindContinue
+                    .Wrap = Word.WdFindWrap.wdFindStop
                     .Format = True
                     .MatchCase = False
                     .MatchWholeWord = False
@@ -147,8 +148,11 @@ Partial Public Class Getready
                                                     "段落：" & .Paragraphs(1).Range.Text, "", 4, WFS.Col_未处理颜色)
                     Try
                         ' Collapsing the selection one character right moves it past the match, so
-                        ' the next Execute searches onward; if the move fails, searching stops.
+                        ' the next Execute searches onward; if the move fails or cannot pass the
+                        ' document's last paragraph mark, searching stops.
+                        Dim EndPos As Integer = .End
                         .MoveRight(Unit:=Word.WdUnits.wdCharacter, Count:=1)
+                        If .Start < EndPos Then Exit While
                     Catch
                         Exit While
                     End Try
@@ -156,7 +160,7 @@ Partial Public Class Getready
             End With
             Pri_SelectRange = Nothing
         Catch ex As Exception
-            MsgBox(ex.Message & vbLf & "，隐藏文字查找失败！", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.SystemModal)
+            MsgBox(ex.Message & vbLf & "，隐藏文字查找失败！", MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal)
         End Try
     End Sub
     Private Sub GetReady_预处理_删除隐藏文字()
@@ -176,7 +180,7 @@ Partial Public Class Getready
                     .Text = ""
                     .Replacement.Text = ""
                     .Forward = True
-                    .Wrap = Word.WdFindWrap.wdFindContinue
+                    .Wrap = Word.WdFindWrap.wdFindStop
                     .Format = True
                     .MatchCase = False
                     .MatchWholeWord = False
@@ -200,9 +204,12 @@ Partial Public Class Getready
                                                     "段落：" & .Paragraphs(1).Range.Text, "", 1, WFS.Col_警告颜色)
                     Try
                         ' Each match is deleted before moving on, so Execute returns False once no
-                        ' hidden text is left, which ends the loop even though the search wraps.
+                        ' hidden text is left. The document's last paragraph mark cannot be deleted,
+                        ' so the loop also stops when the selection does not advance.
+                        Dim StartPos As Integer = .Start
                         .Range.Text = String.Empty
                         .MoveRight(Unit:=Word.WdUnits.wdCharacter, Count:=1)
+                        If .Start <= StartPos Then Exit While
                     Catch
                         Exit While
                     End Try
@@ -211,7 +218,7 @@ Partial Public Class Getready
             End With
             Pri_SelectRange = Nothing
         Catch ex As Exception
-            MsgBox(ex.Message & vbLf & "，隐藏文字查找失败！", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.SystemModal)
+            MsgBox(ex.Message & vbLf & "，隐藏文字查找失败！", MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal)
         End Try
     End Sub
     Private Sub GetReady_预处理_处理批注(ByVal 是否清除 As Boolean)
@@ -224,7 +231,7 @@ Partial Public Class Getready
             WFS.mController.SetPercent(0)
             WFS.mController.设置总完成量("请最小化Word以提高速度")
             WFS.mController.Display("处理批注...共{" & iCout & "}")
-            For Each AA In cnts
+            For Each AA In cnts.Cast(Of Word.Comment)().ToList()
                 i = i + 1
                 If WFS.mController.Running Then
                     ' With no comments the loop never runs, so iCout is never zero here. For
@@ -256,7 +263,7 @@ Partial Public Class Getready
             WFS.mController.排版ListView(WFS.Cout_PB, "未知错误，请重启Word", "", "发生在处理批注过程中", eEx.Message & "", "", 1, WFS.Col_警告颜色)
             MsgBox(eEx.Message & vbLf & "1.可能没有批注（Comments）,建议跳过该步骤," &
                    "请重新打开要处理的Word文档并锁定文档" & vbLf & "2.可能需要重新启动Word和软件！" &
-                   vbLf & "3.如果Word被意外关闭或挂机,强烈建议将文档分成几部分单独处理,再用批量处理工具合并", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.SystemModal)
+                   vbLf & "3.如果Word被意外关闭或挂机,强烈建议将文档分成几部分单独处理,再用批量处理工具合并", MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal)
         End Try
     End Sub
 

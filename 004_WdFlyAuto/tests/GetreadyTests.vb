@@ -69,4 +69,18 @@ Public Class GetreadyTests
         Assert.Equal("首段" & vbCr & "甲段" & vbCr & "乙段" & vbCr, settings.W0.Content.Text)
     End Sub
 
+    <Fact>
+    Public Sub Hidden_last_paragraph_listed_once()
+        Dim settings = TestDocument.Attach("可见", "隐藏段")
+        settings.W0.Paragraphs(2).Range.Font.Hidden = True
+
+        Dim listing = Threading.Tasks.Task.Run(Function() New Getready().GetReady_预处理_隐藏文字浏览或删除(settings, True, False))
+        Dim finished = listing.Wait(20000)
+        DirectCast(settings.mController, RecordingController).Running = False
+
+        Assert.True(finished)
+        Assert.True(listing.Result)
+        Assert.Single(TestDocument.Log(settings))
+    End Sub
+
 End Class
