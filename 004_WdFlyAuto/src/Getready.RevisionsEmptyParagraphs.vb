@@ -66,7 +66,7 @@ Partial Public Class Getready
                 WFS.mController.排版ListView(WFS.Cout_PB, "查找修订", "", Revisions_Text, Revisions_Type, "", iProcesss.查找显示处理, WFS.Col_默认颜色)
             Next
         Catch ex As Exception
-            MsgBox(ex.Message & "选中区域没有修订（Revisions）！", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical + MsgBoxStyle.Question)
+            MsgBox(ex.Message & "选中区域没有修订（Revisions）！", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical)
         End Try
     End Sub
 
@@ -82,7 +82,7 @@ Partial Public Class Getready
                 ' and 3 selected the rows read 3, 4 and 5 of 5.
                 lo = WFS.C_选择区域.Rng_前部范围.Frames.Count
                 myx = WFS.C_选择区域.Rng_前部范围.Frames.Count + WFS.C_选择区域.Rng_选择范围.Frames.Count
-                If myx > WFS.W0.Range.InlineShapes.Count Then
+                If myx > WFS.W0.Range.Frames.Count Then
                     myx = WFS.W0.Range.Frames.Count
                     lo = lo - 1
                 End If
