@@ -44,7 +44,7 @@ Partial Public Class Getready
             ' characters.
             .Text = "[" & 空格和特殊字符 & "]??" '特殊
             .Forward = True
-            .Wrap = Word.WdFindWrap.wdFindContinue
+            .Wrap = Word.WdFindWrap.wdFindStop
             .Format = False
             .MatchCase = False
             .MatchWholeWord = False
