@@ -340,7 +340,7 @@ Partial Public Class OneKey
                                 ' A 首字符 equal to 表, 图 or 表图 restarts at position 2 and locates the
                                 ' number as for figure and table captions. Any other value goes
                                 ' straight to separator deletion from the given position.
-                                If InStr("表图", VS_任意序号处理_首字符) > 0 Then
+                                If Len(VS_任意序号处理_首字符) > 0 AndAlso InStr("表图", VS_任意序号处理_首字符) > 0 Then
                                     序号长度 = 2
                                     While 序号长度 <= Cout
                                         If InStr(WFS.KeyWords.Str_空格和制表符, .Characters(序号长度).Text) > 0 Then
