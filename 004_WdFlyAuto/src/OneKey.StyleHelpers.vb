@@ -36,7 +36,7 @@ Partial Public Class OneKey
 
             If 尾部提示长度 > 0 Then
                 Title_检测提示 = .Duplicate
-                Title_检测提示.SetRange(Title_检测提示.End - 1, Title_检测提示.End - 尾部提示长度)
+                Title_检测提示.SetRange(Title_检测提示.End - 尾部提示长度, Title_检测提示.End)
                 If Title_检测提示.HighlightColorIndex = 0 Then
                     Title_检测提示.HighlightColorIndex = 标识颜色
                 End If
@@ -284,7 +284,7 @@ Partial Public Class OneKey
                 Else
                     WFS.mController.Completed(True)
 
-                    Exit Sub
+                    Exit For
                 End If
                 WFS.mController.后台控制主窗口(10000, False, , , 15000)
                 WFS.Set_中间检测判断过程()
