@@ -345,12 +345,12 @@ Partial Public Class OneKey
     End Function
 
     ''' <summary>
-    ''' This moves the document selection to each neighbour and does not put it back. Any exception,
-    ''' such as having no neighbour to read, returns True.
+    ''' This moves the document selection to each neighbour and does not put it back. An edge with
+    ''' no neighbour across it is not compared; any exception returns True.
     ''' </summary>
     Private Function 临近单元格边框确认(ByVal t_cell As Cell) As Boolean
         Try
-            If t_cell.Borders(wdBorderBottom).LineStyle = wdLineStyleNone Then
+            If t_cell.Borders(wdBorderBottom).LineStyle = wdLineStyleNone AndAlso t_cell.RowIndex < t_cell.Range.Tables(1).Rows.Count Then
                 t_cell.Select()
                 ' Moving by a line from the cell is taken to land in the cell below; its top edge
                 ' is compared with this cell's bottom edge.
@@ -361,7 +361,7 @@ Partial Public Class OneKey
                     End If
                 End With
             End If
-            If t_cell.Borders(wdBorderTop).LineStyle = wdLineStyleNone Then
+            If t_cell.Borders(wdBorderTop).LineStyle = wdLineStyleNone AndAlso t_cell.RowIndex > 1 Then
                 t_cell.Select()
                 WFS.oWORD.Selection.MoveUp(Unit:=wdLine, Count:=1)
                 With WFS.oWORD.Selection.Cells
@@ -370,7 +370,7 @@ Partial Public Class OneKey
                     End If
                 End With
             End If
-            If t_cell.Borders(wdBorderLeft).LineStyle = wdLineStyleNone Then
+            If t_cell.Borders(wdBorderLeft).LineStyle = wdLineStyleNone AndAlso t_cell.ColumnIndex > 1 Then
                 t_cell.Select()
                 ' Moving by one cell selects the previous cell, whose right edge faces this cell's
                 ' left edge.
@@ -381,7 +381,7 @@ Partial Public Class OneKey
                     End If
                 End With
             End If
-            If t_cell.Borders(wdBorderRight).LineStyle = wdLineStyleNone Then
+            If t_cell.Borders(wdBorderRight).LineStyle = wdLineStyleNone AndAlso t_cell.Next IsNot Nothing AndAlso t_cell.Next.RowIndex = t_cell.RowIndex Then
                 t_cell.Select()
                 WFS.oWORD.Selection.MoveRight(Unit:=wdCell, Count:=1)
                 With WFS.oWORD.Selection.Cells
