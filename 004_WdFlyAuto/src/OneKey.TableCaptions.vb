@@ -191,7 +191,7 @@ Partial Public Class OneKey
         With Me.WFS
             ' A Len_判断长度 of 0 turns this check off. The count includes the paragraph mark, so the
             ' logged length subtracts one.
-            If 标题格式.Len_判断长度 <= 待处理段落.Characters.Count And 标题格式.Len_判断长度 > 0 Then
+            If 标题格式.Len_判断长度 <= 待处理段落.Characters.Count - 1 And 标题格式.Len_判断长度 > 0 Then
                 .mController.排版ListView(.Cout_PB, 标题格式.Str_特征字符串, Me.WFS.oWORD.Selection.Information(Word.WdInformation.wdActiveEndPageNumber).ToString, 待处理段落.Text, "未处理，因为段落长度{" & Rng_待处理段落.Characters.Count - 1 & "}≥{" & 标题格式.Len_判断长度 & "}，可以：①手工检查，②关闭{ " & 标题格式.Str_特征字符串 & " }识别，③参数中修改判断长度！", "", 4, Me.WFS.Col_未处理颜色)
                 Return False
             End If
