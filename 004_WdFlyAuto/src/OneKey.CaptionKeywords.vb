@@ -132,7 +132,7 @@ Partial Public Class OneKey
                         intCount += 1
                         待处理段落.Characters(关键字位置 - 1).Delete()
                         rng空格.Characters.Last.Select()
-                        iFirstWidth = WFS.oWORD.Selection.Information(Word.WdInformation.wdHorizontalPositionRelativeToTextBoundary)
+                        iLast = WFS.oWORD.Selection.Information(Word.WdInformation.wdHorizontalPositionRelativeToTextBoundary) - 1
                     Loop
 
                     ' 去掉空格，35/4时末尾多数2列，应该是跟图片段有关系
@@ -171,7 +171,7 @@ Partial Public Class OneKey
                     ' The selection stays on the last character, so re-reading Information follows
                     ' it while single characters are deleted.
                     Do Until int编号字符数 <= boo换行
-                        rng空格.Previous().Characters(1).Delete()
+                        rng空格.Characters(1).Delete()
                         int编号字符数 = WFS.oWORD.Selection.Information(Word.WdInformation.wdHorizontalPositionRelativeToTextBoundary)
                     Loop
 
@@ -219,7 +219,7 @@ Partial Public Class OneKey
                     rng空格.ComputeStatistics(Word.WdStatistic.wdStatisticFarEastCharacters)
 
                     With My.Settings
-                        空格后面字符数 = (标题整行字符数 - int关键字前部字符数) / 2 - 空格数
+                        空格后面字符数 = (标题整行字符数 - int关键字前部字符数) \ 2 - 空格数
                         '(35 - 21) / 2 - 1 = 6
                         '(35 - 22) / 2 - 1 = 5
                         If 空格后面字符数 > 0 Then
