@@ -116,6 +116,7 @@ Partial Public Class OneKey
                                         Else
                                             .Cell(i_行号, 1).Range.ParagraphFormat.KeepWithNext = False
                                             str_标题行 = str_标题行 & "×" & i_行号 & "行;"
+                                            i_标题后正文_标题行 = i_标题后正文_标题行 + 1
                                         End If
                                     End If
                                 Catch
@@ -148,7 +149,7 @@ Partial Public Class OneKey
                                             Case "附" : If InStr(WFS.KeyWords.Str_附后排除字符, MyP_end.Next.Paragraphs(1).Range.Characters(2).Text, CompareMethod.Text) = 0 Then .ParagraphFormat.KeepWithNext = True
                                             Case "例" : If InStr(WFS.KeyWords.Str_例后排除字符, MyP_end.Next.Paragraphs(1).Range.Characters(2).Text, CompareMethod.Text) = 0 Then .ParagraphFormat.KeepWithNext = True
                                             Case "（", "("
-                                                If InStr(WFS.KeyWords.Str_字母数字和中文符号, .Next.Paragraphs(1).Range.Characters(2).Text, CompareMethod.Text) = 0 Then .ParagraphFormat.KeepWithNext = True
+                                                If InStr(WFS.KeyWords.Str_字母数字和中文符号, MyP_end.Next.Paragraphs(1).Range.Characters(2).Text, CompareMethod.Text) = 0 Then .ParagraphFormat.KeepWithNext = True
                                             Case Else
                                                 ' Any other paragraph is joined only when it is not
                                                 ' itself kept with next.
