@@ -82,12 +82,12 @@ Partial Public Class OneKey
                                     ' the remaining table-of-contents entries are not read as
                                     ' captions.
                                     While myS.Paragraphs(1).Range.Fields.Count > 0 '向下翻滚，防止采集的段落中还有目录
-                                        myS.MoveDown(Unit:=Word.WdUnits.wdParagraph, Count:=1, Extend:=Word.WdMovementType.wdMove)
+                                        If myS.MoveDown(Unit:=Word.WdUnits.wdParagraph, Count:=1, Extend:=Word.WdMovementType.wdMove) = 0 Then Exit While
                                     End While
                                     myRange = myS.Paragraphs(1).Range
                                     firstC = myRange.Characters.First.Text
                                     ascW = Asc(firstC)
-                                ElseIf myRange.Characters.First.Fields.Count > 0 AndAlso InStr(fldstr, "\o\") > 0 Then
+                                ElseIf myRange.Characters.First.Fields.Count > 0 AndAlso InStr(fldstr, "\O\") > 0 Then
                                     Style_设置字体和段落格式(myRange, WFS.数字_5Ji)
                                     Auto_段落样式_设置(myRange, 1, WFS.特殊字符_圈123)
                                     ' Zero matches neither letter range nor the Chinese caption
@@ -106,17 +106,17 @@ Partial Public Class OneKey
                                     ' the short keyword is a prefix of the long one. The second
                                     ' argument equals the keyword length: 5 for TABLE, 3 for TAB.
                                     If WFS.英文_Tab.Boolean_是否处理 And
-                                       InStr(UCase(Left(lsRange.Text, 10)), "TABLE") > 0 Then
-                                        Auto_段落样式_设置(lsRange, 5, WFS.英文_Tab)
+                                       InStr(UCase(Left(myRange.Text, 10)), "TABLE") > 0 Then
+                                        Auto_段落样式_设置(myRange, 5, WFS.英文_Tab)
                                     ElseIf WFS.英文_Tab.Boolean_是否处理 And
-                                           InStr(UCase(Left(lsRange.Text, 10)), "TAB") > 0 Then
-                                        Auto_段落样式_设置(lsRange, 3, WFS.英文_Tab)
+                                           InStr(UCase(Left(myRange.Text, 10)), "TAB") > 0 Then
+                                        Auto_段落样式_设置(myRange, 3, WFS.英文_Tab)
                                     ElseIf WFS.英文_Fig.Boolean_是否处理 And
-                                        InStr(UCase(Left(lsRange.Text, 10)), "FIGURE") > 0 Then '图
-                                        Auto_段落样式_设置(lsRange, 5, WFS.英文_Fig)
-                                    ElseIf WFS.英文_Abstract.Boolean_是否处理 And
-                                        InStr(UCase(Left(lsRange.Text, 10)), "FIG") > 0 Then '图
-                                        Auto_段落样式_设置(lsRange, 3, WFS.英文_Fig)
+                                        InStr(UCase(Left(myRange.Text, 10)), "FIGURE") > 0 Then '图
+                                        Auto_段落样式_设置(myRange, 6, WFS.英文_Fig)
+                                    ElseIf WFS.英文_Fig.Boolean_是否处理 And
+                                        InStr(UCase(Left(myRange.Text, 10)), "FIG") > 0 Then '图
+                                        Auto_段落样式_设置(myRange, 3, WFS.英文_Fig)
                                     End If
                                 End If
                             Else
@@ -263,9 +263,9 @@ Partial Public Class OneKey
                 ' by a paragraph mark.
                 .Text = "[)）][^13]"
                 .Forward = True 'ture为向下搜索
-                ' The search wraps, so termination relies on the range check and the no-advance
-                ' check below.
-                .Wrap = Word.WdFindWrap.wdFindContinue '到达末尾后继续查找
+                ' The search stops at the document end; the range check and the no-advance
+                ' check below can also end it.
+                .Wrap = Word.WdFindWrap.wdFindStop '到达末尾后停止查找
                 .Format = False '查找格式，并查找与指定段落相同格式
                 .MatchCase = False  '区分大小写，
                 .MatchWholeWord = False '全字匹配
@@ -309,7 +309,7 @@ Partial Public Class OneKey
                         End If
                         lsStart = CInt(myFind.Start)
                         myFind.Movedown(Unit:=Word.WdUnits.wdParagraph, Count:=1, Extend:=Word.WdMovementType.wdMove)
-                        ' Because of wrapping, a MoveDown that does not advance means the end was
+                        ' A MoveDown that does not advance means the end was
                         ' reached.
                         If myFind.Start <= lsStart Then
                             Exit Do
@@ -321,8 +321,9 @@ Partial Public Class OneKey
 
 
                 Catch ex As Exception
-                    ' Any error ends the whole search without a log entry.
-                    Exit Do
+                    ' An error is logged and the search goes on with the next match.
+                    WFS.mController.排版ListView(WFS.Cout_PB, "公式",
+                    myFind.Information(Word.WdInformation.wdActiveEndPageNumber).ToString(), myFind.Paragraphs(1).Range.Text, "公式编号处理失败！" & ex.Message, "", 1, WFS.Col_重要颜色)
                 End Try
             Loop
             ' Clears the wildcard pattern so it is not left in Word's shared Find settings.
