@@ -155,7 +155,7 @@ Partial Public Class OneKey
             End With
 
         Catch ex As Exception
-            MsgBox(ex.Message + vbLf + "，自定义字符处理错误！", MsgBoxStyle.SystemModal Or MsgBoxStyle.Critical Or MsgBoxStyle.Question)
+            MsgBox(ex.Message + vbLf + "，自定义字符处理错误！", MsgBoxStyle.SystemModal Or MsgBoxStyle.Critical)
         End Try
     End Sub
 
