@@ -30,9 +30,9 @@ Partial Public Class OneKey
             WFS.C_选择区域.Rng_开始点.Select()
             Pri_SelectRange = WFS.oWORD.Selection
             With Pri_SelectRange
-                ' Moves to the start of the whole document, so the search does not begin at the
-                ' point selected just above.
-                .HomeKey(Unit:=WdUnits.wdStory)
+                ' Without the range limit, moves to the start of the whole document, so the search
+                ' does not begin at the point selected just above.
+                If Not WFS.Chk_限于选定区域 Then .HomeKey(Unit:=WdUnits.wdStory)
                 With .Find
                     .ClearFormatting()
                     .Text = 特殊字符
@@ -41,10 +41,10 @@ Partial Public Class OneKey
 
                     End With
                     .Forward = True
-                    ' The search wraps to the start after the end, so hits left in place are found
-                    ' again. The loop ends when Execute finds none, when a hit leaves the selected
+                    ' The search stops at the end of the document, so hits left in place are not
+                    ' found again. The loop ends when Execute finds none, when a hit leaves the selected
                     ' range, or when the controller stops running.
-                    .Wrap = WdFindWrap.wdFindContinue
+                    .Wrap = WdFindWrap.wdFindStop
                     .Format = False
                     .MatchCase = False
                     .MatchWholeWord = False

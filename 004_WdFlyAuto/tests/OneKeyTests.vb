@@ -199,4 +199,20 @@ Public Class OneKeyTests
         Assert.Contains(ChrW(12) & "第二章", text.Replace(vbCr, ""))
     End Sub
 
+    <Fact>
+    Public Sub Separators_cleared_only_in_the_selected_region()
+        Dim settings = TestDocument.Attach("第一段正文", "<page>", "第二段正文", "<page>", "第三段正文")
+        settings.C_企业化设置.分隔符处理_分页符 = True
+        settings.数字_5Ji = TestDocument.Preset("数字_5Ji", "宋体", 12, Word.WdParagraphAlignment.wdAlignParagraphJustify)
+        settings.Chk_限于选定区域 = True
+        settings.oWORD.Selection.SetRange(settings.W0.Paragraphs(3).Range.Start, settings.W0.Range.End)
+        settings.设置选择区域()
+
+        Call New OneKey().ClearSeparators(settings, True)
+
+        Dim text = settings.W0.Content.Text
+        Assert.Equal(1, text.Count(Function(c) c = ChrW(12)))
+        Assert.True(text.IndexOf(ChrW(12)) < text.IndexOf("第二段"))
+    End Sub
+
 End Class
