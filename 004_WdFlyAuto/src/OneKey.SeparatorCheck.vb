@@ -49,6 +49,7 @@ Partial Public Class OneKey
                 ' character picks the Case below, and the full text of that paragraph is searched
                 ' for the rest of the keyword.
                 rgNextchar = lsRange.Paragraphs(1).Next.Range
+                Str_ASSIC = Asc(rgNextchar.Characters(1).Text)
                 If (Str_ASSIC = 12 Or Str_ASSIC = 14) And rgNextchar.Characters.Count > 1 Then
                     lsAfterStr = rgNextchar.Characters(2).Text
                     Str_ASSIC = Asc(lsAfterStr)
@@ -93,10 +94,7 @@ Partial Public Class OneKey
                         ' "ABSTRACT" and "abstract" all match.
                         If (InStr(UCase(rgNextchar.Text), "ABSTRACT") > 0 And WFS.英文_Abstract.Boolean_是否分节 = True And WFS.英文_Abstract.Boolean_是否处理 = True) Then
                             Return False
-                        Else
-                            Pri_SelectRange.Text = 替换字符
-                        End If
-                        If (InStr(UCase(rgNextchar.Text), "APPENDIX") > 0 And WFS.英文_Appendix.Boolean_是否分节 = True And WFS.英文_Appendix.Boolean_是否处理 = True) Then
+                        ElseIf (InStr(UCase(rgNextchar.Text), "APPENDIX") > 0 And WFS.英文_Appendix.Boolean_是否分节 = True And WFS.英文_Appendix.Boolean_是否处理 = True) Then
                             Return False
                         Else
                             Pri_SelectRange.Text = 替换字符
@@ -110,11 +108,8 @@ Partial Public Class OneKey
                     Case "C", "c"
                         If (InStr(UCase(rgNextchar.Text), "CHAPTER") > 0 And WFS.英文_Chapter.Boolean_是否分节 = True And WFS.英文_Chapter.Boolean_是否处理 = True) Then
                             Return False
-                        Else
-                            Pri_SelectRange.Text = 替换字符
-                        End If
-                        ' "CONTENT" is a substring of "CONTENTS", so both spellings match.
-                        If (InStr(UCase(rgNextchar.Text), "CONTENT") > 0 And WFS.英文_Contents.Boolean_是否分节 = True And WFS.英文_Contents.Boolean_是否处理 = True) Then
+                            ' "CONTENT" is a substring of "CONTENTS", so both spellings match.
+                        ElseIf (InStr(UCase(rgNextchar.Text), "CONTENT") > 0 And WFS.英文_Contents.Boolean_是否分节 = True And WFS.英文_Contents.Boolean_是否处理 = True) Then
                             Return False
                         Else
                             Pri_SelectRange.Text = 替换字符

@@ -215,4 +215,18 @@ Public Class OneKeyTests
         Assert.True(text.IndexOf(ChrW(12)) < text.IndexOf("第二段"))
     End Sub
 
+    <Fact>
+    Public Sub Section_break_before_an_appendix_heading_is_kept()
+        Dim settings = TestDocument.Attach("正文一", "<section>", "Appendix A", "正文二")
+        settings.C_企业化设置.分隔符处理_分节符 = True
+        settings.C_企业化设置.分隔符处理_不清除标题前合理的分隔符 = True
+        settings.英文_Appendix = TestDocument.Preset("英文_Appendix", "Arial", 14, Word.WdParagraphAlignment.wdAlignParagraphCenter)
+        settings.英文_Appendix.Boolean_是否分节 = True
+        settings.数字_5Ji = TestDocument.Preset("数字_5Ji", "宋体", 12, Word.WdParagraphAlignment.wdAlignParagraphJustify)
+
+        Call New OneKey().ClearSeparators(settings, True)
+
+        Assert.Contains(ChrW(12) & "Appendix", settings.W0.Content.Text.Replace(vbCr, ""))
+    End Sub
+
 End Class
