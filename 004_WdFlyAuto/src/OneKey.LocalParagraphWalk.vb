@@ -107,13 +107,13 @@ Partial Public Class OneKey
                                         ' read again from the paragraph the cursor reached.
                                         While .Paragraphs(1).Range.Fields.Count > 0       '段落里面有域代码的需要消除，否则出现错误
                                             '但是感觉这个情况的段落肯定没什么用，更直接的考虑是删除它得了
-                                            .MoveDown(Unit:=WdUnits.wdParagraph, Count:=1, Extend:=WdMovementType.wdMove)
+                                            If .MoveDown(Unit:=WdUnits.wdParagraph, Count:=1, Extend:=WdMovementType.wdMove) = 0 Then Exit While
                                         End While
                                         myRange = .Paragraphs(1).Range  '回到新的段落处
                                         First_Str = myRange.Characters.First.Text
                                         First_ASC = Asc(First_Str)
                                         段落字符数 = myRange.Characters.Count
-                                    ElseIf myRange.Characters.First.Fields.Count > 0 AndAlso InStr(My_Code, "\o\") > 0 Then
+                                    ElseIf myRange.Characters.First.Fields.Count > 0 AndAlso InStr(My_Code, "\O\") > 0 Then
                                         '这里处理圈123
                                         Style_设置字体和段落格式(myRange, WFS.数字_5Ji)
                                         Auto_段落样式_设置(myRange, 1, WFS.特殊字符_圈123)
@@ -244,7 +244,7 @@ Partial Public Class OneKey
                                         PRO_双方括弧处理(myRange, First_Str, 段落字符数)
                                     Case -11589, -18690, -14083, -13372, -12571, -15879, -14625, -20277, -16699, -13650 ' 仅以第、笔、营……开头的以及汉字条只能作为序号长段落一部分
                                         PRO_中文一二三(myRange, 段落字符数, WFS.中文_单圆括号一二三, WFS.中文_一二三)
-                                    Case -23887 To -23828 '特殊符号当作短段落处理，一般是图注，图表附注等
+                                    Case -23887 To -23826 '特殊符号当作短段落处理，一般是图注，图表附注等
                                         PRO_数字圈字及符号处理(myRange, First_ASC)
                                     Case 63
                                         PRO_特殊字符63处理(myRange, First_Str, 段落字符数)
