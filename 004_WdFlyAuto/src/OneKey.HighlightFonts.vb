@@ -58,7 +58,7 @@ Partial Public Class OneKey
                     .Text = ""
                     .Replacement.Text = ""
                     .Forward = True '向文档尾搜索
-                    .Wrap = Word.WdFindWrap.wdFindContinue
+                    .Wrap = Word.WdFindWrap.wdFindStop
                     .Format = True '格式
                     .MatchCase = False
                     .MatchWholeWord = False
