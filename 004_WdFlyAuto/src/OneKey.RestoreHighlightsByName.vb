@@ -120,21 +120,21 @@ Partial Public Class OneKey
 
                                         mController.排版ListView(Cout_PB, "恢复上标", .Information(WdInformation.wdActiveEndPageNumber).ToString, Tmp_Range.Text, "", "", 111, Col_上标颜色)
                                     Case Word.WdColorIndex.wdRed
-                                        If 提示信息 = "{红色转下标}" And FindwithAll.Font.Subscript = WdTristate.wdFalse Then .Font.Subscript = vbTrue
+                                        If 提示信息 = "{红色转下标}" And Tmp_Range.Font.Subscript = WdTristate.wdFalse Then .Font.Subscript = vbTrue
 
                                         mController.排版ListView(Cout_PB, "恢复下标", .Information(WdInformation.wdActiveEndPageNumber).ToString, Tmp_Range.Text, "", "", 111, Col_下标颜色)
                                     Case Word.WdColorIndex.wdYellow
-                                        If 提示信息 = "{黄色转斜体}" And FindwithAll.Font.Italic = WdTristate.wdFalse Then .Font.Italic = vbTrue
+                                        If 提示信息 = "{黄色转斜体}" And Tmp_Range.Font.Italic = WdTristate.wdFalse Then .Font.Italic = vbTrue
 
                                         mController.排版ListView(Cout_PB, "恢复斜体", .Information(WdInformation.wdActiveEndPageNumber).ToString, Tmp_Range.Text, "", "", 111, Col_斜体颜色)
 
                                     Case Word.WdColorIndex.wdDarkYellow
-                                        If 提示信息 = "{暗黄转下划线}" And FindwithAll.Font.Underline = WdUnderline.wdUnderlineNone Then FindwithAll.Font.Underline = WdUnderline.wdUnderlineSingle
+                                        If 提示信息 = "{暗黄转下划线}" And Tmp_Range.Font.Underline = WdUnderline.wdUnderlineNone Then Tmp_Range.Font.Underline = WdUnderline.wdUnderlineSingle
 
                                         mController.排版ListView(Cout_PB, "恢复下划线", .Information(WdInformation.wdActiveEndPageNumber).ToString, Tmp_Range.Text, .Range.Text(), "", 111, Col_下划线颜色)
 
                                     Case Word.WdColorIndex.wdGreen
-                                        If 提示信息 = "{绿色转加粗}" And FindwithAll.Font.Bold = WdTristate.wdFalse Then FindwithAll.Font.Bold = WdTristate.wdTrue
+                                        If 提示信息 = "{绿色转加粗}" And Tmp_Range.Font.Bold = WdTristate.wdFalse Then Tmp_Range.Font.Bold = WdTristate.wdTrue
 
                                         mController.排版ListView(Cout_PB, "恢复加粗", .Information(WdInformation.wdActiveEndPageNumber).ToString, Tmp_Range.Text, .Range.Text(), "", 111, Col_加粗颜色)
 
@@ -153,7 +153,10 @@ Partial Public Class OneKey
                             ' Keep moving down while the current paragraph still holds a field, so
                             ' a whole table of contents is passed over at once.
                             Do While .Paragraphs(1).Range().Fields.Count > 0
-                                .MoveDown(Unit:=WdUnits.wdParagraph, Count:=1, Extend:=WdMovementType.wdMove)
+                                If .MoveDown(Unit:=WdUnits.wdParagraph, Count:=1, Extend:=WdMovementType.wdMove) = 0 Then
+                                    .EndKey(Unit:=WdUnits.wdStory)
+                                    Exit Do
+                                End If
                             Loop
                         Else
                             .MoveRight(Unit:=WdUnits.wdCharacter, Count:=1, Extend:=WdMovementType.wdMove)
