@@ -127,8 +127,8 @@ Partial Public Class OneKey
                 ' search.
                 If WFS.Chk_限于选定区域 Then If Pri_SelectRange.InRange(WFS.C_选择区域.Rng_选择范围) = False Then Exit Do
                 Dim myrange As Range = WFS.oWORD.Selection.Paragraphs.Last.Range
-                If Not Pri_SelectRange.Information(WdInformation.wdWithInTable) And VS_任意序号处理_范围_包括正文 Then
-                    If InStr(Me.VS_任意序号处理_首字符, myrange.Characters.First.Text) > 0 Then
+                If Not Pri_SelectRange.Information(WdInformation.wdWithInTable) Then
+                    If VS_任意序号处理_范围_包括正文 AndAlso InStr(Me.VS_任意序号处理_首字符, myrange.Characters.First.Text) > 0 Then
                         If Me.VS_任意序号处理_分割字自定义通配符 Then
                             任意序号处理_段落样式设置(myrange, Pri_SelectRange.Characters.Count, Pri_SelectRange.Characters.Count - Me.VS_任意序号处理_首字符.Length - Me.VS_任意序号处理_特征字符.Length, Me.VS_任意序号处理_特征字符.Length, WFS.中文_段落)
                         Else : 子函数_任意序号单段落处理(myrange, 序号字符串, 序号长度)
@@ -161,7 +161,7 @@ Partial Public Class OneKey
         For myi As Integer = 1 To Len(原字符串)
             ls = Mid(原字符串, myi, 1)
             '标点符号替换为通配符
-            If InStr("()[]{}*&^#?<>-!,", ls) > 0 Then W2 += "\" & ls Else W2 += ls
+            If InStr("()[]{}*&^#?<>-!,@\", ls) > 0 Then W2 += "\" & ls Else W2 += ls
         Next
         ' Exact match keeps the escaped text as one literal sequence. Otherwise the text becomes a
         ' wildcard character class that matches any one of its characters, e.g. "一二" gives "[一二]".

@@ -101,6 +101,17 @@ Public Class OneKeyTests
     End Sub
 
     <Fact>
+    Public Sub W1_arbitrary_numbering_tool_leaves_body_text_when_only_tables_are_chosen()
+        Dim settings = TestDocument.Attach("前言。", "甲、总则", "正文。")
+        settings.中文_段落 = TestDocument.Preset("中文_段落", "黑体", 14, Word.WdParagraphAlignment.wdAlignParagraphLeft)
+        settings.中文_段落.Str_段尾标点 = "。；"
+
+        Call New OneKey().Init_Auto_段落工具_任意序号处理主程序(settings, True, False, True, False, False, False, False, 1, 1, 0, "甲乙丙", "、", "")
+
+        Assert.NotEqual("黑体", settings.W0.Paragraphs(2).Range.Font.NameFarEast)
+    End Sub
+
+    <Fact>
     Public Sub W3_equation_number_aligned()
         Dim settings = TestDocument.Attach("正文。", "E=mc2 (1)", "正文。")
         Dim doc = settings.W0
