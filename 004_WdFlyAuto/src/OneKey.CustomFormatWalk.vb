@@ -126,7 +126,7 @@ Partial Public Class OneKey
                                     Pri_备注 = "警告:段首可能为分页分栏符号"
                                 End If
                                 '自定义段落排版集
-                                If InStr(WFS.Str_全部自定义特征字符串首字, vText) > 0 Then PRO_自定义字符集中处理1到42(lsRange, vText, vAsclength)
+                                If InStr(WFS.Str_全部自定义特征字符串首字, vText) > 0 Then PRO_自定义字符集中处理1到42(myRange, vText, vAsclength)
                             End If
                         Else
                             With .Tables(1)
@@ -149,11 +149,11 @@ Partial Public Class OneKey
                     Else
                         WFS.mController.排版ListView(WFS.Cout_PB, "段落排版结束", myRange.Information(WdInformation.wdActiveEndPageNumber).ToString, myRange.Text, "======意外退出，位置：" & myRange.End & ";总计" & WFS.W0.Range.Paragraphs.Last.Range.End, "", 1, WFS.Col_警告颜色)
                     End If
-                    Exit Do
+                    Exit Sub
                 End Try
             Loop
-            ' Reached after every exit from the loop, including cancel and the exits above, so
-            ' each run also logs this line.
+            ' Reached when the loop leaves the selected area or is stopped; the exits above have
+            ' already logged and return directly.
             WFS.mController.排版ListView(WFS.Cout_PB, "段落排版结束", myRange.Information(WdInformation.wdActiveEndPageNumber).ToString, myRange.Text, "======超出设定范围或终止退出，位置：" & myRange.End & ";总计" & WFS.W0.Range.Paragraphs.Last.Range.End, "", 1, WFS.Col_警告颜色)
         Catch ex As Exception
             WFS.mController.排版ListView(WFS.Cout_PB, "未知错误", myRange.Information(WdInformation.wdActiveEndPageNumber).ToString, myRange.Text, "段落排版主程序出现错误：" & ex.Message, "", 7, WFS.Col_警告颜色)
@@ -298,7 +298,7 @@ Partial Public Class OneKey
                     Else
                         WFS.mController.排版ListView(WFS.Cout_PB, "段落排版结束", myRange.Information(WdInformation.wdActiveEndPageNumber).ToString, myRange.Text, "======意外退出，位置：" & myRange.End & ";总计" & WFS.W0.Range.Paragraphs.Last.Range.End, "", 1, WFS.Col_警告颜色)
                     End If
-                    Exit Do
+                    Exit Sub
                 End Try
             Loop
             WFS.mController.排版ListView(WFS.Cout_PB, "段落排版结束", myRange.Information(WdInformation.wdActiveEndPageNumber).ToString, myRange.Text, "======超出设定范围或终止退出，位置：" & myRange.End & ";总计" & WFS.W0.Range.Paragraphs.Last.Range.End, "", 1, WFS.Col_警告颜色)
