@@ -134,7 +134,7 @@ Partial Public Class OneKey
                                                 .Select()
                                                 With WFS.oWORD.Selection
                                                     Do While .Paragraphs.Item(1).Range.Fields.Count > 0
-                                                        .MoveDown(Microsoft.Office.Interop.Word.WdUnits.wdParagraph, 1, Microsoft.Office.Interop.Word.WdMovementType.wdMove)
+                                                        If .MoveDown(Microsoft.Office.Interop.Word.WdUnits.wdParagraph, 1, Microsoft.Office.Interop.Word.WdMovementType.wdMove) = 0 Then Exit Do
                                                     Loop
                                                     myRange.SetRange(.Start, .End)
                                                 End With
@@ -148,7 +148,7 @@ Partial Public Class OneKey
                                         TempAil = Asc(Tempstr)
                                         PP = .Characters.Count
                                     ElseIf .Characters.First.Fields.Count > 0 Then
-                                        If InStr(opaNAME, "\o\") > 0 Then
+                                        If InStr(opaNAME, "\O\") > 0 Then
                                             Call Style_设置字体和段落格式(myRange, WFS.数字_5Ji)
                                             Call Auto_段落样式_设置(myRange, 1, WFS.特殊字符_圈123)
                                             ' Zero keeps the break-character test below from

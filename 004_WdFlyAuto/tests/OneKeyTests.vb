@@ -88,6 +88,19 @@ Public Class OneKeyTests
     End Sub
 
     <Fact>
+    Public Sub Paragraph_layout_formats_a_paragraph_led_by_a_circled_number_field()
+        Dim settings = TestDocument.Attach("这是正文内容。", "{{field eq \o\ac(○,3)|3}}条款内容。")
+        settings.数字_5Ji = TestDocument.Preset("数字_5Ji", "宋体", 12, Word.WdParagraphAlignment.wdAlignParagraphJustify)
+        settings.特殊字符_圈123 = TestDocument.Preset("特殊字符_圈123", "楷体", 10.5, Word.WdParagraphAlignment.wdAlignParagraphLeft)
+        settings.C_用户.UserType = 2
+        Using server = RuleServer(vbCr & "1|⊕(1)(2)(3)|3||(1)测试标" & vbCr)
+            Call New OneKey().FormatParagraphs(settings)
+        End Using
+
+        Assert.Equal("楷体", settings.W0.Paragraphs(2).Range.Font.NameFarEast)
+    End Sub
+
+    <Fact>
     Public Sub W1_arbitrary_numbering_tool_formats_numbered_paragraphs()
         Dim settings = TestDocument.Attach("前言。", "甲、总则", "乙、内容如下。", "正文。")
         settings.中文_段落 = TestDocument.Preset("中文_段落", "黑体", 14, Word.WdParagraphAlignment.wdAlignParagraphLeft)
