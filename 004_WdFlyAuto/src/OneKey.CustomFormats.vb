@@ -16,7 +16,7 @@ Partial Public Class OneKey
             End If
             Dim tmp_Real As Integer, tmp_区域内容 As String, Isfind As Boolean
             Dim myPar_Range As Microsoft.Office.Interop.Word.Range
-            myPar_Range = myRange '设置段落范围，其实通过参数进来时已经是指定了一个段落的Range了（传递时都是myRange.Paragraphs(X).Range的格式。）
+            myPar_Range = lsRange '设置段落范围，其实通过参数进来时已经是指定了一个段落的Range了（传递时都是myRange.Paragraphs(X).Range的格式。）
             Isfind = False
             With WFS '查找有没有满足要求的特征字符存在(有无特殊红头存在，有则处理，没有则跳过，继续处理下一行。)
                 tmp_区域内容 = .Str_全部自定义特征字符串首字
@@ -114,10 +114,9 @@ Partial Public Class OneKey
                             Isfind = PRO_单个自定义字符处理(myPar_Range, .自定义扩展30)
                     End Select
                     ' Cases are keyed by absolute position in the first-character string. Example:
-                    ' "甲乙甲" searched for "甲" tries pattern 1 first. The remainder "乙甲" then gives
-                    ' 2, plus 1, so pattern 3 is tried next.
-                    tmp_区域内容 = Mid(tmp_区域内容, tmp_Real + 1)
-                    tmp_Real = InStr(tmp_区域内容, First_Str) + tmp_Real
+                    ' "甲乙甲" searched for "甲" tries pattern 1 first. The next search starts after
+                    ' position 1 and finds 3, so pattern 3 is tried next.
+                    tmp_Real = InStr(tmp_Real + 1, tmp_区域内容, First_Str)
                 Loop
             End With
         Catch exc As Exception
