@@ -41,7 +41,7 @@ Partial Public Class OneKey
                         .MatchByte = False
                         .MatchAllWordForms = False
                         .MatchSoundsLike = False
-                        .MatchWildcards = True
+                        .MatchWildcards = False
                     End With
                     While .Find.Execute()
                         i = .Paragraphs(1).Range.Start
@@ -203,7 +203,7 @@ Partial Public Class OneKey
             ipos = InStr(textUse, "+")
             If WFS.Str_全部自定义特征字符串首字.Length > textUse.Length Then
                 textUse = Mid(textUse, ipos + 1)
-                ipos += WFS.Str_全部自定义特征字符串首字.Length - textUse.Length - 1
+                ipos = WFS.Str_全部自定义特征字符串首字.Length - textUse.Length
 
             Else
                 textUse = Mid(textUse, ipos + 1)
