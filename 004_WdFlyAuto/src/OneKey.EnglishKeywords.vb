@@ -169,11 +169,13 @@ Partial Public Class OneKey
                                 l04 += 1
                             Loop
                             '----此段落与下段内容关系
-                            With .Paragraphs(1).Previous.Range
-                                ' Set before the style is applied, and only when keyword handling
-                                ' is on.
-                                .ParagraphFormat.KeepWithNext = True
-                            End With
+                            If Not .Paragraphs(1).Previous Is Nothing Then
+                                With .Paragraphs(1).Previous.Range
+                                    ' Set before the style is applied, and only when keyword handling
+                                    ' is on.
+                                    .ParagraphFormat.KeepWithNext = True
+                                End With
+                            End If
 
                             Auto_段落样式_设置(lsRange, l04 - 1, WFS.英文_KeyWords)
                         End If
@@ -233,7 +235,7 @@ Partial Public Class OneKey
                     Case 29 '    "REFERENCE"
                         ' Starts at 10, right after "REFERENCE"; a plural S is scanned like
                         ' CONTENTS.
-                        If WFS.英文_Chapter.Boolean_是否处理 And InStr(.Text, "REFERENCE") = 1 Then
+                        If WFS.英文_References.Boolean_是否处理 And InStr(.Text, "REFERENCE") = 1 Then
                             Dim Minl As Integer
                             Minl = 10
                             Do While Minl < Len_段落长度
@@ -250,7 +252,7 @@ Partial Public Class OneKey
                         End If
 
                     Case 33 '   "APPENDIX" 放置与 PEF-EN 目录编号
-                        If WFS.英文_Chapter.Boolean_是否处理 And InStr(.Text, "APPENDIX") = 1 Then
+                        If WFS.英文_Appendix.Boolean_是否处理 And InStr(.Text, "APPENDIX") = 1 Then
                             Dim L08 As Integer
                             L08 = 9
                             Do While L08 < Len_段落长度
