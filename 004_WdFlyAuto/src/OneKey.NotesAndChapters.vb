@@ -124,9 +124,9 @@ Partial Public Class OneKey
                             Auto_段落样式_设置(lsRange, (Ii35 - 1), 使用格式)
                         End With
 
-                        ' Count > 3 covers the reads of characters 2 to 4 below. A paragraph at
-                        ' the end of WFS.W0's range, or a shorter one, ends the run after stepping
-                        ' to the next paragraph.
+                        ' Count > 3 covers the reads of characters 2 to 4 below. A shorter
+                        ' paragraph ends the run after stepping to the next paragraph; the last
+                        ' paragraph of WFS.W0 ends it there, leaving myRange on it.
                         If .End < WFS.W0.Range.End And .Characters.Count > 3 Then
 
                             If 判断注附例段序 = 1 Then
@@ -262,7 +262,7 @@ Partial Public Class OneKey
                                         Case Else
                                             ls注附例关键字 = "（( " & WFS.KeyWords.Str_字母数字和中文符号
                                     End Select
-                                Case "Aa"
+                                Case "A", "a"
                                     Select Case 判断注附例段序
                                         Case 2
                                             ls注附例关键字 = ls起始符号 & "Bb" & ls终止符号
@@ -311,6 +311,7 @@ Partial Public Class OneKey
                             End Select
                         Else
 
+                            If .Next Is Nothing Then myRange = lsRange : Exit Sub
                             .SetRange(.Next.Paragraphs.Item(1).Range.Start, .Next.Paragraphs.Item(1).Range.End)  '20100706
 
                             Exit Do

@@ -88,6 +88,20 @@ Public Class OneKeyTests
     End Sub
 
     <Fact>
+    Public Sub Paragraph_layout_formats_a_note_in_the_last_paragraph()
+        Dim settings = TestDocument.Attach("这是正文内容。", "注：这是一条注释")
+        settings.数字_5Ji = TestDocument.Preset("数字_5Ji", "宋体", 12, Word.WdParagraphAlignment.wdAlignParagraphJustify)
+        settings.中文_注注释 = TestDocument.Preset("中文_注注释", "楷体", 10.5, Word.WdParagraphAlignment.wdAlignParagraphLeft)
+        settings.C_用户.UserType = 2
+        Using server = RuleServer(vbCr & "1|⊕中文关键字|0||注：这是一条" & vbCr)
+            Call New OneKey().FormatParagraphs(settings)
+        End Using
+
+        Assert.Equal("楷体", settings.W0.Paragraphs(2).Range.Font.NameFarEast)
+        Assert.DoesNotContain(TestDocument.Log(settings), Function(row) row.StartsWith("未知错误"))
+    End Sub
+
+    <Fact>
     Public Sub Paragraph_layout_formats_a_paragraph_led_by_a_circled_number_field()
         Dim settings = TestDocument.Attach("这是正文内容。", "{{field eq \o\ac(○,3)|3}}条款内容。")
         settings.数字_5Ji = TestDocument.Preset("数字_5Ji", "宋体", 12, Word.WdParagraphAlignment.wdAlignParagraphJustify)
