@@ -70,7 +70,7 @@ Partial Public Class OneKey
                 Auto_段落样式_设置(lsRange, 1, WFS.数字_双圆括号123)
             Case -23887 To -23868
                 Auto_段落样式_设置(lsRange, 1, WFS.数字_123)
-            Case -23835 To -23828
+            Case -23835 To -23826
                 Auto_段落样式_设置(lsRange, 1, WFS.中文_双圆括号一二三)
         End Select
     End Sub
