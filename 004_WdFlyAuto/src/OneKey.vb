@@ -42,8 +42,8 @@ Partial Public Class OneKey
                 End If
             End If
             ' myRange must have been set during processing; if it is Nothing, this throws and the
-            ' Catch path reports instead.
-            WFS.mController.排版ListView(WFS.Cout_PB, "段落排版结束", Me.myRange.Information(Word.WdInformation.wdActiveEndPageNumber).ToString, Me.myRange.Text, "======超出设定范围或终止退出，位置：" & Me.myRange.End.ToString & ";总计" & WFS.W0.Range.Paragraphs.Last.Range.End.ToString, "", 1, WFS.Col_警告颜色)
+            ' Catch path reports instead. The document-end exit has already logged its own row.
+            If Me.myRange.End <> WFS.W0.Range.Paragraphs.Last.Range.End Then WFS.mController.排版ListView(WFS.Cout_PB, "段落排版结束", Me.myRange.Information(Word.WdInformation.wdActiveEndPageNumber).ToString, Me.myRange.Text, "======超出设定范围或终止退出，位置：" & Me.myRange.End.ToString & ";总计" & WFS.W0.Range.Paragraphs.Last.Range.End.ToString, "", 1, WFS.Col_警告颜色)
             ' The same flags are cleared in the Catch block, so change both lists together.
             WFS.Chk_大纲修复 = False
             WFS.Chk_所有标题排版 = False
@@ -55,7 +55,7 @@ Partial Public Class OneKey
             WFS.Chk_所有标题排版 = False
             WFS.Chk_段落排版使用样式 = False
             WFS.mController.排版ListView(WFS.Cout_PB, "未知错误", WFS.oWORD.Selection.Information(Word.WdInformation.wdActiveEndPageNumber).ToString, "发生在段落排版中的错误，请关闭Word并重新启动！", ex.Message, "", 7, WFS.Col_警告颜色)
-            MsgBox(ex.Message & vbLf & "段落排版中发生错误！" & vbLf & "1.请关闭Word并重新启动系统和软件！" & vbLf & "2.尝试将Word文档从出错位置分成多个文档，单独处理", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal + MsgBoxStyle.Question)
+            MsgBox(ex.Message & vbLf & "段落排版中发生错误！" & vbLf & "1.请关闭Word并重新启动系统和软件！" & vbLf & "2.尝试将Word文档从出错位置分成多个文档，单独处理", MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal)
         End Try
     End Sub
 
