@@ -85,7 +85,7 @@ Partial Public Class OneKey
                                     lsAsc_First = myRangeTemp.Characters.First.Text '段落第一个字
                                     lnAsc_First = Asc(lsAsc_First)
                                     lnRangeCount = myRangeTemp.Characters.Count
-                                ElseIf myRangeTemp.Characters.First.Fields.Count > 0 AndAlso InStr(Str代码, "\o\") > 0 Then
+                                ElseIf myRangeTemp.Characters.First.Fields.Count > 0 AndAlso InStr(Str代码, "\O\") > 0 Then
                                     Style_设置字体和段落格式(myRange, WFS.数字_5Ji)
                                     Auto_段落样式_设置(myRange, 1, WFS.特殊字符_圈123)
                                     ' Set to 0 so the break-character check below cannot fire for
@@ -130,14 +130,14 @@ Partial Public Class OneKey
                                         If InStr("TtFf", lsAsc_First) > 0 Then
                                             ' TABLE and FIGURE must be tested before TAB and FIG,
                                             ' because the shorter words would also match them.
-                                            If WFS.英文_Tab.Boolean_是否处理 And InStr(UCase(Left(lsRange.Text, 10)), "TABLE") > 0 Then
-                                                Auto_段落样式_设置(lsRange, 5, WFS.英文_Tab)
-                                            ElseIf WFS.英文_Tab.Boolean_是否处理 And InStr(UCase(Left(lsRange.Text, 10)), "TAB") > 0 Then
-                                                Auto_段落样式_设置(lsRange, 3, WFS.英文_Tab)
-                                            ElseIf WFS.英文_Fig.Boolean_是否处理 And InStr(UCase(Left(lsRange.Text, 10)), "FIGURE") > 0 Then
-                                                Auto_段落样式_设置(lsRange, 5, WFS.英文_Fig)
-                                            ElseIf WFS.英文_Fig.Boolean_是否处理 And InStr(UCase(Left(lsRange.Text, 10)), "FIG") > 0 Then
-                                                Auto_段落样式_设置(lsRange, 3, WFS.英文_Fig)
+                                            If WFS.英文_Tab.Boolean_是否处理 And InStr(UCase(Left(myRange.Text, 10)), "TABLE") > 0 Then
+                                                Auto_段落样式_设置(myRange, 5, WFS.英文_Tab)
+                                            ElseIf WFS.英文_Tab.Boolean_是否处理 And InStr(UCase(Left(myRange.Text, 10)), "TAB") > 0 Then
+                                                Auto_段落样式_设置(myRange, 3, WFS.英文_Tab)
+                                            ElseIf WFS.英文_Fig.Boolean_是否处理 And InStr(UCase(Left(myRange.Text, 10)), "FIGURE") > 0 Then
+                                                Auto_段落样式_设置(myRange, 5, WFS.英文_Fig)
+                                            ElseIf WFS.英文_Fig.Boolean_是否处理 And InStr(UCase(Left(myRange.Text, 10)), "FIG") > 0 Then
+                                                Auto_段落样式_设置(myRange, 3, WFS.英文_Fig)
                                             End If
                                         End If
                                     Case "⊕中文关键字"
@@ -173,11 +173,11 @@ Partial Public Class OneKey
                     Else
                         WFS.mController.排版ListView(WFS.Cout_PB, "段落排版结束", myRange.Information(Word.WdInformation.wdActiveEndPageNumber).ToString, myRange.Text, "======意外退出，位置：" & myRange.End & ";总计" & WFS.W0.Range.Paragraphs.Last.Range.End, "", 1, WFS.Col_警告颜色)
                     End If
-                    Exit Do
+                    Exit Sub
                 End Try
             Loop
-            ' Every loop exit reaches this line, including the document-end exit, which has
-            ' already logged.
+            ' Reached when the loop leaves the selected area or is stopped; the document-end
+            ' exit has already logged and returns directly.
             WFS.mController.排版ListView(WFS.Cout_PB, "段落排版结束", myRange.Information(Word.WdInformation.wdActiveEndPageNumber).ToString, myRange.Text, "======超出设定范围或终止退出，位置：" & myRange.End & ";总计" & WFS.W0.Range.Paragraphs.Last.Range.End, "", 1, WFS.Col_警告颜色)
         Catch ex As Exception '主程序出错，返回错误值
             WFS.mController.排版ListView(WFS.Cout_PB, "未知错误", myRange.Information(Word.WdInformation.wdActiveEndPageNumber).ToString, myRange.Text, "段落排版主程序出现错误：" & ex.Message, "", 7, WFS.Col_警告颜色)
