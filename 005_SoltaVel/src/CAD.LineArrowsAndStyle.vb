@@ -59,6 +59,7 @@ Partial Public Class CAD
 
         With My.Settings
             ' These weights are exact binary fractions, so matching a Single with = is reliable.
+            ' Weights above 6 leave the polyline lineweight at ByLayer, so they use the 6 setting.
             ' Any other weight falls to the Else branch, which scales from the polyline's current
             ' lineweight. That lineweight must already be set. Example: lineweight 35 gives 35 * 3
             ' / 30 = 3.5 before the output scale.
@@ -79,7 +80,7 @@ Partial Public Class CAD
                 半径求斜边 = CDec(.CAD_300箭头边长 * .CAD_输出比例)
             ElseIf z = 4.5 Then
                 半径求斜边 = CDec(.CAD_450箭头边长 * .CAD_输出比例)
-            ElseIf z = 6 Then
+            ElseIf z = 6 Or z > 6 Then
                 半径求斜边 = CDec(.CAD_600箭头边长 * .CAD_输出比例)
             Else
                 半径求斜边 = (plineObj.Lineweight * 3) / 30 * .CAD_输出比例
@@ -147,7 +148,7 @@ Partial Public Class CAD
                     Else
                         ' A colour equal to the CAD background would vanish, so it also falls back
                         ' to ByLayer.
-                        If Microsoft.VisualBasic.RGB(线条颜色.R, 线条颜色.G, 线条颜色.B) <> Microsoft.VisualBasic.RGB(My.Settings.CAD_背景颜色.R, My.Settings.CAD_背景颜色.G, My.Settings.CAD_背景颜色.B) Then
+                        If Microsoft.VisualBasic.RGB(线条颜色.B, 线条颜色.G, 线条颜色.R) <> Microsoft.VisualBasic.RGB(My.Settings.CAD_背景颜色.R, My.Settings.CAD_背景颜色.G, My.Settings.CAD_背景颜色.B) Then
                             .TrueColor = 返回CAD颜色(线条颜色)
                         Else
                             .color = ACAD_COLOR.acByLayer
@@ -202,7 +203,7 @@ Partial Public Class CAD
                     If 线条颜色.Name = "0" Then
                         .color = ACAD_COLOR.acByLayer
                     Else
-                        If Microsoft.VisualBasic.RGB(线条颜色.R, 线条颜色.G, 线条颜色.B) <> Microsoft.VisualBasic.RGB(My.Settings.CAD_背景颜色.R, My.Settings.CAD_背景颜色.G, My.Settings.CAD_背景颜色.B) Then
+                        If Microsoft.VisualBasic.RGB(线条颜色.B, 线条颜色.G, 线条颜色.R) <> Microsoft.VisualBasic.RGB(My.Settings.CAD_背景颜色.R, My.Settings.CAD_背景颜色.G, My.Settings.CAD_背景颜色.B) Then
                             .TrueColor = 返回CAD颜色(线条颜色)
                         Else
                             .color = ACAD_COLOR.acByLayer
@@ -257,7 +258,7 @@ Partial Public Class CAD
                     If 线条颜色.Name = "0" Then
                         .color = ACAD_COLOR.acByLayer
                     Else
-                        If Microsoft.VisualBasic.RGB(线条颜色.R, 线条颜色.G, 线条颜色.B) <> Microsoft.VisualBasic.RGB(My.Settings.CAD_背景颜色.R, My.Settings.CAD_背景颜色.G, My.Settings.CAD_背景颜色.B) Then
+                        If Microsoft.VisualBasic.RGB(线条颜色.B, 线条颜色.G, 线条颜色.R) <> Microsoft.VisualBasic.RGB(My.Settings.CAD_背景颜色.R, My.Settings.CAD_背景颜色.G, My.Settings.CAD_背景颜色.B) Then
                             .TrueColor = 返回CAD颜色(线条颜色)
                         Else
                             .color = ACAD_COLOR.acByLayer
@@ -315,7 +316,7 @@ Partial Public Class CAD
                     If 线条颜色.Name = "0" Then
                         .color = ACAD_COLOR.acByLayer
                     Else
-                        If Microsoft.VisualBasic.RGB(线条颜色.R, 线条颜色.G, 线条颜色.B) <> Microsoft.VisualBasic.RGB(My.Settings.CAD_背景颜色.R, My.Settings.CAD_背景颜色.G, My.Settings.CAD_背景颜色.B) Then
+                        If Microsoft.VisualBasic.RGB(线条颜色.B, 线条颜色.G, 线条颜色.R) <> Microsoft.VisualBasic.RGB(My.Settings.CAD_背景颜色.R, My.Settings.CAD_背景颜色.G, My.Settings.CAD_背景颜色.B) Then
                             .TrueColor = 返回CAD颜色(线条颜色)
                         Else
                             .color = ACAD_COLOR.acByLayer
@@ -334,7 +335,12 @@ Partial Public Class CAD
         End Select
         ' The head follows the polyline's layer. A dash-style layer switch made on the polyline
         ' therefore carries over to it.
-        solidObj.Layer = plineObj.Layer
+        Select Case 箭头样式
+            Case 2 To 5
+                solidObj.Layer = plineObj.Layer
+            Case 6
+                hatchObj.Layer = plineObj.Layer
+        End Select
     End Sub
 
 #End Region
@@ -455,7 +461,7 @@ Partial Public Class CAD
             If 线条颜色.Name = "0" Then
                 plineObj.color = ACAD_COLOR.acByLayer
             Else
-                If Microsoft.VisualBasic.RGB(线条颜色.R, 线条颜色.G, 线条颜色.B) <> Microsoft.VisualBasic.RGB(My.Settings.CAD_背景颜色.R, My.Settings.CAD_背景颜色.G, My.Settings.CAD_背景颜色.B) Then
+                If Microsoft.VisualBasic.RGB(线条颜色.B, 线条颜色.G, 线条颜色.R) <> Microsoft.VisualBasic.RGB(My.Settings.CAD_背景颜色.R, My.Settings.CAD_背景颜色.G, My.Settings.CAD_背景颜色.B) Then
                     plineObj.TrueColor = 返回CAD颜色(线条颜色)
                 Else
                     plineObj.color = ACAD_COLOR.acByLayer
