@@ -142,7 +142,7 @@ Partial Public Class CAD
                 边界最高点 = 顶部坐标 + 高度 - 偏差量Bottom
             End If
             ' Alignment values outside every tested group fall back to middle centre. In that path
-            ' 边界最高点 keeps its default of 0, so the loop below compares against 0.
+            ' 边界最高点 is set as for middle centre, so the loop below compares against the cell bound.
             If 移动标识 = True Then
                 .Move(MovePoint1, MovePoint2)
             Else
@@ -151,6 +151,7 @@ Partial Public Class CAD
                 MovePoint2(0) = MinPoint(0)
                 MovePoint2(1) = 顶部坐标 + 高度 / 2 + (MaxPoint(1) - MinPoint(1)) / 2
                 MovePoint2(2) = 0
+                边界最高点 = 顶部坐标 + 高度 - 偏差量Top
                 .Move(MovePoint1, MovePoint2)
             End If
             ' The box is read again because the loop must test the position after the move, not
