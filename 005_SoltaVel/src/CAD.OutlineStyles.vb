@@ -137,7 +137,7 @@ Partial Public Class CAD
                 ' Only R, G and B are compared; alpha is ignored. For example, with a white
                 ' background (255,255,255), a white outline gets ByLayer instead of an explicit
                 ' white.
-                If RGB(线条颜色.R, 线条颜色.G, 线条颜色.B) <> RGB(My.Settings.CAD_背景颜色.R, My.Settings.CAD_背景颜色.G, My.Settings.CAD_背景颜色.B) Then
+                If RGB(线条颜色.B, 线条颜色.G, 线条颜色.R) <> RGB(My.Settings.CAD_背景颜色.R, My.Settings.CAD_背景颜色.G, My.Settings.CAD_背景颜色.B) Then
                     '填充色不等于CAD背景色时，表示要导出的图形是有边框的 
                     CircleObj.TrueColor = 返回CAD颜色(线条颜色)
                 Else
@@ -269,7 +269,7 @@ Partial Public Class CAD
             If 线条颜色.Name = "0" Then
                 EllipseObj.color = ACAD_COLOR.acByLayer
             Else
-                If RGB(线条颜色.R, 线条颜色.G, 线条颜色.B) <> RGB(My.Settings.CAD_背景颜色.R, My.Settings.CAD_背景颜色.G, My.Settings.CAD_背景颜色.B) Then
+                If RGB(线条颜色.B, 线条颜色.G, 线条颜色.R) <> RGB(My.Settings.CAD_背景颜色.R, My.Settings.CAD_背景颜色.G, My.Settings.CAD_背景颜色.B) Then
                     EllipseObj.TrueColor = 返回CAD颜色(线条颜色)
                 Else
                     EllipseObj.color = ACAD_COLOR.acByLayer
@@ -382,7 +382,7 @@ Partial Public Class CAD
             If 线条颜色.Name = "0" Then
                 plineObj.color = ACAD_COLOR.acByLayer
             Else '线条颜色不可能是黑色
-                If RGB(线条颜色.R, 线条颜色.G, 线条颜色.B) <> RGB(My.Settings.CAD_背景颜色.R, My.Settings.CAD_背景颜色.G, My.Settings.CAD_背景颜色.B) Then
+                If RGB(线条颜色.B, 线条颜色.G, 线条颜色.R) <> RGB(My.Settings.CAD_背景颜色.R, My.Settings.CAD_背景颜色.G, My.Settings.CAD_背景颜色.B) Then
                     plineObj.TrueColor = 返回CAD颜色(线条颜色)
                 Else
                     plineObj.color = ACAD_COLOR.acByLayer

@@ -94,7 +94,7 @@ Partial Public Class CAD
                     ' FromArgb(0) has the Name "0", so font colour value 0 goes by layer.
                     If 文本框内文本字体颜色.Name = "0" Then
                         .Color = ACAD_COLOR.acByLayer
-                    ElseIf RGB(文本框内文本字体颜色.R, 文本框内文本字体颜色.G, 文本框内文本字体颜色.B) <> RGB(My.Settings.CAD_背景颜色.R, My.Settings.CAD_背景颜色.G, My.Settings.CAD_背景颜色.B) Then
+                    ElseIf RGB(文本框内文本字体颜色.B, 文本框内文本字体颜色.G, 文本框内文本字体颜色.R) <> RGB(My.Settings.CAD_背景颜色.R, My.Settings.CAD_背景颜色.G, My.Settings.CAD_背景颜色.B) Then
                         .TrueColor = 返回CAD颜色(文本框内文本字体颜色)
                     Else
                         .Color = ACAD_COLOR.acByLayer
@@ -190,7 +190,7 @@ Partial Public Class CAD
         P1(1) = -vbPoint(1, 2)
         P1(2) = 0
 
-        vbPoint = 单个图形.Nodes(1).Points
+        vbPoint = 单个图形.Nodes(3).Points
 
         P2(0) = vbPoint(1, 1)
         P2(1) = -vbPoint(1, 2)
@@ -513,6 +513,9 @@ Partial Public Class CAD
                         plineObj.Coordinate(收缩坐标) = cost
 
                     End If
+                Else
+                    hatchObj.Delete()
+                    Exit Select
                 End If
                 base(2) = 0
                 ' The circle's diameter is the arrow length and its centre is half a length back,
