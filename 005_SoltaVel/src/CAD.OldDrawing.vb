@@ -196,7 +196,7 @@ Partial Public Class CAD
                 'create an array of outer loops 
                 Dim outerLoops(0) As Autodesk.AutoCAD.Interop.Common.AcadEntity
                 Dim circleCenter(2) As Double
-                ' A sloped line falls through both tests, so circleCenter keeps its initial values
+                ' A sloped line takes the Else branch, so the circle is centred on the start point
                 ' and the vertex is not moved.
                 If 起点X = 终点X Then
                     If 起点Y > 终点Y Then
@@ -226,6 +226,9 @@ Partial Public Class CAD
                         Point(0) = Point(0) + width / 2
                         plineObj.Coordinate(0) = Point
                     End If
+                Else
+                    circleCenter(0) = 起点X
+                    circleCenter(1) = 起点Y
                 End If
                 circleCenter(2) = 0
                 'creates a circle 
@@ -425,6 +428,9 @@ Partial Public Class CAD
                         Point(0) = Point(0) - width / 2
                         plineObj.Coordinate(1) = Point
                     End If
+                Else
+                    circleCenter(0) = 终点X
+                    circleCenter(1) = 终点Y
                 End If
                 circleCenter(2) = 0
                 'creates a circle 
