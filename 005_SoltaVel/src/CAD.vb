@@ -62,8 +62,8 @@ Partial Public Class CAD
             ' Kept negative so that 上坐标 + 单元格高度 is the bottom edge. Example: Height 15 gives -15,
             ' so the bottom edge is at -45.
             Dim 单元格高度 As Double = -CSng(单元格.Height) * Convert.ToSingle(My.Settings.CAD_输出比例)
-            ' A zero-height cell ends the whole loop, not only this cell.
-            If 单元格高度 = 0 Then Exit For
+            ' A zero-height cell is skipped; the remaining cells are still drawn.
+            If 单元格高度 = 0 Then Continue For
             ' Only the top-left cell of a merged block matches its merge-area address, so the
             ' block is drawn once; zero-width cells are skipped.
             If Left(Trim(单元格.Address), Len(Trim(objXlSheet.Address))) = Trim(objXlSheet.Address) And 单元格宽度 > 0 Then
@@ -209,7 +209,7 @@ Partial Public Class CAD
                                     ' Name "0" is the colour value 0, which Excel uses for black.
                                     If 文字颜色.Name = "0" Then
                                         .Color = ACAD_COLOR.acByLayer
-                                    ElseIf RGB(文字颜色.R, 文字颜色.G, 文字颜色.B) = RGB(My.Settings.CAD_背景颜色.R, My.Settings.CAD_背景颜色.G, My.Settings.CAD_背景颜色.B) Then
+                                    ElseIf RGB(文字颜色.B, 文字颜色.G, 文字颜色.R) = RGB(My.Settings.CAD_背景颜色.R, My.Settings.CAD_背景颜色.G, My.Settings.CAD_背景颜色.B) Then
                                         .Color = ACAD_COLOR.acByLayer
                                     Else
                                         .TrueColor = 返回CAD颜色(文字颜色)

@@ -130,6 +130,17 @@ Public Class CadTests
     End Sub
 
     <Fact>
+    Public Sub 限于选定区域_选中的隐藏行之后的单元格照画()
+        工作簿("a" & vbTab & "b", "c" & vbTab & "d", "e" & vbTab & "f", "<row 2 height=0>", "<select A1:B3>")
+        设置("CAD_转化Excel表格") = True : 设置("CAD_限于选定区域") = True
+
+        工具.Init_Excel转CAD(WFS)
+
+        Dim 文字 = 图元("AcDbMText").Select(Function(l) l.Substring(l.IndexOf("text=") + 5)).ToArray()
+        Assert.Equal({"""a""", """b""", """e""", """f"""}, 文字)
+    End Sub
+
+    <Fact>
     Public Sub 图形画入图纸_矩形椭圆箭头线文本框和组合()
         Dim 表 = 工作簿("<shape Rectangle 10 20 100 50>", "<shape Oval 150 20 80 40 fill=none>", "<shape line 10 150 110 100 line=1.5 end=Triangle>",
                        "<shape textbox 250 20 120 40 text=说明文字>", "<shape Rectangle 10 200 40 30 name=甲>", "<shape Rectangle 60 200 40 30 name=乙>",
