@@ -56,6 +56,8 @@ Partial Public Class CAD
         Dim 总单元格数 As Integer       '总的单元格数,等于列数*行数
         Dim 单元格数 As Integer        '单元格计数
         Dim 单元格地址 As String
+        Dim 行偏移 As Integer
+        Dim 列偏移 As Integer
         Dim Top边框线条宽度 As Double
         Dim Bottom边框线条宽度 As Double
         Dim Left边框线条宽度 As Double
@@ -76,13 +78,15 @@ Partial Public Class CAD
         Dim 单元格合并区域 As Microsoft.Office.Interop.Excel.Range
         行数 = xlSheet.UsedRange.Rows.Count          '当前工作表中的总行数
         列数 = xlSheet.UsedRange.Columns.Count       '当前工作表中的总列数
+        行偏移 = xlSheet.UsedRange.Row - 1
+        列偏移 = xlSheet.UsedRange.Column - 1
         总单元格数 = 行数 * 列数                    '总的单元格数,等于列数*行数
-        ' Row and column indices count from A1 and run up to the used range's row and column
-        ' counts.
+        ' Row and column indices count from the first cell of the used range and run up to the
+        ' used range's row and column counts.
         For i = 1 To 行数
             For j = 1 To 列数
                 单元格数 = 单元格数 + 1
-                单元格地址 = 列号转化(j) & Trim(Str(i))
+                单元格地址 = 列号转化(j + 列偏移) & Trim(Str(i + 行偏移))
                 ' Stopping the controller ends the export here. Entities already added stay in the
                 ' drawing, and the Regen and 释放CAD at the end are skipped.
                 If WFS.mController.Running Then
@@ -118,15 +122,15 @@ Partial Public Class CAD
                     With 单元格
 
                         '输出上边框线:
-                        If i = 1 Then
+                        If i = 1 OrElse .Cells(1, 1).Offset(-1, 0).Height = 0 OrElse .Cells(1, 1).Offset(-1, 0).Borders(XlBordersIndex.xlEdgeBottom).LineStyle = XlLineStyle.xlLineStyleNone Then
                             '对第一行要判断是否输出上边框线:
                             If .Borders(XlBordersIndex.xlEdgeTop).LineStyle <> XlLineStyle.xlLineStyleNone Then
                                 四边坐标(0) = X
                                 四边坐标(1) = Y
                                 四边坐标(2) = X + Width
                                 四边坐标(3) = Y
-                                ' Only row 1 draws a top line. Later rows take just the top width
-                                ' and rely on the bottom line drawn for the row above.
+                                ' Row 1, or a row whose upper neighbour is hidden or has no bottom
+                                ' line, draws a top line. Other rows take just the top width.
                                 plineObj = ActDoc.ModelSpace.AddLightWeightPolyline(四边坐标)
                                 边框色彩 = Drawing.Color.FromArgb(.Borders(XlBordersIndex.xlEdgeTop).Color)
                                 ' The returned width is kept to inset the fill solid.
@@ -186,16 +190,15 @@ Partial Public Class CAD
                         End If
 
                         '输出左边框线:
-                        If j = 1 Then
+                        If j = 1 OrElse .Cells(1, 1).Offset(0, -1).Width = 0 OrElse .Cells(1, 1).Offset(0, -1).Borders(XlBordersIndex.xlEdgeRight).LineStyle = XlLineStyle.xlLineStyleNone Then
                             '对第一列要判断是否输出左边框线:
                             If .Borders(XlBordersIndex.xlEdgeLeft).LineStyle <> XlLineStyle.xlLineStyleNone Then
                                 四边坐标(0) = X
                                 四边坐标(1) = Y
                                 四边坐标(2) = X
                                 四边坐标(3) = Y + Height
-                                ' Only column 1 draws a left line. Later columns take just the
-                                ' left width and rely on the right line drawn for the cell to the
-                                ' left.
+                                ' Column 1, or a column whose left neighbour is hidden or has no
+                                ' right line, draws a left line. Other columns take just the left width.
                                 plineObj = ActDoc.ModelSpace.AddLightWeightPolyline(四边坐标)
                                 边框色彩 = Drawing.Color.FromArgb(.Borders(XlBordersIndex.xlEdgeLeft).Color)
                                 Left边框线条宽度 = 单元格图层宽度样式颜色(.Borders(XlBordersIndex.xlEdgeLeft).Weight, .Borders(XlBordersIndex.xlEdgeLeft).LineStyle, 边框色彩)
@@ -342,7 +345,7 @@ Partial Public Class CAD
                                             ' is drawn ByLayer so it shows against either CAD
                                             ' background.
                                             .Color = Autodesk.AutoCAD.Interop.Common.ACAD_COLOR.acByLayer
-                                        ElseIf RGB(文字色彩.R, 文字色彩.G, 文字色彩.B) = RGB(My.Settings.CAD_背景颜色.R, My.Settings.CAD_背景颜色.G, My.Settings.CAD_背景颜色.B) Then
+                                        ElseIf RGB(文字色彩.B, 文字色彩.G, 文字色彩.R) = RGB(My.Settings.CAD_背景颜色.R, My.Settings.CAD_背景颜色.G, My.Settings.CAD_背景颜色.B) Then
                                             ' Text matching the CAD background colour would be
                                             ' invisible, so it is drawn ByLayer instead.
                                             .Color = Autodesk.AutoCAD.Interop.Common.ACAD_COLOR.acByLayer
