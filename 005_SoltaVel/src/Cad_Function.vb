@@ -189,8 +189,13 @@ Partial Public Class CAD
         Central(1) = Top1 + Height1 / 2
         Central(2) = 0
 
-        Vector(0) = Width1 / 2
-        Vector(1) = 0
+        If (Math.Abs(Height1) > Math.Abs(Width1)) Then
+            Vector(0) = 0
+            Vector(1) = Height1 / 2
+        Else
+            Vector(0) = Width1 / 2
+            Vector(1) = 0
+        End If
         Vector(2) = 0
         半径 = Math.Abs(Height1 / Width1)
         If (半径 > 1) Then
@@ -310,7 +315,7 @@ Partial Public Class CAD
                     Else
                         ' Without a fill, text in the background colour would not show, so it
                         ' falls back to the layer colour.
-                        If (RGB(TextColor.R, TextColor.G, TextColor.B) <> RGB(My.Settings.CAD_背景颜色.R, My.Settings.CAD_背景颜色.G, My.Settings.CAD_背景颜色.B)) Then
+                        If (RGB(TextColor.B, TextColor.G, TextColor.R) <> RGB(My.Settings.CAD_背景颜色.R, My.Settings.CAD_背景颜色.G, My.Settings.CAD_背景颜色.B)) Then
                             .TrueColor = 返回CAD颜色(TextColor)
                         Else
                             .color = ACAD_COLOR.acByLayer
