@@ -197,8 +197,8 @@ Partial Public Class Form_CAD
         CheckBox_文本框边界按照字号修正.Checked = F设置.CAD_文本框边界按照字号修正
         ' This must run after the DataSource binding above. Binding can select a first family, and
         ' the SelectedIndexChanged handler then replaces Font with that family at size 10.
-        ComboBox_默认字体.Font = F设置.CAD_默认字体
         ComboBox_默认字体.Text = F设置.CAD_默认字体.Name
+        ComboBox_默认字体.Font = F设置.CAD_默认字体
         NumericUpDown_CAD箭头夹角.Value = F设置.CAD_箭头夹角
         NumericUpDown_自选图形字号修正.Value = F设置.CAD_自选图形字号修正
         NumericUpDown_文本框内字号修正.Value = F设置.CAD_文本框内字号修正
@@ -285,8 +285,8 @@ Partial Public Class Form_CAD
         NumericUpDown_输出坐标X.Value = 0
         NumericUpDown_输出坐标Y.Value = 0
         限于选定区域CheckBox.Checked = False
-        F设置.CAD_背景颜色 = Color.Black
-        F设置.CAD_鼠标颜色 = Color.White
+        ColorPicker_CAD背景颜色.Color = Color.Black
+        ColorPicker_CAD鼠标颜色.Color = Color.White
 
         F设置 = Nothing
     End Sub
