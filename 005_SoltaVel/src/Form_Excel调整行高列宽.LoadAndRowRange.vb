@@ -43,7 +43,7 @@ Partial Public Class Form_Excel调整行高列宽
             End With
 
         Catch
-            MsgBox("请先打开或选定Excel工作表！", vbSystemModal + vbCritical + vbQuestion)
+            MsgBox("请先打开或选定Excel工作表！", vbSystemModal + vbCritical)
             Me.DialogResult = Windows.Forms.DialogResult.Cancel
             Me.Close()
         End Try
@@ -198,7 +198,7 @@ Partial Public Class Form_Excel调整行高列宽
 
         With WFS
             当前表格 = .oXL.ActiveSheet
-            选中地址TextBox.Text = .oXL.Selection.Address
+            If TypeName(.oXL.Selection) = "Range" Then 选中地址TextBox.Text = .oXL.Selection.Address
 
             ' A selection that is not a Range leaves the row list empty and the count at 0.
             If TypeName(.oXL.Selection) = "Range" Then
@@ -216,9 +216,10 @@ Partial Public Class Form_Excel调整行高列宽
                         ' Catch.
                         iRow2 = CType(Mid(Adrs1, InStrRev(Adrs1, "$") + 1), Integer)
                         ' A selection ending at row 65536 is treated as running to the bottom of
-                        ' the sheet. The end row is capped to the used-range row count so that the
-                        ' row count does not include the empty rows below.
-                        If iRow2 = 65536 Then iRow2 = 当前表格.UsedRange.Rows.Count
+                        ' the sheet. The end row is capped to the last used row, but not below the
+                        ' start row, so that the row count does not include the empty rows below.
+                        If iRow2 = 65536 Then iRow2 = 当前表格.UsedRange.Row + 当前表格.UsedRange.Rows.Count - 1
+                        If iRow2 < iRow1 Then iRow2 = iRow1
                         Adrs1 = iRow1.ToString & ":" & iRow2.ToString
                         iCount = iRow2 - iRow1 + 1
                     Catch
