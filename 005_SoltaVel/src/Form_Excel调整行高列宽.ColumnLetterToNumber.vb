@@ -12,9 +12,9 @@ Partial Public Class Form_Excel调整行高列宽
 
 #Region "列号与字符转换"
     ''' <summary>
-    ''' Converts an Excel column label in the range A to IV into its 1-based column number, and
-    ''' returns 0 for any other input. The result comes from a fixed table of cases, not from
-    ''' arithmetic on the letters.
+    ''' Converts an Excel column label into its 1-based column number, and returns 0 for any other
+    ''' input. A to IV come from a fixed table of cases; three-letter labels are worked out from
+    ''' their letters.
     ''' </summary>
     Function 列号字母转化为数字(ByVal 列字符 As String) As Integer
         ' Each case compares the whole string, and case sensitivity follows the Option Compare
@@ -550,6 +550,11 @@ Partial Public Class Form_Excel调整行高列宽
             ' result as a column index.
             Case Else
                 列号字母转化为数字 = 0
+                If 列字符 Like "[A-Z][A-Z][A-Z]" Then
+                    For Each 字母 In 列字符
+                        列号字母转化为数字 = 列号字母转化为数字 * 26 + AscW(字母) - 64
+                    Next
+                End If
         End Select
     End Function
 

@@ -13,7 +13,7 @@ Partial Public Class Form_Excel调整行高列宽
         '如果选择的新的表格，那么记录这个表格
         With WFS
             当前表格 = .oXL.ActiveSheet
-            选中地址TextBox.Text = .oXL.Selection.Address
+            If TypeName(.oXL.Selection) = "Range" Then 选中地址TextBox.Text = .oXL.Selection.Address
 
             ' Selection can be a shape or chart, so only Range selections are parsed; otherwise
             ' the count stays 0 and the column list stays empty.
@@ -40,9 +40,11 @@ Partial Public Class Form_Excel调整行高列宽
                         ' A non-letter before the last "$" means whole rows such as "$1:$8", so
                         ' the used range's columns stand in for the selection.
                         If InStr("ABCDEFGHIJKLMNOPQRSTUVWXYZ", Mid(列范围, InStrRev(列范围, "$") - 1, 1)) Then
-                            ' Only one or two letters are read before the "$", e.g. "$AB$8" gives
+                            ' Up to three letters are read before the "$", e.g. "$AB$8" gives
                             ' "AB".
-                            If InStr("ABCDEFGHIJKLMNOPQRSTUVWXYZ", Mid(列范围, InStrRev(列范围, "$") - 2, 1)) Then
+                            If InStr("ABCDEFGHIJKLMNOPQRSTUVWXYZ", Mid(列范围, InStrRev(列范围, "$") - 3, 1)) Then
+                                result = Mid(列范围, InStrRev(列范围, "$") - 3, 3)
+                            ElseIf InStr("ABCDEFGHIJKLMNOPQRSTUVWXYZ", Mid(列范围, InStrRev(列范围, "$") - 2, 1)) Then
                                 result = Mid(列范围, InStrRev(列范围, "$") - 2, 2)
                             Else
                                 result = Mid(列范围, InStrRev(列范围, "$") - 1, 1)
@@ -50,7 +52,7 @@ Partial Public Class Form_Excel调整行高列宽
                             列号表 = 选中起始列 & ":" & result
                             选中列数 = .oXL.Selection.columns.Count
                         Else
-                            列号表 = "A" & ":" & 列号数字转化为字母(当前表格.UsedRange.Columns.Count)
+                            列号表 = 列号数字转化为字母(当前表格.UsedRange.Column) & ":" & 列号数字转化为字母(当前表格.UsedRange.Column + 当前表格.UsedRange.Columns.Count - 1)
                             选中列数 = 当前表格.UsedRange.Columns.Count
                         End If
                     Else
@@ -83,7 +85,9 @@ Partial Public Class Form_Excel调整行高列宽
                             result = Mid(范围地址, InStrRev(范围地址, "$") + 1)
                             If IsNumeric(result) Then
                                 If InStr("ABCDEFGHIJKLMNOPQRSTUVWXYZ", Mid(范围地址, InStrRev(范围地址, "$") - 1, 1)) Then
-                                    If InStr("ABCDEFGHIJKLMNOPQRSTUVWXYZ", Mid(范围地址, InStrRev(范围地址, "$") - 2, 1)) Then
+                                    If InStr("ABCDEFGHIJKLMNOPQRSTUVWXYZ", Mid(范围地址, InStrRev(范围地址, "$") - 3, 1)) Then
+                                        result = Mid(范围地址, InStrRev(范围地址, "$") - 3, 3)
+                                    ElseIf InStr("ABCDEFGHIJKLMNOPQRSTUVWXYZ", Mid(范围地址, InStrRev(范围地址, "$") - 2, 1)) Then
                                         result = Mid(范围地址, InStrRev(范围地址, "$") - 2, 2)
                                     Else
                                         result = Mid(范围地址, InStrRev(范围地址, "$") - 1, 1)
@@ -91,7 +95,7 @@ Partial Public Class Form_Excel调整行高列宽
                                     列号表 = 列号表 & ";" & 选中起始列 & ":" & result
                                     选中列数 = 选区.Columns.Count + 选中列数
                                 Else
-                                    列号表 = "A" & ":" & 列号数字转化为字母(当前表格.UsedRange.Columns.Count)
+                                    列号表 = 列号数字转化为字母(当前表格.UsedRange.Column) & ":" & 列号数字转化为字母(当前表格.UsedRange.Column + 当前表格.UsedRange.Columns.Count - 1)
                                     选中列数 = 当前表格.UsedRange.Columns.Count
                                     ' A whole-row area replaces everything gathered so far with
                                     ' the used range and stops the loop.
@@ -121,7 +125,7 @@ Partial Public Class Form_Excel调整行高列宽
             Case Is <= 26
                 列号数字转化为字母 = Chr(列数字 + 64)
             ' Two letters cover up to 256 columns, e.g. 28 gives "A" and "B", so "AB"; larger
-            ' numbers return "".
+            ' numbers take their leading letters from this same function.
             Case Is <= 256
                 '64是A-1的ASCII码值，当列数字是26的倍数时需要单独判断，
                 '否则比如列数字=52时，结果会变成“B@”而不是“AZ”
@@ -131,7 +135,7 @@ Partial Public Class Form_Excel调整行高列宽
                     列号数字转化为字母 = Chr(64 + Int(列数字 / 26)) & Chr(64 + 列数字 Mod 26)
                 End If
             Case Else
-                列号数字转化为字母 = ""
+                列号数字转化为字母 = 列号数字转化为字母((列数字 - 1) \ 26) & Chr(65 + (列数字 - 1) Mod 26)
         End Select
     End Function
 End Class
