@@ -91,7 +91,10 @@ Partial Public Class Form_Excel调整行高列宽
                     '单元格的列号输入字母的 
                     If i < 选中列.Length - 1 Then
                         '这里为了兼容双字母 列号 
-                        If InStr("abcdefghijklmnopqrstuvwxyzABCDEFGHIJKLMNOPQRSTUVWXYZ", 选中列(i + 1)) > 0 Then
+                        If i < 选中列.Length - 2 AndAlso InStr("abcdefghijklmnopqrstuvwxyzABCDEFGHIJKLMNOPQRSTUVWXYZ", 选中列(i + 1)) > 0 AndAlso InStr("abcdefghijklmnopqrstuvwxyzABCDEFGHIJKLMNOPQRSTUVWXYZ", 选中列(i + 2)) > 0 Then
+                            分析列号 = 分析列号 & 列号字母转化为数字(选中列(i) & 选中列(i + 1) & 选中列(i + 2))
+                            i = i + 2
+                        ElseIf InStr("abcdefghijklmnopqrstuvwxyzABCDEFGHIJKLMNOPQRSTUVWXYZ", 选中列(i + 1)) > 0 Then
                             分析列号 = 分析列号 & 列号字母转化为数字(选中列(i) & 选中列(i + 1))
                             ' Changing i here skips the second letter of a two-letter column,
                             ' since both letters were already converted together.
@@ -295,7 +298,14 @@ Partial Public Class Form_Excel调整行高列宽
             Next
         ElseIf IsNumeric(编号) Then
             ' A single row takes only the first height in the list.
-            m中.Rows(编号).RowHeight = 间距组(0)
+            If m中.Rows(编号).RowHeight = 0 Then
+                '当该行被隐藏时！
+                If My.Settings.VT_行高列宽_处理隐藏的行或列 Then
+                    m中.Rows(编号).RowHeight = 间距组(0)
+                End If
+            Else
+                m中.Rows(编号).RowHeight = 间距组(0)
+            End If
         End If
         m中 = Nothing
         PRV_正在运行 = False
@@ -319,12 +329,14 @@ Partial Public Class Form_Excel调整行高列宽
             Dim 起始列宽 As Single
             Dim 列宽度 As Single()
             Dim 隐蔽行数 As Integer
+            Dim 有效行数 As Integer
             列号组 = Split(编号, ";")
             列下标 = UBound(列号组)
             ReDim 列宽度(0 To 列下标)
             For i = 0 To 列下标
                 If IsNumeric(列号组(i)) Then
                     列号 = 列号组(i)
+                    有效行数 += 1
                     ' Hidden rows add 0 to the total and are left out of the divisor, so the
                     ' average comes from visible rows only.
                     If m中.Rows(列号).RowHeight = 0 Then
@@ -337,7 +349,7 @@ Partial Public Class Form_Excel调整行高列宽
                 If PRV_正在运行 = False Then Exit For
             Next
             Dim 总宽度 As Single
-            总宽度 = 起始列宽 / (列下标 + 1 - 隐蔽行数)
+            总宽度 = 起始列宽 / (有效行数 - 隐蔽行数)
             For i = 0 To 列下标
                 If IsNumeric(列号组(i)) Then
                     列号 = 列号组(i)
