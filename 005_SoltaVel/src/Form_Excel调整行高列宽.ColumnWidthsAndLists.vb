@@ -218,6 +218,7 @@ Partial Public Class Form_Excel调整行高列宽
         Dim 累加宽度 As Single
         Dim 数组数值() As Single
         Dim 隐藏列数 As Integer
+        Dim 有效列数 As Integer
         Dim 列标 As String
         Dim 列标_当前 As String
 
@@ -237,6 +238,7 @@ Partial Public Class Form_Excel调整行高列宽
                         列号数字 = 区域数组(i数组检索)
 
                         列标 = 列号数字转化为字母(列号数字)
+                        有效列数 += 1
 
                         ' Hidden columns add 0 to the sum and are counted apart so they do not
                         ' lower the average.
@@ -250,9 +252,9 @@ Partial Public Class Form_Excel调整行高列宽
                     If PRV_正在运行 = False Then Exit For
                 Next
 
-                平均宽度 = 累加宽度 / (数组上标 + 1 - 隐藏列数)
+                平均宽度 = 累加宽度 / (有效列数 - 隐藏列数)
 
-                ' The divisor is the entry count minus the hidden ones. Widths 10, 0 and 20 give
+                ' The divisor is the numeric entry count minus the hidden ones. Widths 10, 0 and 20 give
                 ' 30 / 2 = 15, and the hidden column only gets 15 when the setting allows it.
                 For i数组检索 = 0 To 数组上标
 

@@ -151,6 +151,17 @@ Public Class Excel窗体测试
     End Sub
 
     <Fact>
+    Public Sub 调整行高列宽_列号表末尾多一个分号_均布列距按列数平分()
+        Dim 表 = 打开("a" & vbTab & "b" & vbTab & "c", "<column 2 width=10>", "<column 3 width=20>", "<select B1:C1>")
+        操作窗体(Sub() Call New SoltaVel.Form_Excel调整行高列宽().启动界面(WFS),
+                 Sub(f)
+                     控件(Of ComboBox)(f, "列号表ComboBox").Text = "B;C;"
+                     点(f, "均布列距Button")
+                     Assert.Equal({15.0, 15.0}, {"B", "C"}.Select(Function(c) CDbl(表.Columns(c).ColumnWidth)).ToArray())
+                 End Sub)
+    End Sub
+
+    <Fact>
     Public Sub 调整行高列宽_右键保存和清空列表_再次打开时列表来自设置()
         打开("x", "<select A1>")
         操作窗体(Sub() Call New SoltaVel.Form_Excel调整行高列宽().启动界面(WFS),
