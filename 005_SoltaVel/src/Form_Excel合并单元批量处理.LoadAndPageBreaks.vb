@@ -79,8 +79,8 @@ Partial Public Class Form_Excel合并单元批量处理
             ' page ends one column before it. With a break at column 8, the first page spans
             ' columns 1 to 7.
             If iMax > 0 Then
-                垂直分页NumericUpDown.Maximum = iMax
-                垂直分页HScrollBar.Maximum = iMax
+                垂直分页NumericUpDown.Maximum = iMax + 1
+                垂直分页HScrollBar.Maximum = iMax + 1
 
                 开始列号ComboBox.Text = 数字列号转化为复合列号(1)
                 结束列号ComboBox.Text = 数字列号转化为复合列号(.VPageBreaks(1).Location.Column - 1)
@@ -99,8 +99,8 @@ Partial Public Class Form_Excel合并单元批量处理
         With PRV_当前表格
             Dim iMax As Integer = .HPageBreaks.Count
             If iMax > 0 Then
-                水平分页NumericUpDown.Maximum = iMax
-                水平分页VScrollBar.Maximum = iMax
+                水平分页NumericUpDown.Maximum = iMax + 1
+                水平分页VScrollBar.Maximum = iMax + 1
 
                 开始行号NumericUpDown.Value = 1
                 结束行号NumericUpDown.Value = .HPageBreaks(1).Location.Row - 1
@@ -134,16 +134,16 @@ Partial Public Class Form_Excel合并单元批量处理
             Dim iMax As Integer = .VPageBreaks.Count
 
             ' Page v runs from the column of break v-1 to the column before break v. With breaks
-            ' at 8 and 15, page 2 spans 8 to 14. From page iMax on, it starts one column past
-            ' break v and ends at the used range's column count.
+            ' at 8 and 15, page 2 spans 8 to 14. Page iMax+1 starts at the column of break iMax
+            ' and ends at the used range's column count.
             If 垂直分页HScrollBar.Value = 1 Then
                 开始列号ComboBox.Text = 数字列号转化为复合列号(1)
                 结束列号ComboBox.Text = 数字列号转化为复合列号(.VPageBreaks(垂直分页HScrollBar.Value).Location.Column - 1)
-            ElseIf 垂直分页HScrollBar.Value <= iMax - 1 Then
+            ElseIf 垂直分页HScrollBar.Value <= iMax Then
                 开始列号ComboBox.Text = 数字列号转化为复合列号(.VPageBreaks(垂直分页HScrollBar.Value - 1).Location.Column)
                 结束列号ComboBox.Text = 数字列号转化为复合列号(.VPageBreaks(垂直分页HScrollBar.Value).Location.Column - 1)
             Else
-                开始列号ComboBox.Text = 数字列号转化为复合列号(.VPageBreaks(垂直分页HScrollBar.Value).Location.Column + 1)
+                开始列号ComboBox.Text = 数字列号转化为复合列号(.VPageBreaks(iMax).Location.Column)
                 结束列号ComboBox.Text = 数字列号转化为复合列号(.UsedRange.Columns.Count)
             End If
         End With
@@ -161,11 +161,11 @@ Partial Public Class Form_Excel合并单元批量处理
             If 水平分页VScrollBar.Value = 1 Then
                 开始行号NumericUpDown.Value = 1
                 结束行号NumericUpDown.Value = .HPageBreaks(水平分页VScrollBar.Value).Location.Row - 1
-            ElseIf 水平分页VScrollBar.Value <= iMax - 1 Then
+            ElseIf 水平分页VScrollBar.Value <= iMax Then
                 开始行号NumericUpDown.Value = .HPageBreaks(水平分页VScrollBar.Value - 1).Location.Row
                 结束行号NumericUpDown.Value = .HPageBreaks(水平分页VScrollBar.Value).Location.Row - 1
             Else
-                开始行号NumericUpDown.Value = .HPageBreaks(水平分页VScrollBar.Value).Location.Row + 1
+                开始行号NumericUpDown.Value = .HPageBreaks(iMax).Location.Row
                 结束行号NumericUpDown.Value = .UsedRange.Rows.Count
             End If
         End With
