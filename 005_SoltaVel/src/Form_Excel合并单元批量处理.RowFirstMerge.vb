@@ -74,10 +74,10 @@ L0:
     End Sub
 
     Private Sub 手工复制合并单元Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 行合并优先手工复制合并单元Button.Click, 列合并优先手工复制合并单元Button.Click
+        ' Busy flag shared by the click handlers. A click that arrives while a run is still working
+        ' is ignored before the Try, so its exit does not pass through Finally and clear the flag.
+        If PRV_正在运行 Then Exit Sub
         Try
-            ' Busy flag shared by the click handlers. Every Exit Sub inside the Try still passes
-            ' through Finally, which clears it.
-            If PRV_正在运行 Then Exit Sub
             PRV_正在运行 = True
 
             PRV_当前表格 = WFS.oXL.ActiveSheet
@@ -86,6 +86,10 @@ L0:
             Dim 选择对象区域地址 As String
             Dim 粘贴目标 As Excel.Range
 
+            If TypeName(WFS.oXL.Selection) <> "Range" Then
+                选择对象改为选择范围()
+                Exit Sub
+            End If
             选择对象 = WFS.oXL.Selection
             选择对象起点 = 选择对象.Cells(1, 1)
 
@@ -109,9 +113,9 @@ L0:
             ' input box (Type 8). Finally restores it on every exit.
             Me.TopMost = False
             Me.WindowState = FormWindowState.Minimized
-            粘贴目标 = WFS.oXL.Application.InputBox("请选择目标区域范围:" & vbLf & _
+            粘贴目标 = TryCast(WFS.oXL.Application.InputBox("请选择目标区域范围:" & vbLf & _
                                                "目标区域和指定区域大小相同则整体复制" & vbLf & _
-                                               "目标区域和指定区域大小不一致则只复制数据，再手工批量合并", Default:=选择对象区域地址, Type:=8)
+                                               "目标区域和指定区域大小不一致则只复制数据，再手工批量合并", Default:=选择对象区域地址, Type:=8), Excel.Range)
             Me.WindowState = FormWindowState.Normal
             Me.TopMost = True
             If 粘贴目标 Is Nothing Then
@@ -195,8 +199,8 @@ L0:
                 Next
             End If
             当前表格 = Nothing
-        Catch
-
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal)
         Finally
             PRV_正在运行 = False
             Me.WindowState = FormWindowState.Normal
@@ -212,14 +216,14 @@ L0:
             If PRV_正在运行 Then Exit Sub
             WFS.oXL.Selection.Cells.UnMerge()
         Catch ex As Exception
-            MsgBox(ex.Message & vbCrLf & "请先打开或选定Excel工作表！", MsgBoxStyle.Critical + vbQuestion + MsgBoxStyle.SystemModal)
+            MsgBox(ex.Message & vbCrLf & "请先打开或选定Excel工作表！", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal)
         End Try
 
     End Sub
 
     Private Sub 批量合并选中单元Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 行合并优先批量合并选中单元Button.Click
+        If PRV_正在运行 Then Exit Sub
         Try
-            If PRV_正在运行 Then Exit Sub
             PRV_正在运行 = True
 
             Dim 是否前面的列都在上一行 As Boolean = False
@@ -261,7 +265,7 @@ L0:
             End With
 
         Catch ex As Exception
-            MsgBox(ex.Message & vbCrLf & "请先打开或选定Excel工作表！", MsgBoxStyle.Critical + vbQuestion + MsgBoxStyle.SystemModal)
+            MsgBox(ex.Message & vbCrLf & "请先打开或选定Excel工作表！", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal)
         Finally
             PRV_正在运行 = False
         End Try
