@@ -62,11 +62,11 @@ Partial Public Class Form_Excel合并单元批量处理
     End Sub
 
     Private Sub 列合并优先批量合并选中单元Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 列合并优先批量合并选中单元Button.Click
+        ' A click that arrives while a run is still working is ignored.
+        If PRV_正在运行 Then
+            Exit Sub
+        End If
         Try
-            ' A click that arrives while a run is still working is ignored.
-            If PRV_正在运行 Then
-                Exit Sub
-            End If
             PRV_正在运行 = True
             Dim cell_range As Microsoft.Office.Interop.Excel.Range
             Dim xworksheet As Microsoft.Office.Interop.Excel.Range
@@ -113,7 +113,7 @@ Partial Public Class Form_Excel合并单元批量处理
                 End If
             End With
         Catch ex As Exception
-            MsgBox(ex.Message & vbNewLine & "请先打开或选定Excel工作表！", vbSystemModal + vbCritical + vbQuestion)
+            MsgBox(ex.Message & vbNewLine & "请先打开或选定Excel工作表！", vbSystemModal + vbCritical)
         Finally
 
             PRV_正在运行 = False
