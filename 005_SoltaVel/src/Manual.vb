@@ -8,7 +8,7 @@ Partial Public Class Manual
         On Error Resume Next
         Dim 段落格式 As Microsoft.Office.Interop.Word.ParagraphFormat = 格式.Word_Paragraphs, 字体格式 As Microsoft.Office.Interop.Word.Font = 格式.Word_Font
         Dim rng As Microsoft.Office.Interop.Word.Range, Sel As Microsoft.Office.Interop.Word.Selection = WFS.oWORD.Selection
-        If WFS.oWORD.Selection.StoryType <> Microsoft.Office.Interop.Word.WdStoryType.wdMainTextStory Then MsgBox("选择的位置必须在正文中！", MsgBoxStyle.OkOnly + MsgBoxStyle.SystemModal + MsgBoxStyle.Question + MsgBoxStyle.Critical) : Exit Sub
+        If WFS.oWORD.Selection.StoryType <> Microsoft.Office.Interop.Word.WdStoryType.wdMainTextStory Then MsgBox("选择的位置必须在正文中！", MsgBoxStyle.OkOnly + MsgBoxStyle.SystemModal + MsgBoxStyle.Critical) : Exit Sub
         If E_当前快速设置模式 = WdFlySet.E_快速设置模式.自动模式 Then
             ' The range is widened from the start of the first selected paragraph to the end of
             ' the last, so a partial selection still formats whole paragraphs.
