@@ -45,6 +45,7 @@ Partial Public Class Tools
                         WFS.mController.SetPercent((I / Cout) * 100)
                     Else
                         WFS.mController.Completed(True)
+                        A0.DeleteAllEditableRanges(Word.WdEditorType.wdEditorEveryone)
                         Exit Sub
                     End If
 
@@ -327,7 +328,7 @@ Partial Public Class Tools
 
         Catch ex As Exception
             ' Any failure ends the whole walk, and the bookmarks after it are not processed.
-            MsgBox(ex.Message & vbLf & "书签与格式处理失败！", vbCritical + vbQuestion + vbSystemModal)
+            MsgBox(ex.Message & vbLf & "书签与格式处理失败！", vbCritical + vbSystemModal)
         End Try
     End Sub
 
