@@ -16,7 +16,7 @@ Partial Public Class Tools
             WFS.mController.设置总完成量("请最小化Word以提高速度")
             With WFS.W0
                 Dim mybook As Word.Bookmark
-                For Each mybook In WFS.C_选择区域.Rng_选择范围.Bookmarks
+                For Each mybook In WFS.C_选择区域.Rng_选择范围.Bookmarks.Cast(Of Word.Bookmark)().ToList()
                     i = i + 1
                     ' Cancellation is checked before each bookmark. Bookmarks already deleted stay
                     ' deleted, and the rest are left untouched.
@@ -108,7 +108,7 @@ Partial Public Class Tools
             End With
         Catch ex As Exception
             ' Any exception stops the whole pass. Bookmarks deleted before it stay deleted.
-            MsgBox(ex.Message & vbLf & "书签与格式处理失败！", MsgBoxStyle.SystemModal + MsgBoxStyle.Question + MsgBoxStyle.Critical)
+            MsgBox(ex.Message & vbLf & "书签与格式处理失败！", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical)
         End Try
     End Sub
 
