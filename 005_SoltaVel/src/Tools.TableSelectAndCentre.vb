@@ -81,7 +81,7 @@ Partial Public Class Tools
                                 ' tables in the range. For example, i = 3 and s2 = 12 gives 25.
                                 WFS.mController.SetPercent((i / s2) * 100)
                                 WFS.mController.Display("正在分析..." & txt)
-                            Else : WFS.mController.Completed(True) : Exit Sub
+                            Else : WFS.mController.Completed(True) : Exit For
                             End If
                             T = .Tables.Item(i)
                             With T
@@ -108,7 +108,7 @@ Partial Public Class Tools
                                             Case "选中所有表格非首行"
                                                 .Cell(1, 1).Select()
                                                 WFS.oWORD.Selection.SelectRow()
-                                                R_Temp = WFS.W0.Range(WFS.oWORD.Selection.Range.End + 1, .Range.End)
+                                                R_Temp = WFS.W0.Range(WFS.oWORD.Selection.Range.End, .Range.End)
                                             Case "选中所有表格首列"
                                                 .Cell(1, 1).Select()
                                                 WFS.oWORD.Selection.SelectColumn()
@@ -160,7 +160,7 @@ Partial Public Class Tools
                                         Case "选中所有表格非首行"
                                             T.Cell(1, 1).Select()
                                             WFS.oWORD.Selection.SelectRow()
-                                            R_Temp = WFS.W0.Range(WFS.oWORD.Selection.Range.End + 1, .Range.End)
+                                            R_Temp = WFS.W0.Range(WFS.oWORD.Selection.Range.End, .Range.End)
                                         Case "选中所有表格首列"
                                             .Cell(1, 1).Select()
                                             WFS.oWORD.Selection.SelectColumn()
@@ -198,7 +198,7 @@ Partial Public Class Tools
             End With
         Catch EX As Exception
             WFS.mController.排版ListView(WFS.Cout_PB, "未知错误，请重启Word", "", "发生在选中文档中所有单张嵌入式图形的段落过程中", EX.Message & vbCr, "", 1, WFS.Col_警告颜色)
-            MsgBox(EX.Message & vbLf & "1.请重新打开要处理的Word文档并锁定文档" & vbLf & "2.可能需要重新启动Word和软件！" & vbLf & "3.如果Word被意外关闭或挂机,强烈建议将文档分成几部分单独处理,再用批量处理工具合并", vbCritical + vbQuestion + vbSystemModal + vbOKOnly)
+            MsgBox(EX.Message & vbLf & "1.请重新打开要处理的Word文档并锁定文档" & vbLf & "2.可能需要重新启动Word和软件！" & vbLf & "3.如果Word被意外关闭或挂机,强烈建议将文档分成几部分单独处理,再用批量处理工具合并", vbCritical + vbSystemModal + vbOKOnly)
         End Try
     End Sub 'Tools_表格工具_选中表格或周边段落()
     ''' <summary>
@@ -265,7 +265,7 @@ Partial Public Class Tools
                         While RangeWidth2 <> RangeWidth And .ComputeStatistics(wdStatisticLines) > 1
                             If InStr(WFS.KeyWords.Str_空格和制表符, .Characters(POSI_SPACE - 2).Text) > 0 Then
                                 '左边字符能减少一个，可以把倒数第二个空格替换掉
-                                .Characters(POSI_SPACE - 1).Select() : .Characters(POSI_SPACE - 1).Text = String.Empty
+                                .Characters(POSI_SPACE - 1).Select() : .Characters(POSI_SPACE - 1).Text = String.Empty : .Characters.Last.Select()
                                 ' Keeps POSI_SPACE pointing at the run's last character after the
                                 ' deletion.
                                 POSI_SPACE -= 1 '现在有2个空格
