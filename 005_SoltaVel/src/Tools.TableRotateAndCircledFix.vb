@@ -26,6 +26,11 @@ Partial Public Class Tools
         i行号 = N整行数
         N序号 = 1
 
+        If vBH_旋转后表 Is Nothing Then
+            WFS.mController.Display("当前光标不在表格中")
+            Exit Sub
+        End If
+
         If vBH_旋转后表.Range.Orientation = 0 Then
             vBH_旋转后文档 = WFS.oWORD.Documents.Add '建立新的空白文档
             vBH_旋转后文档.Tables.Add(WFS.oWORD.Selection.Range, i行数, i行号, DefaultTableBehavior:=WdDefaultTableBehavior.wdWord9TableBehavior, AutoFitBehavior:=WdAutoFitBehavior.wdAutoFitFixed)
@@ -144,6 +149,11 @@ Partial Public Class Tools
         i行号 = N整行数
         N序号 = 1
 
+        If vBH_旋转后表 Is Nothing Then
+            WFS.mController.Display("当前光标不在表格中")
+            Exit Sub
+        End If
+
         vBH_旋转后文档 = WFS.oWORD.Documents.Add '建立新的空白文档
         vBH_旋转后文档.Tables.Add(WFS.oWORD.Selection.Range, i行数, i行号, DefaultTableBehavior:=WdDefaultTableBehavior.wdWord9TableBehavior, AutoFitBehavior:=WdAutoFitBehavior.wdAutoFitFixed)
         WFS.oWORD.Application.WindowState = WdWindowState.wdWindowStateMinimize
@@ -217,7 +227,7 @@ Partial Public Class Tools
                     ' Stepping down whole paragraphs skips every field in a link or contents block
                     ' instead of browsing them one by one.
                     Do While .Paragraphs(1).Range.Fields.Count > 0
-                        .MoveDown(WdUnits.wdParagraph, 1, WdMovementType.wdMove)   ' 移到下一个段落，继续搜索
+                        If .MoveDown(WdUnits.wdParagraph, 1, WdMovementType.wdMove) = 0 Then Exit Do   ' 移到下一个段落，继续搜索
                     Loop
                 Else
                     If WFS.mController.Running Then
