@@ -21,7 +21,7 @@ Partial Public Class Tools
         Dim 数字_Is As Integer, 数字_Is1 As Integer
         With ((CType(WFS.oWORD, Word.Application)).Selection)
             ajsq = field0.Code.Text
-            If field0.Type = Word.WdFieldType.wdFieldSymbol Then
+            If field0.Type = Word.WdFieldType.wdFieldSymbol OrElse field0.Type = Word.WdFieldType.wdFieldFormula Then
                 '如果是a圈数字或aa圈数字或 ■ ▲  ◆  符
                 If InStr(ajsq, "\o\") > 0 Then
                     ' kszb is the position of "○," in the field code, so the number starts at kszb
@@ -147,7 +147,7 @@ Partial Public Class Tools
                 ' Moves down one paragraph at a time until it reaches a paragraph with no fields,
                 ' skipping the whole block that carries the fields.
                 While .Paragraphs(1).Range.Fields.Count > 0
-                    .MoveDown(Word.WdUnits.wdParagraph, 1, Word.WdMovementType.wdMove)
+                    If .MoveDown(Word.WdUnits.wdParagraph, 1, Word.WdMovementType.wdMove) = 0 Then Exit While
                 End While
             Else            '如果是其他域代码 跳过
                 field0.Select()      '代码域
