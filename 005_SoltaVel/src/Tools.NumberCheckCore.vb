@@ -28,12 +28,13 @@ Partial Public Class Tools
                         Or (InStr(str_Tem_Code, "TOC") > 0 And InStr(str_Tem_Code, "AUTOCAD") = 0) Then
                         ' This moves the user's Word selection down past every paragraph that
                         ' holds a field, then rebases lsRange onto the first paragraph without
-                        ' one. The range returned at the end therefore lies past the skipped
+                        ' one, or onto the paragraph reached when the document end stops the
+                        ' move. The range returned at the end therefore lies past the skipped
                         ' block.
                         .Select()
                         While WFS.oWORD.Selection.Paragraphs(1).Range.Fields.Count > 0
-                            WFS.oWORD.Selection.MoveDown(Unit:=Word.WdUnits.wdParagraph, Count:= _
-                        1, Extend:=Word.WdMovementType.wdMove)
+                            If WFS.oWORD.Selection.MoveDown(Unit:=Word.WdUnits.wdParagraph, Count:= _
+                        1, Extend:=Word.WdMovementType.wdMove) = 0 Then Exit While
                         End While
                         .SetRange(WFS.oWORD.Selection.Paragraphs(1).Range.Start, WFS.oWORD.Selection.Paragraphs(1).Range.End)
                         字符丁丁 = .Characters.First.Text
