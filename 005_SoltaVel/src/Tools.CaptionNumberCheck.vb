@@ -70,11 +70,11 @@ Partial Public Class Tools
                             End If
                             期望编号 = String.Empty
                             编号段 = 编号文本.Split(WFS.C_章与节.分隔符1)
-                            ' 编号值 has five slots (0 to 4), so a sixth segment throws and the Catch
-                            ' returns False. CInt also throws on a value too large for Integer.
-                            ' Segments that are not numeric, such as the empty one after a
-                            ' trailing separator, stay 0.
-                            For 序 = 0 To UBound(编号段, 1)
+                            ' 编号值 has five slots (0 to 4), so segments past the fifth are not
+                            ' stored. CInt throws on a value too large for Integer, and the Catch
+                            ' returns False. Segments that are not numeric, such as the empty one
+                            ' after a trailing separator, stay 0.
+                            For 序 = 0 To System.Math.Min(UBound(编号段, 1), UBound(编号值, 1))
                                 If IsNumeric(编号段(序)) Then
                                     编号值(序) = CInt(编号段(序))
                                 End If
@@ -220,7 +220,7 @@ Partial Public Class Tools
                                             Else
                                                 期望编号 = (WFS.中文_表标题.Int_当前编号 + 1) & WFS.C_章与节.分隔符1 & "1" & WFS.C_章与节.分隔符1 & "1" & WFS.C_章与节.分隔符1 & "1"
                                             End If
-                                            If 编号文本 <> 期望编号 AndAlso VB.Right(编号文本, 2) <> ".1" Then
+                                            If 期望编号 <> String.Empty AndAlso 编号文本 <> 期望编号 AndAlso VB.Right(编号文本, 2) <> ".1" Then
                                                 标识提示(lsRange, 位置 - 1, 0, WORD.WdColorIndex.wdPink)
                                                 WFS.mController.排版ListView(WFS.Cout_PB, "表1.1.1.1", .Information(WORD.WdInformation.wdActiveEndPageNumber).ToString(), VB.Left(Replace(.Text, vbTab, " "), 15), "编号可能 = " & Replace(期望编号, WFS.C_章与节.分隔符1, 分隔符), "", 4, WFS.中文_表标题.Color_颜色)
                                                 If WFS.Chk_生成纠错报告 Then
@@ -246,7 +246,7 @@ Partial Public Class Tools
                                             Else
                                                 期望编号 = (WFS.中文_图标题.Int_当前编号 + 1) & WFS.C_章与节.分隔符1 & "1" & WFS.C_章与节.分隔符1 & "1" & WFS.C_章与节.分隔符1 & "1"
                                             End If
-                                            If 编号文本 <> 期望编号 AndAlso VB.Right(编号文本, 2) <> ".1" Then
+                                            If 期望编号 <> String.Empty AndAlso 编号文本 <> 期望编号 AndAlso VB.Right(编号文本, 2) <> ".1" Then
                                                 标识提示(lsRange, 位置 - 1, 0, WORD.WdColorIndex.wdPink)
                                                 WFS.mController.排版ListView(WFS.Cout_PB, "图1.1.1.1", .Information(WORD.WdInformation.wdActiveEndPageNumber).ToString(), VB.Left(Replace(.Text, vbTab, " "), 15), "编号可能 = " & Replace(期望编号, WFS.C_章与节.分隔符1, 分隔符), "", 4, WFS.中文_图标题.Color_颜色)
                                                 If WFS.Chk_生成纠错报告 Then
