@@ -89,7 +89,7 @@ Partial Public Class Tools
                         计数字符 = Strings.Replace(计数字符, WFS.C_章与节.分隔符2, WFS.C_章与节.分隔符1, 1, -1, CompareMethod.Binary)
                         Array_D = 计数字符.Split(WFS.C_章与节.分隔符1)
                         编号检查 = UBound(Array_D, 1)
-                        For 编号检查 = 0 To UBound(Array_D, 1)
+                        For 编号检查 = 0 To System.Math.Min(UBound(Array_D, 1), UBound(Array_T, 1))
                             If IsNumeric(Array_D(编号检查)) Then
                                 ' Array_T has five slots. A part that is not numeric keeps its
                                 ' earlier value, which is 0 on a fresh call.
