@@ -28,9 +28,9 @@ Partial Public Class Tools
         WFS.初始化_纠错检查()
         Dim k As Integer
         ' Levels 1 to 9 match wdOutlineLevel1 to wdOutlineLevel9; 10 is body text and is kept
-        ' out. The bounds may come in either order, but when they are equal neither branch
-        ' runs and no level is checked.
-        If VS_纠错工具_最高大纲级别 < VS_纠错工具_最低大纲级别 And VS_纠错工具_最低大纲级别 < 10 And VS_纠错工具_最高大纲级别 > 0 Then
+        ' out. The bounds may come in either order; when they are equal that single level
+        ' is checked.
+        If VS_纠错工具_最高大纲级别 <= VS_纠错工具_最低大纲级别 And VS_纠错工具_最低大纲级别 < 10 And VS_纠错工具_最高大纲级别 > 0 Then
             For k = VS_纠错工具_最高大纲级别 To VS_纠错工具_最低大纲级别
                 ' Every counter is zeroed before each level's pass, not only the one for level
                 ' k, so counts from an earlier level never carry into the next.
@@ -125,10 +125,10 @@ Partial Public Class Tools
                     .Text = ""
                     .Replacement.Text = ""
                     .Forward = True
-                    ' Continue wraps past the document end, so Execute does not stop there by
-                    ' itself; the loop ends only through its own exits: leaving the selected
+                    ' Stop ends the search at the document end, so Execute fails there; the
+                    ' loop also ends through its own exits: leaving the selected
                     ' region, a stop request, or the failed step after the last paragraph.
-                    .Wrap = WdFindWrap.wdFindContinue
+                    .Wrap = WdFindWrap.wdFindStop
                     .Format = True
                     .MatchCase = False '设置为区分大小写爱否
                     .MatchWholeWord = False '设置为仅查找整个单词
@@ -143,8 +143,7 @@ Partial Public Class Tools
                     With Rng_定位点
                         If WFS.Chk_限于选定区域 = True Then
                             ' The search runs forward from the region's start point, so the
-                            ' first hit outside the region ends the pass, including one
-                            ' reached by wrapping.
+                            ' first hit outside the region ends the pass.
                             If .InRange(WFS.C_选择区域.Rng_选择范围) = False Then
                                 Exit Do
                             End If
@@ -217,7 +216,7 @@ Partial Public Class Tools
                 For i = 0 To UBound(ASCW编码集, 1)
                     If IsNumeric(ASCW编码集(i)) Then
                         ASCW编码(i) = CInt(ASCW编码集(i))
-                        子函数_修复特定字体的符号("^u" & ASCW编码集(i), ASCW编码(i))
+                        子函数_修复特定字体的符号("^u" & CStr(ASCW编码(i)), ASCW编码(i))
                     Else
                         ASCW编码(i) = 0
                     End If
@@ -228,7 +227,7 @@ Partial Public Class Tools
             ' Any error also stops the codes still left in the list and is shown in a message
             ' box.
             Err_Message = Ex_Err
-            MsgBox(Err_Message.Message & vbLf & "，单字符批量替换失败,表达式输入错误！", MsgBoxStyle.Question Or MsgBoxStyle.SystemModal Or MsgBoxStyle.Critical)
+            MsgBox(Err_Message.Message & vbLf & "，单字符批量替换失败,表达式输入错误！", MsgBoxStyle.SystemModal Or MsgBoxStyle.Critical)
         End Try
     End Sub
     Private VS_修复符号_是否限于段前字符 As Boolean
@@ -256,7 +255,7 @@ Partial Public Class Tools
                 .Text = ASCW字符
                 .Replacement.Text = ""
                 .Forward = True '设置为向前查找
-                .Wrap = WdFindWrap.wdFindContinue
+                .Wrap = WdFindWrap.wdFindStop
                 .Format = False '设置为搜索格式
                 .MatchCase = False '设置为区分大小写爱否
                 .MatchWholeWord = False '设置为仅查找整个单词
