@@ -61,7 +61,7 @@ Partial Public Class Tools
                     .Text = findStr
                     .Replacement.Text = ""
                     .Forward = True
-                    .Wrap = Word.WdFindWrap.wdFindContinue
+                    .Wrap = Word.WdFindWrap.wdFindStop
                     .Format = False
                     .MatchCase = False
                     .MatchWholeWord = False
@@ -110,7 +110,7 @@ Partial Public Class Tools
             End With
             Pri_SelectRange = Nothing
         Catch ex As Exception
-            MsgBox(ex.Message & vbLf & "，检查重复段落或字符失败,请联系程序开发者！", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.SystemModal)
+            MsgBox(ex.Message & vbLf & "，检查重复段落或字符失败,请联系程序开发者！", MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal)
         End Try
     End Sub
 
