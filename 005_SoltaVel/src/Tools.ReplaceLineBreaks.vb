@@ -23,7 +23,7 @@ Partial Public Class Tools
             .Text = Str_查找字符串
             .Replacement.Text = Str_替换字符串
             .Forward = True
-            .Wrap = Word.WdFindWrap.wdFindContinue
+            .Wrap = If(My.Settings.VS_批量替换模式_字符串逐个处理, Word.WdFindWrap.wdFindStop, Word.WdFindWrap.wdFindContinue)
             .Format = False
             .MatchCase = False
             .MatchWholeWord = False
@@ -76,6 +76,7 @@ Partial Public Class Tools
                             End If
                             WFS.mController.排版ListView(WFS.Cout_PB, 提示信息, Pri_SelectRange.Information(Word.WdInformation.wdActiveEndPageNumber).ToString, Rng_Range_Big.Text, "（表内）^l→删除合并为一个段落", "", 39, WFS.Col_表格颜色)
                         End If
+                        Exit For
                     Next
                 Catch err As Exception
                     ' A failed replacement is logged and the search goes on.
