@@ -20,7 +20,6 @@ Partial Public Class Tools
             ' paragraphs never enter the array.
             If (Not WFS.C_企业化设置.纠错报告_重复段落包括表格 And .Tables.Count > 0) Then
                 .Paragraphs.First.Range.Select()
-                .DeleteAllEditableRanges(Word.WdEditorType.wdEditorEveryone)
                 StrText = .Range(Start:=.Range().Start, End:=.Tables(1).Range.Start).Text
                 For i = 1 To .Tables.Count - 1
                     Rng = .Range(Start:=.Tables(i).Range.End, End:=.Tables(i + 1).Range.Start)
@@ -53,7 +52,7 @@ Partial Public Class Tools
             LastPS = Len(StrText)
             ' Empty entries and single characters are skipped.
             If LastPS > 1 Then
-                If LastStr = StrText Then
+                If LastStr = StrText AndAlso (PSt < 2 OrElse TempArr(PSt - 2) <> StrText) Then
                     ' Word's Find.Text accepts at most 255 characters, so longer paragraphs are
                     ' searched by their first 255.
                     If LastPS > 255 Then StrText = Left(StrText, 255)
@@ -88,8 +87,8 @@ Partial Public Class Tools
                             .MatchWildcards = False
                         End With
                         '检索が成功する度
+                        PEn = -2
                         While .Find.Execute()
-                            PSt = PSt + 1
                             Rng = .Paragraphs(1).Range
                             If WFS.Chk_限于选定区域 Then
                                 ' In selection mode, the first hit outside the selection ends the
@@ -98,7 +97,7 @@ Partial Public Class Tools
                             End If
                             ' Only whole-paragraph hits count. Characters.Count includes the
                             ' paragraph mark, so "abc" must match a paragraph of 4 characters.
-                            If Len(StrText) = (Rng.Characters.Count - 1) Then
+                            If LastPS = (Rng.Characters.Count - 1) Then
                                 If Not .Information(Word.WdInformation.wdWithInTable) Then
                                     ' PEn is the end of the last marked hit. If this hit starts
                                     ' one character later, only a paragraph mark lies between

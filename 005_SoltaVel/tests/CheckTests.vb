@@ -36,4 +36,13 @@ Public Class 纠错工具测试
         Assert.True(记录.有("重复标点"), String.Join(";", 记录.行.Select(Function(r) r(0))))
         Assert.Contains(记录.行, Function(r) r(2).Contains("第一段内容") OrElse r(1).Contains("第一段内容"))
     End Sub
+
+    <Fact>
+    Public Sub 检查重复段落或字符_两组重复段落都报告()
+        打开("第一段内容", "第二段内容", "第一段内容", "第二段内容")
+        WFS.C_企业化设置.纠错报告_重复段落 = True
+        工具.INIT_Tools_纠错工具_检查重复段落或字符(WFS)
+        Assert.Contains(记录.行, Function(r) r(1) = "第一段内容")
+        Assert.Contains(记录.行, Function(r) r(1) = "第二段内容")
+    End Sub
 End Class
