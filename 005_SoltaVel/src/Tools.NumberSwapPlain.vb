@@ -279,6 +279,7 @@ Partial Public Class Tools
                                     ' Once the number is replaced by a single circled character,
                                     ' these tests no longer match, so at most one replacement
                                     ' happens.
+                                    If IsNumeric(lsRange.Characters.Item(1).Text) AndAlso IsNumeric(lsRange.Characters.Item(2).Text) Then Exit Do
                                     If lsRange.Characters.Item(1).Text = "2" Then lsRange.Characters(1).Text = "②"
                                     If lsRange.Characters.Item(1).Text = "3" Then lsRange.Characters(1).Text = "③"
                                     If lsRange.Characters.Item(1).Text = "4" Then lsRange.Characters(1).Text = "④"
@@ -319,7 +320,7 @@ Partial Public Class Tools
                                     ' If the stop character sits beyond position 4, more than
                                     ' three characters came before it, so the text is left
                                     ' unchanged.
-                                    If i > 4 Then Exit Do
+                                    If i > 4 OrElse (i > 3 AndAlso IsNumeric(lsRange.Characters.Item(3).Text)) Then Exit Do
                                     ' Two leading digits are allowed only up to 20: a first digit
                                     ' above 2, or 2 followed by 1 to 9, exits. A single leading
                                     ' character must be a digit.
@@ -405,7 +406,7 @@ Partial Public Class Tools
         Catch ex As Exception
             ' Any error outside the per-case scans stops the conversion for this paragraph and is
             ' shown to the user.
-            MsgBox(ex.Message + vbLf + "，数字编号互换失败！", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical + MsgBoxStyle.Question)
+            MsgBox(ex.Message + vbLf + "，数字编号互换失败！", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical)
 
         End Try
 
