@@ -30,9 +30,8 @@ Partial Public Class Tools
                 .Text = Str_查找字符串
                 .Replacement.Text = ""
                 .Forward = True
-                ' The search wraps to the top after the document end, so the start point is
-                ' not a stopping point.
-                .Wrap = Word.WdFindWrap.wdFindContinue
+                ' The search stops at the document end and does not wrap to the top.
+                .Wrap = Word.WdFindWrap.wdFindStop
                 .Format = False
                 .MatchCase = False
                 .MatchWholeWord = False
@@ -194,16 +193,16 @@ Partial Public Class Tools
                 ' Works on a copy so the caller's range keeps its bounds.
                 lsPrefix = lsRange.Duplicate
                 lsPrefix.SetRange(lsPrefix.Start, lsPrefix.Start + 前部提示长度)
-                ' Only text with a white highlight is recoloured, so existing highlight
+                ' Only text with no highlight is recoloured, so existing highlight
                 ' colours are kept.
-                If lsPrefix.HighlightColorIndex = Word.WdColorIndex.wdWhite Then
+                If lsPrefix.HighlightColorIndex = Word.WdColorIndex.wdNoHighlight Then
                     lsPrefix.HighlightColorIndex = 标识颜色
                 End If
             End If
             If 尾部提示长度 > 0 Then
                 lsApendix = .Paragraphs(1).Range
-                lsApendix.SetRange(lsApendix.End - 1, lsApendix.End - 尾部提示长度)
-                If lsApendix.HighlightColorIndex = Word.WdColorIndex.wdWhite Then
+                lsApendix.SetRange(lsApendix.End - 1 - 尾部提示长度, lsApendix.End - 1)
+                If lsApendix.HighlightColorIndex = Word.WdColorIndex.wdNoHighlight Then
                     lsApendix.HighlightColorIndex = 标识颜色
                 End If
             End If
