@@ -85,10 +85,10 @@ Partial Public Class Tools
                     p = .Paragraphs(1).Range
                     If r.Font.Color = BR Then '=================替换操作
                         '如何避免最后一个段落的搜索问题
-                        If r.End + 1 < p.End Then
+                        If r.End + 1 < p.End OrElse r.Start = 0 Then
                             p.SetRange(r.End, r.End + 1)
                         Else
-                            p.SetRange(r.Start, r.Start - 1)
+                            p.SetRange(r.Start - 1, r.Start)
                         End If
                         r.Font.Color = p.Font.Color
 
@@ -116,7 +116,7 @@ Partial Public Class Tools
             Pri_SelectRange = Nothing
             r = Nothing
         Catch ex As Exception
-            MsgBox(ex.Message + vbLf + "，颜色整体替换失败！", MsgBoxStyle.SystemModal Or MsgBoxStyle.Question Or MsgBoxStyle.Critical)
+            MsgBox(ex.Message + vbLf + "，颜色整体替换失败！", MsgBoxStyle.SystemModal Or MsgBoxStyle.Critical)
             Exit Sub
         End Try
 
