@@ -40,7 +40,7 @@ Partial Public Class Tools
                         WFS.mController.Display("选中文档中所有单张嵌入式图形的段落,共{" + InLineShapesCount.ToString + "}")
                     Else
                         WFS.mController.Completed(True)
-                        Exit Sub
+                        Exit While
                     End If
 
                     ' A failure on one picture is swallowed and the loop goes on. For example,
@@ -87,7 +87,7 @@ Partial Public Class Tools
             End With
         Catch ex As Exception
             WFS.mController.排版ListView(WFS.Cout_PB, "未知错误，请重启Word", "", "发生在选中文档中所有单张嵌入式图形的段落过程中", ex.Message + "", "", 1, WFS.Col_警告颜色)
-            MsgBox(ex.Message + vbLf + "1.请重新打开要处理的Word文档并锁定文档" + vbLf + "2.可能需要重新启动Word和软件！" + vbLf + "3.如果Word被意外关闭或挂机,强烈建议将文档分成几部分单独处理,再用批量处理工具合并", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal + MsgBoxStyle.OkOnly + MsgBoxStyle.Question, Nothing)
+            MsgBox(ex.Message + vbLf + "1.请重新打开要处理的Word文档并锁定文档" + vbLf + "2.可能需要重新启动Word和软件！" + vbLf + "3.如果Word被意外关闭或挂机,强烈建议将文档分成几部分单独处理,再用批量处理工具合并", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal + MsgBoxStyle.OkOnly, Nothing)
         End Try
     End Sub
 
@@ -152,6 +152,7 @@ Partial Public Class Tools
                     WFS.mController.Completed(True)
                     Exit Sub
                 End If
+                Try
                 图形.Select()
                 '2015.01.17
                 rng_位置 = 图形.Range.Paragraphs.Item(1).Range
@@ -275,9 +276,12 @@ Partial Public Class Tools
                         End With
                     End If
                 End With
+                Catch exPic As Exception
+                    WFS.mController.排版ListView(WFS.Cout_PB, "嵌入式图形", InLineShapesa_i.ToString, exPic.Message, "未处理", "", 1, WFS.Col_未处理颜色)
+                End Try
             Next
         Catch ex As Exception
-            ' Every exception raised in this routine is logged with this one message.
+            ' Exceptions not handled for a single picture are logged with this one message.
             WFS.mController.排版ListView(WFS.Cout_PB, "嵌入式图形", "", "文档或选中区域没有嵌入式图形（InlineShapes）！", "", "", 7, WFS.Col_未处理颜色)
         End Try
     End Sub
