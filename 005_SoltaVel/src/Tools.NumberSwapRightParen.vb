@@ -59,11 +59,10 @@ Partial Public Class Tools
                                         i = i - 1
                                     End If
                                 Case 41, -23639 ')√
-                                    ' i is stepped back, so the next pass reads this position
-                                    ' again, now holding the replacement character.
+                                    ' The scan stops here, with i at the replacement character.
                                     lsRange.Characters(i).Text = " "
-                                    i = i - 1
                                     mF1 = True
+                                    Exit Do
                                 Case Else
                                     Exit Do
                             End Select
@@ -92,8 +91,8 @@ Partial Public Class Tools
                                     End If
                                 Case 41, -23639 ')√
                                     lsRange.Characters(i).Text = "."
-                                    i = i - 1
                                     mF1 = True
+                                    Exit Do
                                 Case Else
                                     Exit Do
                             End Select
@@ -265,14 +264,14 @@ Partial Public Class Tools
                                         If IsNumeric(lsRange.Characters(1).Text) = False Then Exit Do
                                     End If
                                     ' Once the ")" is removed, Characters(2) is whatever followed
-                                    ' it, so a second digit is read only for "10".
+                                    ' it, so i decides whether the number had a second digit.
                                     lsRange.Characters(i).Text = ""
                                     If lsRange.Characters(1).Text = "1" Then
-                                        If lsRange.Characters(2).Text = "0" Then
+                                        If i = 3 Then
                                             lsRange.Characters(2).Text = ""
                                             lsRange.Characters(1).Text = "⑩"
                                         Else
-                                            If IsNumeric(lsRange.Characters(2).Text) = False Then
+                                            If i = 2 Then
                                                 lsRange.Characters(1).Text = "①"
                                             Else
                                                 Exit Do
@@ -355,7 +354,7 @@ Partial Public Class Tools
                                     ' first digits with a second digit were turned away above.
                                     Select Case lsRange.Characters(1).Text
                                         Case "1"
-                                            Select Case lsRange.Characters(2).Text
+                                            Select Case If(i = 3, lsRange.Characters(2).Text, "")
                                                 Case "0"
                                                     lsRange.Characters(2).Text = ""
                                                     lsRange.Characters(1).Text = "⑽"
@@ -392,11 +391,11 @@ Partial Public Class Tools
                                                     lsRange.Characters(1).Text = "⑴"
                                             End Select
                                         Case "2"
-                                            If lsRange.Characters(2).Text = "0" Then
+                                            If i = 3 Then
                                                 lsRange.Characters(2).Text = ""
                                                 lsRange.Characters(1).Text = "⒇"
                                             Else
-                                                If IsNumeric(lsRange.Characters(2).Text) = False Then
+                                                If i = 2 Then
                                                     lsRange.Characters(1).Text = "⑵"
                                                 Else
                                                     Exit Do
