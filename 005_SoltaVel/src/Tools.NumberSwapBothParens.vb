@@ -110,7 +110,7 @@ Partial Public Class Tools
                             lsRange.Characters(i).Text = "" : i -= 1
                         Case 46, -23634
                             If IsNumeric(lsRange.Characters(i + 1).Text) = True Then Exit Do
-                            lsRange.Characters(1).Text = "" : i -= 1 : blnStatus = True
+                            lsRange.Characters(i).Text = "" : i -= 1
                         Case 41, -23639
                             ' Only the opening bracket goes, so "(3)" becomes "3)" and i = 2
                             ' points at the kept ')'.
@@ -204,15 +204,14 @@ Partial Public Class Tools
                                 If IsNumeric(lsRange.Characters(2).Text) = False Then Exit Do
                             End If
                             ' The ')' is removed before mapping, so in the one-digit case
-                            ' Characters(3) is whatever followed the number.
+                            ' Characters(3) is whatever followed the number, and i tells the
+                            ' cases apart: 4 for two digits, 3 for one.
                             lsRange.Characters(i).Text = ""
                             If lsRange.Characters(2).Text = "1" Then
-                                If lsRange.Characters(3).Text = "0" Then
+                                If i = 4 Then
                                     lsRange.Characters(3).Text = "" : lsRange.Characters(2).Text = "⑩"
                                 Else
-                                    ' A digit in that position would make a two-digit number other
-                                    ' than 10, so the scan stops unconverted.
-                                    If IsNumeric(lsRange.Characters(3).Text) = False Then _
+                                    If i = 3 Then _
                                             lsRange.Characters(2).Text = "①" Else Exit Do
                                 End If
                             End If
@@ -263,7 +262,7 @@ Partial Public Class Tools
                             lsRange.Characters(i).Text = ""
                             Select Case lsRange.Characters(2).Text
                             Case "1"
-                                Select Case lsRange.Characters(3).Text
+                                Select Case If(i = 4, lsRange.Characters(3).Text, "")
                                 Case "0"
                                     lsRange.Characters(3).Text = "" : lsRange.Characters(2).Text = "⑽"
                                 Case "1"
@@ -284,15 +283,14 @@ Partial Public Class Tools
                                     lsRange.Characters(3).Text = "" : lsRange.Characters(2).Text = "⒅"
                                 Case "9"
                                     lsRange.Characters(3).Text = "" : lsRange.Characters(2).Text = "⒆"
-                                ' Character 3 is not a digit here, so the number is a single 1.
+                                ' With i = 3 the number is a single 1.
                                 Case Else : lsRange.Characters(2).Text = "⑴"
                                 End Select
                             Case "2"
-                                If lsRange.Characters(3).Text = "0" Then
+                                If i = 4 Then
                                     lsRange.Characters(3).Text = "" : lsRange.Characters(2).Text = "⒇"
                                 Else
-                                    ' As with ①, a digit after 2 other than 0 stops the scan.
-                                    If IsNumeric(lsRange.Characters(3).Text) = False Then _
+                                    If i = 3 Then _
                                             lsRange.Characters(2).Text = "⑵" Else Exit Do
                                 End If
                             Case "3"
@@ -322,7 +320,7 @@ Partial Public Class Tools
             ' The inner scans swallow their own errors, so only exceptions from the rest of the
             ' branch, such as the format helper, reach this message.
             MsgBox(ex.Message & vbLf & "，数字编号互换失败！", MsgBoxStyle.Critical Or _
-              MsgBoxStyle.Question Or MsgBoxStyle.SystemModal)
+              MsgBoxStyle.SystemModal)
         End Try
     End Sub
 #End Region

@@ -77,6 +77,15 @@ Public Class 文字工具测试
     End Sub
 
     <Fact>
+    Public Sub 编号处理_括号编号后接数字换成圈号()
+        打开("(1)5号楼", "(2)6号楼")
+        设置("E_原数字编号") = WdFlySet.E_数字编号互换.双括号123
+        设置("E_新数字编号") = WdFlySet.E_数字编号互换.圈字123
+        工具.INIT_Tools_段落工具_编号处理(WFS)
+        Assert.Equal("①5号楼" & vbCr & "②6号楼" & vbCr, 正文)
+    End Sub
+
+    <Fact>
     Public Sub 行列转换当前表格_转置表放在新文档()
         Dim 文档 = 打开("|甲|乙|", "|丙|丁|", "表后")
         文档.Range(1, 1).Select()
