@@ -265,6 +265,8 @@ Partial Public Class Tools
                                     ' stepped back to test the same position again.
                                     i = i - 1
                                     mzy_删除空格 = True
+                                Case Else
+                                    Exit For
                             End Select
                         Next
                     Catch
