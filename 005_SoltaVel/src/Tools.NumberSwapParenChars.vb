@@ -247,13 +247,15 @@ Partial Public Class Tools
                                 ' ASCII digits are kept and the scan moves on.
                                 Case 48 To 57
                                 ' Tab (9), space (32), '?' (63) and the listed negative codes are
-                                ' removed wherever they occur within the scanned positions.
+                                ' removed until any other character ends the scan.
                                 Case -24158, 32, 63, 9, -24156, -24159
                                     lsRange.Characters(i).Text = ""
                                     ' Deleting shifts the next character into position i; stepping
                                     ' back makes the next pass re-read that same position.
                                     i -= 1
                                     b = True
+                                Case Else
+                                    Exit For
                             End Select
                         Next
                     Catch ex As Exception
@@ -264,7 +266,7 @@ Partial Public Class Tools
         Catch ex As Exception
             ' Any failure in a conversion branch is reported in a system-modal box; the text may
             ' already have been changed before the error.
-            MsgBox(ex.Message + vbLf + "，数字编号互换失败！", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.SystemModal)
+            MsgBox(ex.Message + vbLf + "，数字编号互换失败！", MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal)
         End Try
     End Sub
 
