@@ -332,7 +332,7 @@ Partial Public Class Tools
         Catch ex As Exception
             ' This catches any failure, including CInt on a start or end value that is not
             ' numeric. Replacements made before the error remain in the document.
-            MsgBox(ex.Message + Chr(10) + "，编号平移 失败！", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.SystemModal)
+            MsgBox(ex.Message + Chr(10) + "，编号平移 失败！", MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal)
         End Try
     End Sub
 
