@@ -21,9 +21,9 @@ Partial Public Class Tools
             .Text = Str_查找字符串
             .Replacement.Text = ""
             .Forward = True
-            ' Wrapping continues past the end of the document, so with a selection limit the loop
-            ' is ended by the InRange check below.
-            .Wrap = Word.WdFindWrap.wdFindContinue
+            ' The search stops at the end of the document. With a selection limit the loop is also
+            ' ended by the InRange check below.
+            .Wrap = Word.WdFindWrap.wdFindStop
             .Format = False
             .MatchCase = False
             .MatchWholeWord = False
