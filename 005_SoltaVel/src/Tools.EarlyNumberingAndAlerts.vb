@@ -21,6 +21,7 @@ Partial Public Class Tools
             Dim ni As Long
             Dim mi As Long
             Dim endi As Long
+            Dim endR As word.Range
             ' Without a selection range, W0 is selected to take its bounds, and then the cursor
             ' goes to the start of the story.
             If Not WFS.Chk_限于选定区域 Then
@@ -28,6 +29,7 @@ Partial Public Class Tools
                 mi = WFS.oWORD.Selection.Start
                 ni = mi
                 endi = WFS.oWORD.Selection.End
+                endR = WFS.oWORD.Selection.Range.Duplicate
                 '选择全文
                 '2018-09-28 VS早期编号转化 的选择来自右键菜单 是选择全文 然后从头开始处理
                 WFS.oWORD.Selection.HomeKey(Unit:=word.WdUnits.wdStory)
@@ -36,6 +38,7 @@ Partial Public Class Tools
                 mi = WFS.oWORD.Selection.Start
                 ni = mi
                 endi = WFS.oWORD.Selection.End
+                endR = WFS.oWORD.Selection.Range.Duplicate
                 ' When the selection is extended, moving left collapses it to its start, so the
                 ' walk begins at the first selected paragraph.
                 WFS.oWORD.Selection.MoveLeft(Unit:=word.WdUnits.wdCharacter, Count:=1)
@@ -44,7 +47,7 @@ Partial Public Class Tools
 
             WFS.mController.设置总完成量("请最小化Word以提高速度")
             Dim lsRange As word.Range
-            While ni < endi
+            While ni < endR.End
                 With WFS.oWORD.Selection
                     lsRange = .Paragraphs(1).Range
 
@@ -190,7 +193,7 @@ OK:
                 End With
             End While
         Catch ex As Exception
-            MsgBox(ex.Message & vbLf & "，中石化早期编号转化失败！", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal + MsgBoxStyle.Question)
+            MsgBox(ex.Message & vbLf & "，中石化早期编号转化失败！", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal)
         End Try
     End Sub
 
