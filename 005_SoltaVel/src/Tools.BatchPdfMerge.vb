@@ -43,6 +43,7 @@ Partial Public Class Tools
                 WFS.mController.批量处理ListView(WFS.Cout_BAT, "转PDF", (i + 1).ToString, doc1.Name, "√，" & docname, 45, WFS.Col_默认颜色)
 
                 '保存。Word 2010及以上版本用SaveAs2，否则用ExportAsFixedFormat
+                Try
                 If WFS.Word_Ver > 12 Then
                     ' On any SaveAs2 failure, ExportAsFixedFormat is tried instead.
                     Try
@@ -54,12 +55,14 @@ Partial Public Class Tools
                     doc1.ExportAsFixedFormat(savepath & "\" & docname, WORD.WdExportFormat.wdExportFormatPDF)
                 End If
 
+                Finally
                 ' A document named like W0 stays open. All others are closed without saving, so
                 ' exporting never changes the source files.
                 If doc1.Name <> WFS.W0.Name Then
                     doc1.Close(WORD.WdSaveOptions.wdDoNotSaveChanges)
                     doc1 = Nothing
                 End If
+                End Try
             Next
 
         Catch ex As Exception
