@@ -84,9 +84,9 @@ Partial Public Class Tools
                         '通配符处理
                         .MatchAllWordForms = False  '所有形式
                         .MatchSoundsLike = False  '同音
-                        ' With wildcards on, characters such as ( ) [ ] * ? < > @ in each old item
-                        ' are read as pattern syntax, not as plain text.
-                        .MatchWildcards = True  '通配符
+                        ' With wildcards off, characters such as ( ) [ ] * ? < > @ in each old item
+                        ' are read as plain text, not as pattern syntax.
+                        .MatchWildcards = False  '通配符
                         .Execute(Replace:=Word.WdReplace.wdReplaceAll)
                     End With
                     WFS.mController.批量处理ListView(WFS.Cout_PB, "批量替换", (i + 1).ToString, WFS.Str_文件队列(i), oldStr(j) & "→" & newStr(j), 39, WFS.Col_表格颜色)
@@ -166,7 +166,11 @@ Partial Public Class Tools
                 ' are reused for every later file.
                 If i = 0 Then
                     With WFS.oWORD.Dialogs(Word.WdWordDialog.wdDialogFileSummaryInfo)
-                        .Show()
+                        If .Show() <> -1 Then
+                            If wd.Name <> WFS.W0.Name Then wd.Close(Word.WdSaveOptions.wdDoNotSaveChanges)
+                            WFS.mController.Completed(True)
+                            Exit Sub
+                        End If
                         strTitle = .Title().ToString
                         strSubject = .Subject().ToString
                         strAuthor = .Author().ToString
@@ -198,7 +202,7 @@ Partial Public Class Tools
         开启Word提示()
 
         '//错误处理，解决解密时“无效的密码”的问题
-        On Error Resume Next
+        On Error GoTo ErrHandler
 
         Dim i As Integer
         Dim vNoReset As Object, vUseIRM As Object
@@ -221,7 +225,6 @@ Partial Public Class Tools
                 WFS.mController.Completed(True)
                 Exit Sub
             End If
-            WFS.mController.批量处理ListView(WFS.Cout_PB, "批量加密", (i + 1).ToString, WFS.Str_文件队列(i), "√", 11, WFS.Col_表格颜色)
             Dim wd As Word.Document = WFS.oWORD.Documents.Open(WFS.Str_文件队列(i).ToString)
             WFS.oWORD.WindowState = Word.WdWindowState.wdWindowStateMinimize
 
@@ -231,7 +234,11 @@ Partial Public Class Tools
                 Dim pDialog As Word.Dialog
                 pDialog = WFS.oWORD.Dialogs(Word.WdWordDialog.wdDialogToolsProtectDocument)
                 With pDialog
-                    pDialog.Show()
+                    If pDialog.Show() <> -1 Then
+                        If wd.Name <> WFS.W0.Name Then wd.Close(Word.WdSaveOptions.wdDoNotSaveChanges)
+                        WFS.mController.Completed(True)
+                        Exit Sub
+                    End If
                     vNoReset = .NoReset
                     vUseIRM = .UseIRM
                     vEnforceStyleLock = .EnforceStyleLock
@@ -244,7 +251,11 @@ Partial Public Class Tools
                 wd.Protect(vProtectionType, vNoReset, vPassword, vUseIRM, vEnforceStyleLock)
             End If
             If wd.Name <> WFS.W0.Name Then wd.Close(Word.WdSaveOptions.wdSaveChanges)
+            WFS.mController.批量处理ListView(WFS.Cout_PB, "批量加密", (i + 1).ToString, WFS.Str_文件队列(i), "√", 11, WFS.Col_表格颜色)
         Next
+        Exit Sub
+ErrHandler:
+        MsgBox(Err.Description & Lf & "，批量加密失败！", MsgBoxStyle.OkOnly Or MsgBoxStyle.SystemModal Or MsgBoxStyle.Critical Or MsgBoxStyle.Question)
     End Sub
 #End Region
 

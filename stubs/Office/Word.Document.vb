@@ -587,7 +587,7 @@ Namespace Microsoft.Office.Interop.Word
         Public Property AutoFormatAsYouTypeApplyBulletedLists As Boolean = True
     End Class
 
-    ''' <summary>Word's built-in dialogs. No one sits at this stand-in: each dialog shows nothing and answers Cancel (0).</summary>
+    ''' <summary>Word's built-in dialogs. No one sits at this stand-in: Show shows nothing and answers OK (-1) with the values set on the dialog.</summary>
     Partial Public Class Dialogs
         Default Public ReadOnly Property Item(Index As WdWordDialog) As Dialog
             Get
@@ -600,7 +600,7 @@ Namespace Microsoft.Office.Interop.Word
         Public Property Type As WdWordDialog
 
         Public Function Show(Optional TimeOut As Object = Nothing) As Integer
-            Return 0
+            Return -1
         End Function
 
         Public Function Display(Optional TimeOut As Object = Nothing) As Integer
