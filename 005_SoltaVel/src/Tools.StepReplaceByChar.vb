@@ -43,7 +43,7 @@ Partial Public Class Tools
                 .Text = Str_查找字符串
                 .Replacement.Text = ""
                 .Forward = True
-                .Wrap = Word.WdFindWrap.wdFindContinue
+                .Wrap = Word.WdFindWrap.wdFindStop
                 .Format = False
                 .MatchCase = False
                 .MatchWholeWord = False
@@ -132,8 +132,8 @@ Partial Public Class Tools
                     WFS.mController.排版ListView(WFS.Cout_PB, 提示信息, .Information(Word.WdInformation.wdActiveEndPageNumber).ToString, R1.Text, "替换失败（如果在目录等域内请手工更新），" & ex.Message, "", 39, WFS.Col_忽略颜色)
                 End Try
                 ' Collapses the selection past the hit so the next Execute searches onward.
-                ' Because Wrap continues past the document end, the loop ends only when Execute
-                ' fails, the controller stops, or a hit falls outside the selected range.
+                ' Because Wrap stops at the document end, the loop ends when Execute finds no
+                ' further hit, the controller stops, or a hit falls outside the selected range.
                 .MoveRight(Unit:=Word.WdUnits.wdCharacter, count:=1)
             End While
         End With
