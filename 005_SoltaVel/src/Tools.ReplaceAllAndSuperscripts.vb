@@ -36,7 +36,7 @@ Partial Public Class Tools
                         Dim str_单字 As Char = Mid(My.Settings.VS_批量替换_原字符串, n, 1)
                         ' These characters have a special meaning in wildcard search, so a
                         ' backslash makes Word match them literally.
-                        If InStr("()[]{}*&^#?<>-!,", str_单字) > 0 Then
+                        If InStr("()[]{}*&^#?<>-!,@\", str_单字) > 0 Then
                             str_单字1 = "\" & str_单字
                         Else
                             str_单字1 = str_单字
@@ -179,6 +179,7 @@ Partial Public Class Tools
                     Dim EachCell As Cell
                     Dim myrange As Word.Range
                     ' Only the first table of the helper document is read, one cell at a time.
+                    Try
                     For Each EachCell In mydocument.Tables(1).Range.Cells
                         ' End - 1 leaves out the paragraph's end mark, so a cell holding "kg"
                         ' yields just "kg".
@@ -190,7 +191,9 @@ Partial Public Class Tools
                             子函数_专用文件上下标字符处理(myrange.Text)
                         End If
                     Next
-                    mydocument.Close()
+                    Finally
+                        mydocument.Close()
+                    End Try
                     myrange = Nothing
                     mydocument = Nothing
                 End If
