@@ -21,7 +21,7 @@ Partial Public Class Tools
                 .Text = 单个字符串
                 .Replacement.Text = ""
                 .Forward = True
-                .Wrap = 1
+                .Wrap = Word.WdFindWrap.wdFindStop
                 .Format = False
                 .MatchCase = 区分大小写
                 .MatchWholeWord = False
@@ -115,6 +115,7 @@ Partial Public Class Tools
                 .Text = 目标字符串
                 .Replacement.Text = ""
                 .Forward = True
+                .Wrap = Word.WdFindWrap.wdFindStop
                 .Format = False
                 .MatchCase = My.Settings.VS_上下标设置_区分大小写比对文件
                 .MatchWholeWord = False
