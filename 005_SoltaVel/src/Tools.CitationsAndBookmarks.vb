@@ -25,9 +25,9 @@ Partial Public Class Tools
                 .Text = "[!^13][\[［]([1-9]*)[\]］]"
                 .Replacement.Text = ""
                 .Forward = True
-                ' Because the search wraps past the end of the document, it only stops when
-                ' Execute finds nothing, the controller stops running, or the InRange check fails.
-                .Wrap = WdFindWrap.wdFindContinue
+                ' The search stops at the end of the document, so it ends when Execute finds
+                ' nothing, the controller stops running, or the InRange check fails.
+                .Wrap = WdFindWrap.wdFindStop
                 .Format = True
                 .MatchWholeWord = False
                 .MatchSoundsLike = False
@@ -63,6 +63,7 @@ Partial Public Class Tools
                     ' If the match starts at the start of the paragraph, its leading character is
                     ' the first one in the paragraph. Such matches are only logged as a warning.
                     If .Start <> .Paragraphs(1).Range.Start Then
+                        .MoveStart(Unit:=WdUnits.wdCharacter, Count:=1)
                         .Font.Superscript = -1 'True 上标，false下标
                         .Range.HighlightColorIndex = WdColorIndex.wdGreen '突出显示
                         ' Moving the Selection moves where the search continues. The final
@@ -162,7 +163,9 @@ Partial Public Class Tools
                     .SelectAllEditableRanges(WdEditorType.wdEditorEveryone)
                     .DeleteAllEditableRanges(WdEditorType.wdEditorEveryone)
                 ElseIf My.Settings.VS_书签_分析或处理书签 = "删除书签" Then
-                    For Each BK In WFS.C_选择区域.Rng_选择范围.Bookmarks
+                    Dim J As Integer
+                    For J = SelectRangeBKMCount To 1 Step -1
+                        BK = WFS.C_选择区域.Rng_选择范围.Bookmarks.Item(J)
                         I = I + 1
                         If WFS.mController.Running Then
                             WFS.mController.SetPercent(I / SelectRangeBKMCount * 100)

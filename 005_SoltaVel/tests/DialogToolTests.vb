@@ -90,6 +90,19 @@ Public Class 选项对话框工具测试
     End Sub
 
     <Fact>
+    Public Sub 上下标处理_参考文献编号改为上标_前一字不变()
+        Dim 文档 = 打开("见文献[1]。")
+        Dim 应答 As New 对话框应答(Sub(f)
+                                  勾(f, "上标字符CheckBox", False) : 勾(f, "下标字符CheckBox", False)
+                                  勾(f, "固定格式CheckBox", True) : 勾(f, "专用文件处理CheckBox", False) : 勾(f, "统一单位符号CheckBox", False)
+                              End Sub)
+        工具.INIT_Tools_专用工具_上下标处理(WFS)
+        Assert.True(应答.已应答)
+        Assert.Equal(-1, 文档.Range(3, 6).Font.Superscript)
+        Assert.Equal(0, 文档.Range(2, 3).Font.Superscript)
+    End Sub
+
+    <Fact>
     Public Sub 选中表格或周边段落_选中表格前一段()
         打开("前段", "|甲|乙|", "后段")
         Dim 应答 As New 对话框应答(Sub(f) 选(f, "选中所有表格前1段落RadioButton"))
