@@ -95,7 +95,7 @@ Partial Public Class Tools
                             End If
                         Case "格式_突出显示黄色_", "格式_突出显示鲜绿_", "格式_突出显示青绿_", "格式_突出显示粉红_", "格式_突出显示蓝色_", _
                             "格式_突出显示红色_", "格式_突出显示深蓝_", "格式_突出显示青色_", "格式_突出显示绿色_", "格式_突出显示紫罗兰_", "格式_突出显示深红_", _
-                            "格式_突出显示深黄_", "格式_突出显示灰色50%_", "格式_突出显示灰色25%_", "格式_突出显示黑色_"
+                            "格式_突出显示深黄_", "格式_突出显示灰色50_", "格式_突出显示灰色25_", "格式_突出显示黑色_"
                             If My.Settings.VS_书签与格式_突出显示 Then
                                 WFS.mController.排版ListView(WFS.Cout_PB, "删除书签", mybook.Range.Information(Word.WdInformation.wdActiveEndPageNumber).ToString(), mybook.Range.Text, mybook.Name, "", 44, WFS.Col_默认颜色)
                                 mybook.Delete()

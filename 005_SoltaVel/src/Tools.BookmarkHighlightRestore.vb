@@ -50,10 +50,10 @@ Partial Public Class Tools
                 BookmarkName = "格式_突出显示深黄_"
                 颜色 = Color.Orange
             Case = 16 '灰色25%
-                BookmarkName = "格式_突出显示灰色25%_"
+                BookmarkName = "格式_突出显示灰色25_"
                 颜色 = Color.LightGray
             Case = 15 '灰色50%
-                BookmarkName = "格式_突出显示灰色50%_"
+                BookmarkName = "格式_突出显示灰色50_"
                 颜色 = Color.DarkGray
             ' Black keeps the Color.Black that 颜色 was given when it was declared.
             Case = 1 '黑色
@@ -228,7 +228,7 @@ Partial Public Class Tools
 
 
                         Case "格式_颜色_"
-                            If My.Settings.VS_书签与格式_字号 Then
+                            If My.Settings.VS_书签与格式_颜色 Then
                                 ' RGB packs the colour as R + G*256 + B*65536. Red (255, 0, 0)
                                 ' becomes 255 and blue (0, 0, 255) becomes 16711680.
                                 Mj.Range.Font.Color = RGB(My.Settings.VS_书签与格式_颜色值.R, My.Settings.VS_书签与格式_颜色值.G, My.Settings.VS_书签与格式_颜色值.B)
@@ -299,12 +299,12 @@ Partial Public Class Tools
                                 Mj.Range.HighlightColorIndex = 14
                                 WFS.mController.排版ListView(WFS.Cout_PB, "书签→格式", Mj.Range.Information(Word.WdInformation.wdActiveEndPageNumber).ToString, Mj.Range.Text, Mj.Name, "", 43, Color.DarkOrange)
                             End If
-                        Case "格式_突出显示灰色25%_"
+                        Case "格式_突出显示灰色25_"
                             If My.Settings.VS_书签与格式_突出显示 Then
                                 Mj.Range.HighlightColorIndex = 16
                                 WFS.mController.排版ListView(WFS.Cout_PB, "书签→格式", Mj.Range.Information(Word.WdInformation.wdActiveEndPageNumber).ToString, Mj.Range.Text, Mj.Name, "", 43, Color.LightGray)
                             End If
-                        Case "格式_突出显示灰色50%_"
+                        Case "格式_突出显示灰色50_"
                             If My.Settings.VS_书签与格式_突出显示 Then
                                 Mj.Range.HighlightColorIndex = 15
                                 WFS.mController.排版ListView(WFS.Cout_PB, "书签→格式", Mj.Range.Information(Word.WdInformation.wdActiveEndPageNumber).ToString, Mj.Range.Text, Mj.Name, "", 43, Color.DarkGray)
@@ -325,7 +325,7 @@ Partial Public Class Tools
         Catch ex As Exception
             ' Any failure stops the whole loop at the current bookmark. Formatting already applied
             ' to earlier bookmarks is not undone.
-            MsgBox(ex.Message & vbLf & "书签与格式处理失败！", vbSystemModal + vbCritical + vbQuestion)
+            MsgBox(ex.Message & vbLf & "书签与格式处理失败！", vbSystemModal + vbCritical)
         End Try
 
     End Sub

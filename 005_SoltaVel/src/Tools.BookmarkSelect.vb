@@ -284,7 +284,7 @@ Partial Public Class Tools
                         ' Every highlight colour shares one switch. The bookmark is picked
                         ' when its name contains the configured text, or when that text is
                         ' "全部", which picks every colour.
-                        Case "格式_突出显示黄色_", "格式_突出显示鲜绿_", "格式_突出显示青绿_", "格式_突出显示粉红_", "格式_突出显示蓝色_", "格式_突出显示红色_", "格式_突出显示深蓝_", "格式_突出显示青色_", "格式_突出显示绿色_", "格式_突出显示紫罗兰_", "格式_突出显示深红_", "格式_突出显示深黄_", "格式_突出显示灰色50%_", "格式_突出显示灰色25%_", "格式_突出显示黑色_"
+                        Case "格式_突出显示黄色_", "格式_突出显示鲜绿_", "格式_突出显示青绿_", "格式_突出显示粉红_", "格式_突出显示蓝色_", "格式_突出显示红色_", "格式_突出显示深蓝_", "格式_突出显示青色_", "格式_突出显示绿色_", "格式_突出显示紫罗兰_", "格式_突出显示深红_", "格式_突出显示深黄_", "格式_突出显示灰色50_", "格式_突出显示灰色25_", "格式_突出显示黑色_"
                             If .VS_书签与格式_突出显示 Then
                                 ' InStr returns the match position, and any non-zero position
                                 ' counts as True here.
