@@ -217,7 +217,7 @@ Partial Public Class Tools
                                                                           Left(Replace(.Text, ChrW(9), " "), 15),
                                                                           "编号可能 = " & WFS.数字_3Ji.Str_当前编号 & ".1", "4", WFS.数字_4Ji.Color_颜色)
                                             WFS.数字_3Ji.Str_当前编号 = 当前序号(0) & "." & 当前序号(1) & "." & 当前序号(2)
-                                        ElseIf Right(自定义编号, 2) <> ".1" Then
+                                        ElseIf 新行编号 <> String.Empty AndAlso Right(自定义编号, 2) <> ".1" Then
                                             lsRange.HighlightColorIndex = WdColorIndex.wdPink
                                             WFS.mController.排版ListView(WFS.Cout_PB, "1.1.1.1", .Information(WdInformation.wdActiveEndPageNumber).ToString,
                                                                        Left(Replace(.Text, ChrW(9), " "), 15),
