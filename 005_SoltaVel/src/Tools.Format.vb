@@ -165,9 +165,9 @@ Partial Public Class Tools
                 .Text = ""
                 .Replacement.Text = ""
                 .Forward = True
-                ' wdFindContinue restarts at the top after the last match, so the loop relies on
-                ' the exits for the selected range and the document end to stop it.
-                .Wrap = Word.WdFindWrap.wdFindContinue
+                ' wdFindStop ends the search after the last match in the document, alongside the
+                ' exits for the selected range and the document end.
+                .Wrap = Word.WdFindWrap.wdFindStop
                 .Format = True
                 .MatchCase = False
                 .MatchWholeWord = False
@@ -251,7 +251,7 @@ Partial Public Class Tools
                             ' plain-text match also accepts any code merely containing TOC.
                             If InStr(mytext, "HYPERLINK") > 0 Or InStr(mytext, "PAGEREF") > 0 Or InStr(mytext, "TOC") > 0 And InStr(mytext, "AUTOCAD") = 0 Then
                                 '如果是超链接带域，则跳过后续的选择
-                                Do While Pri_SelectRange.Paragraphs(1).Range.Fields.Count > 0
+                                Do While Pri_SelectRange.Paragraphs(1).Range.Fields.Count > 0 AndAlso Pri_SelectRange.Paragraphs(1).Range.End < 范围尾
                                     Pri_SelectRange.MoveDown(Unit:=Word.WdUnits.wdParagraph, Count:=1, Extend:=Word.WdMovementType.wdMove)
                                 Loop
                             End If
@@ -290,7 +290,7 @@ Partial Public Class Tools
                         mytext = UCase(Pri_SelectRange.Paragraphs(1).Range.Fields(1).Code.Text)
                         If InStr(mytext, "HYPERLINK") > 0 Or InStr(mytext, "PAGEREF") > 0 Or InStr(mytext, "TOC") > 0 And InStr(mytext, "AUTOCAD") = 0 Then
                             '如果是超链接带域，则跳过后续的选择
-                            Do While Pri_SelectRange.Paragraphs(1).Range.Fields.Count > 0
+                            Do While Pri_SelectRange.Paragraphs(1).Range.Fields.Count > 0 AndAlso Pri_SelectRange.Paragraphs(1).Range.End < 范围尾
                                 Pri_SelectRange.MoveDown(Unit:=Word.WdUnits.wdParagraph, Count:=1, Extend:=Word.WdMovementType.wdMove)
                             Loop
                         End If
@@ -299,8 +299,7 @@ Partial Public Class Tools
                 ' Collapses the selection one character right so the next Execute starts past this
                 ' match instead of finding it again.
                 Pri_SelectRange.MoveRight(Unit:=Word.WdUnits.wdCharacter, Count:=1, Extend:=Word.WdMovementType.wdMove)
-                ' Stops once the current paragraph reaches the document end captured at the start,
-                ' before the wrap-around search revisits earlier matches.
+                ' Stops once the current paragraph reaches the document end captured at the start.
                 If Pri_SelectRange.Paragraphs(1).Range.End >= 范围尾 Then
                     Exit While
                 End If
