@@ -34,7 +34,7 @@ Partial Public Class Tools
                 End With
             Catch
             End Try
-            Dim oEn = WFS.W0.Shapes.GetEnumerator
+            Dim oEn = WFS.W0.Shapes.Cast(Of Word.Shape)().ToList().GetEnumerator
             iAllSum = WFS.W0.Shapes.Count
             iNum = 1
             iCount = 1
@@ -220,7 +220,7 @@ Partial Public Class Tools
             End Try
             ' This walks every inline shape in the document, with the same progress and cancel
             ' handling as the reverse conversion.
-            Dim oEn = WFS.W0.InlineShapes.GetEnumerator
+            Dim oEn = WFS.W0.InlineShapes.Cast(Of Word.InlineShape)().ToList().GetEnumerator
             iAllSum = WFS.W0.InlineShapes.Count
             iNum = 1
             iCount = 1
@@ -339,9 +339,9 @@ Partial Public Class Tools
                             ' changed.
                             WFS.mController.排版ListView(WFS.Cout_PB, "段前空格", .Information(Word.WdInformation.wdActiveEndPageNumber).ToString, myr.Text, "未处理，Asc={" & asc起始位置 & "},请用预处理工具清除", "", 111, WFS.Col_未处理颜色)
                         ElseIf asc段首数字 = 1 Then
-                            WFS.mController.排版ListView(WFS.Cout_PB, "段前特殊字符", .Information(Word.WdInformation.wdActiveEndPageNumber).ToString, myr.Text, "未处理，段前分节或分页", "", 111, WFS.Col_未处理颜色)
-                        ElseIf asc段首数字 = 12 Then
                             WFS.mController.排版ListView(WFS.Cout_PB, "段前特殊字符", .Information(Word.WdInformation.wdActiveEndPageNumber).ToString, myr.Text, "未处理，段前为域或者嵌入对象", "", 111, WFS.Col_未处理颜色)
+                        ElseIf asc段首数字 = 12 Then
+                            WFS.mController.排版ListView(WFS.Cout_PB, "段前特殊字符", .Information(Word.WdInformation.wdActiveEndPageNumber).ToString, myr.Text, "未处理，段前分节或分页", "", 111, WFS.Col_未处理颜色)
                         End If
                     Else
                         '段前有表格，跳过整个表格
