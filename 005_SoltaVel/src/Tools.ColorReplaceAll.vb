@@ -5,7 +5,9 @@ Partial Public Class Tools
     '字体颜色
     Private Sub 颜色整体替换方式()
         Dim ji, jj, J, Idx As Integer
-        Dim rng, r2 As Word.Range
+        Dim rng, r2, 末字 As Word.Range
+        Dim 末字原突出 As Word.WdColorIndex
+        Dim 末字原色 As Word.WdColor
 
         Try
             Pri_SelectRange = WFS.oWORD.Selection '选择区域
@@ -90,6 +92,10 @@ Partial Public Class Tools
                     End If
                 Else
                     '指定突出
+                    WFS.C_选择区域.Rng_开始点.Select()
+                    末字 = WFS.W0.Range().Characters.Last
+                    末字原突出 = 末字.HighlightColorIndex
+                    末字原色 = 末字.Font.Color
                     WFS.W0.Range().Characters.Last.HighlightColorIndex = Word.WdColorIndex.wdGray25
 
 
@@ -106,7 +112,7 @@ Partial Public Class Tools
                             .Text = ""
                             .Replacement.Text = ""
                             .Forward = True
-                            .Wrap = Word.WdFindWrap.wdFindContinue
+                            .Wrap = Word.WdFindWrap.wdFindStop
                             .Format = True
                             .MatchCase = False
                             .MatchWholeWord = False
@@ -170,7 +176,7 @@ Partial Public Class Tools
                                         WFS.mController.段落ListView(WFS.Cout_PB, "颜色",
                                                              .Information(Word.WdInformation.wdActiveEndPageNumber).ToString,
                                                              .Range.Text,
-                                                             rng.HighlightColorIndex.ToString & "→" & VS_颜色替换_新颜色.Name,
+                                                             r2.HighlightColorIndex.ToString & "→" & VS_颜色替换_新颜色.Name,
                                                              "", VS_颜色替换_新颜色)
                                     End If
                                 Next
@@ -188,7 +194,7 @@ Partial Public Class Tools
                             .Text = ""
                             .Replacement.Text = ""
                             .Forward = True
-                            .Wrap = Word.WdFindWrap.wdFindContinue
+                            .Wrap = Word.WdFindWrap.wdFindStop
                             .Format = True
                             .MatchCase = False
                             .MatchWholeWord = False
@@ -222,7 +228,7 @@ Partial Public Class Tools
                                 WFS.mController.段落ListView(WFS.Cout_PB, "颜色",
                                                         .Information(Word.WdInformation.wdActiveEndPageNumber).ToString,
                                                         .Range.Text,
-                                                        rng.HighlightColorIndex.ToString & "→" & VS_颜色替换_新突出显示,
+                                                        CType(VS_颜色替换_原突出显示, Word.WdColorIndex).ToString & "→" & VS_颜色替换_新突出显示,
                                                         "", WFS.Col_默认颜色)
                             Else
                                 rng = .Range
@@ -240,7 +246,7 @@ Partial Public Class Tools
                                         WFS.mController.段落ListView(WFS.Cout_PB, "颜色",
                                                             .Information(Word.WdInformation.wdActiveEndPageNumber).ToString,
                                                             .Range.Text,
-                                                            rng.HighlightColorIndex.ToString & "→" & VS_颜色替换_新突出显示,
+                                                            CType(VS_颜色替换_原突出显示, Word.WdColorIndex).ToString & "→" & VS_颜色替换_新突出显示,
                                                             "", WFS.Col_默认颜色)
                                     End If
                                 Next
@@ -259,7 +265,12 @@ Partial Public Class Tools
 
         Catch ex As Exception
             ' Any Word error ends the whole run here. Edits made before the error are not undone.
-            MsgBox(ex.Message + vbLf + "，颜色整体替换失败！", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.SystemModal)
+            MsgBox(ex.Message + vbLf + "，颜色整体替换失败！", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal)
+        Finally
+            If 末字 IsNot Nothing Then
+                末字.HighlightColorIndex = 末字原突出
+                末字.Font.Color = 末字原色
+            End If
         End Try
     End Sub
 #End Region

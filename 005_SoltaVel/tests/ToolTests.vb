@@ -28,6 +28,26 @@ Public Class 文字工具测试
     End Sub
 
     <Fact>
+    Public Sub 颜色替换_突出显示的文字改为新颜色_文末不留灰色突出()
+        Dim 文档 = 打开("黑字黄底黑字")
+        文档.Range(2, 4).HighlightColorIndex = Word.WdColorIndex.wdYellow
+        Dim 原值 = {设置("VS_颜色替换_原目标为颜色"), 设置("VS_颜色替换_原突出显示")}
+        Try
+            设置("VS_颜色替换_原目标为颜色") = False
+            设置("VS_颜色替换_原突出显示") = CInt(Word.WdColorIndex.wdYellow)
+            设置("VS_颜色替换_新目标为颜色") = True
+            设置("VS_颜色替换_新颜色") = Color.Blue
+            WFS.Chk_清除提示颜色 = False
+            工具.INIT_Tools_颜色工具_颜色替换(WFS)
+        Finally
+            设置("VS_颜色替换_原目标为颜色") = 原值(0)
+            设置("VS_颜色替换_原突出显示") = 原值(1)
+        End Try
+        Assert.Equal(CInt(Word.WdColor.wdColorBlue), CInt(文档.Range(2, 4).Font.Color))
+        Assert.Equal(Word.WdColorIndex.wdNoHighlight, 文档.Content.Characters.Last.HighlightColorIndex)
+    End Sub
+
+    <Fact>
     Public Sub 嵌入式和浮动式图形互相转换()
         Dim 文档 = 打开("图前{{pic 120 80}}图后")
         工具.INIT_Tools_图形工具_嵌入式图形转浮动式图形(WFS)
