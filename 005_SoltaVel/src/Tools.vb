@@ -39,7 +39,7 @@ Partial Public Class  Tools
                 .Text = Str_查找字符串
                 .Replacement.Text = ""
                 .Forward = True
-                .Wrap = Microsoft.Office.Interop.Word.WdFindWrap.wdFindContinue
+                .Wrap = Microsoft.Office.Interop.Word.WdFindWrap.wdFindStop
                 .Format = False
                 .MatchCase = False
                 .MatchWholeWord = False
@@ -49,8 +49,8 @@ Partial Public Class  Tools
                 ' Str_查找字符串 is read as a Word wildcard pattern.
                 .MatchWildcards = True
             End With
-            ' The search starts at the selection and uses wdFindContinue, so it may wrap past the
-            ' end of the document. The loop ends only when Execute finds nothing, a hit falls
+            ' The search starts at the selection and uses wdFindStop, so it stops at the end of
+            ' the document. The loop ends only when Execute finds nothing, a hit falls
             ' outside the selected area, or the controller stops.
             Do While .Find.Execute
                 Rng2 = WFS.oWORD.Selection.Range
