@@ -228,7 +228,6 @@ Partial Public Class Tools
                     使用格式.Int_当前编号 = 使用格式.Int_当前编号 + 1
                 End If
             ElseIf Str_Abs = 比对编号数组(0) Then  '重新起行，仅用只有第一个编号有效
-                使用格式.Int_当前编号 = 1
                 ' A return to the first entry is accepted as a new list. It is reported instead
                 ' when the paragraph directly before is the last one checked with the same format.
                 If Pri_格式_前一个.Str_特征字符串 = 使用格式.Str_特征字符串 Then
@@ -238,6 +237,7 @@ Partial Public Class Tools
                         If WFS.Chk_生成纠错报告 Then WFS.mController.段落ListView(WFS.Cout_Par, 使用格式.Str_特征字符串, myRange.Information(WdInformation.wdActiveEndPageNumber).ToString, Left(Replace(myRange.Paragraphs(1).Range.Text, Chr(9), " "), 15), "连续编号,可能 = " & 比对编号数组(使用格式.Int_当前编号), "4", 使用格式.Color_颜色)
                     End If
                 End If
+                使用格式.Int_当前编号 = 1
             ElseIf Str_Abs = 比对编号数组(使用格式.Int_当前编号) Then  '起始编号写入正确
                 使用格式.Int_当前编号 = 使用格式.Int_当前编号 + 1
             Else
