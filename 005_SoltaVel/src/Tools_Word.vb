@@ -218,6 +218,7 @@ Partial Public Class Tools
             jz = .PageHeight - (.TopMargin + .BottomMargin)
             vv = .PageWidth - (.LeftMargin + .RightMargin)
         End With
+        If WFS.oWORD.Selection.Tables.Count = 0 Then Exit Sub
         su = WFS.oWORD.Selection.Tables(1)
         h = su.Rows.Count
         i = su.Columns.Count
