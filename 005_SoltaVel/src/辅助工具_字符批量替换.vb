@@ -341,7 +341,7 @@ Public Class 辅助工具_字符批量替换
             Case "数字和字母"
                 前1字符限制条件TextBox.Text = "[0-9a-zA-Z]"
             Case "英文符号"
-                前1字符限制条件TextBox.Text = "[1-^127]"
+                前1字符限制条件TextBox.Text = "[^32-^127]"
             Case "中文一到十"
                 前1字符限制条件TextBox.Text = "[〇一二三四五六七八九十]"
             Case "中文"
@@ -358,7 +358,7 @@ Public Class 辅助工具_字符批量替换
             Case "非数字和字母"
                 前1字符限制条件TextBox.Text = "[!0-9a-zA-Z]"
             Case "非英文符号"
-                前1字符限制条件TextBox.Text = "[!1-^127]"
+                前1字符限制条件TextBox.Text = "[!^32-^127]"
             Case "非中文一到十"
                 前1字符限制条件TextBox.Text = "[!〇一二三四五六七八九十]"
             Case "非中文"
@@ -384,7 +384,7 @@ Public Class 辅助工具_字符批量替换
             Case "数字和字母"
                 后1字符限制条件TextBox.Text = "[0-9a-zA-Z]"
             Case "英文符号"
-                后1字符限制条件TextBox.Text = "[1-^127]"
+                后1字符限制条件TextBox.Text = "[^32-^127]"
             Case "中文一到十"
                 后1字符限制条件TextBox.Text = "[〇一二三四五六七八九十]"
             Case "中文"
@@ -401,7 +401,7 @@ Public Class 辅助工具_字符批量替换
             Case "非数字和字母"
                 后1字符限制条件TextBox.Text = "[!0-9a-zA-Z]"
             Case "非英文符号"
-                后1字符限制条件TextBox.Text = "[!1-^127]"
+                后1字符限制条件TextBox.Text = "[!^32-^127]"
             Case "非中文一到十"
                 后1字符限制条件TextBox.Text = "[!〇一二三四五六七八九十]"
             Case "非中文"
@@ -1191,7 +1191,7 @@ Public Class 辅助工具_字符批量替换
     Private Sub 一次性处理RadioButton_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 一次性处理RadioButton.CheckedChanged, 原字符串不使用通配符RadioButton.CheckedChanged
         替换编号限于段前固定字符数以内CheckBox.Enabled = Not 一次性处理RadioButton.Checked
         段前长度NumericUpDown.Enabled = Not 一次性处理RadioButton.Checked
-        限于选定区域CheckBox.Enabled = Not 一次性处理RadioButton.Checked
+        限于选定区域CheckBox.Enabled = Not 一次性处理RadioButton.Checked AndAlso WFS IsNot Nothing AndAlso WFS.C_企业化设置.Boolean_是否开启选定区域
         包括表格内容CheckBox.Enabled = Not 一次性处理RadioButton.Checked
     End Sub
 End Class
