@@ -150,10 +150,7 @@ Partial Public Class Tools
                                 Case 46, -23634 '. 点加 ，。
                                     If IsNumeric(lsRange.Characters(li_charcode + 1).Text) Then Exit While
 
-                                    lsRange.Characters(li_charcode).Text = "）"
-                                    lsRange.Characters(1).Text = ""
-                                    li_charcode = li_charcode - 1
-                                    端点 = True
+                                    lsRange.Characters(li_charcode).Text = "" : li_charcode = li_charcode - 1
                                 Case 41, -23639 ')全角右括号及 ）【中文字符】
                                     Exit While
                                 Case 93, -24129 ']全角右方括号   【】
@@ -284,20 +281,20 @@ Partial Public Class Tools
 
                                     ' The closing bracket is deleted before mapping, so for a
                                     ' one-digit marker character 3 is whatever followed the
-                                    ' bracket. That is why "1" followed by a non-digit maps to ①,
-                                    ' while "1" followed by "0" maps to ⑩.
+                                    ' bracket. That is why character 3 is read as a second digit
+                                    ' only when li_charcode shows a two-digit marker.
                                     lsRange.Characters(li_charcode).Text = ""
 
                                     ' "[0]" passes the checks but matches no case, so it ends up
                                     ' as a bare "0" with 端点 True.
                                     Select Case lsRange.Characters(2).Text
                                         Case "1"
-                                            Select Case lsRange.Characters(3).Text
+                                            Select Case If(li_charcode = 4, lsRange.Characters(3).Text, "")
                                                 Case "0"
                                                     lsRange.Characters(3).Text = ""
                                                     lsRange.Characters(2).Text = "⑩"
                                                 Case Else
-                                                    If Not IsNumeric(lsRange.Characters(3).Text) Then
+                                                    If li_charcode = 3 Then
                                                         lsRange.Characters(2).Text = "①"
                                                     Else
                                                         Exit While
@@ -374,7 +371,7 @@ Partial Public Class Tools
 
                                     Select Case lsRange.Characters(2).Text
                                         Case "1"
-                                            Select Case lsRange.Characters(3).Text
+                                            Select Case If(li_charcode = 4, lsRange.Characters(3).Text, "")
                                                 Case "0"
                                                     lsRange.Characters(3).Text = ""
                                                     lsRange.Characters(2).Text = "⑽"
@@ -409,12 +406,12 @@ Partial Public Class Tools
                                                     lsRange.Characters(2).Text = "⑴"
                                             End Select
                                         Case "2"
-                                            Select Case lsRange.Characters(3).Text
+                                            Select Case If(li_charcode = 4, lsRange.Characters(3).Text, "")
                                                 Case "0"
                                                     lsRange.Characters(3).Text = ""
                                                     lsRange.Characters(2).Text = "⒇"
                                                 Case Else
-                                                    If Not IsNumeric(lsRange.Characters(3).Text) Then
+                                                    If li_charcode = 3 Then
                                                         lsRange.Characters(2).Text = "⑵"
                                                     Else
                                                         Exit While
