@@ -756,7 +756,9 @@ Namespace Microsoft.Office.Interop.Word
                 SetRange(Math.Min(anchor, y), Math.Max(anchor, y))
                 ActiveAtStart = y < anchor : LastExtended = Tuple.Create(mStart, mEnd)
             Else
-                ' An insertion point stays before the story's last paragraph mark, as in Word.
+                ' An insertion point stays before the story's last paragraph mark, as in Word, so a move from there
+                ' past that mark moves nothing and counts as none.
+                If x >= mStory.Length - 1 AndAlso y >= mStory.Length Then n = 0
                 y = Math.Min(y, Math.Max(0, mStory.Length - 1))
                 SetRange(y, y)
             End If
