@@ -692,7 +692,7 @@ Namespace Microsoft.Office.Interop.Word
         Public Property ShowCodes As Boolean
 
         Private Shared ReadOnly Aliases As New Dictionary(Of String, WdFieldType)(StringComparer.OrdinalIgnoreCase) From {
-            {"SEQ", WdFieldType.wdFieldSequence}, {"EQ", WdFieldType.wdFieldExpression}, {"=", WdFieldType.wdFieldFormula},
+            {"SEQ", WdFieldType.wdFieldSequence}, {"EQ", WdFieldType.wdFieldFormula}, {"=", WdFieldType.wdFieldExpression},
             {"TC", WdFieldType.wdFieldTOCEntry}, {"XE", WdFieldType.wdFieldIndexEntry}}
 
         ''' <summary>The field type named by the first word of a code (PAGE, TOC, HYPERLINK, SEQ, EQ ...).</summary>

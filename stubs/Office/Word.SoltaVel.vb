@@ -75,7 +75,7 @@ Namespace Microsoft.Office.Interop.Word
             Dim mark = {"○", "□", "△", "◇"}(CInt(If(Symbol, 0)))
             Dim code = "eq \o\ac(" & mark & "," & text & ")"
             Dim a = mStart
-            Field.Build(mStory, a, mEnd, code, text, WdFieldType.wdFieldExpression)
+            Field.Build(mStory, a, mEnd, code, text, WdFieldType.wdFieldFormula)
             SetRange(a, a + code.Length + text.Length + 3)
         End Sub
 
