@@ -1,4 +1,4 @@
-''' <summary>S1: the settings groups in the config .db3, through ClsSet's own load and save methods.</summary>
+''' <summary>The settings groups in the config .db3, through ClsSet's own load and save methods.</summary>
 Public Class SettingsTests
     Implements IDisposable
 

@@ -1,4 +1,4 @@
-''' <summary>S3: the Win32Api helpers other parts call, on a stand-in Word document.</summary>
+''' <summary>The Win32Api helpers other parts call, on a stand-in Word document.</summary>
 Public Class Win32ApiTests
     Implements IDisposable
 

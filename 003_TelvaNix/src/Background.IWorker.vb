@@ -5,11 +5,11 @@ Namespace Background
     ''' the controller (Controller.Run), off the UI thread. TelvaNix.Worker implements them.
     ''' </summary>
     Public Interface IWorker
-        ''' <summary>A7: takes the page setup, headings and other formats from the document into the settings.</summary>
+        ''' <summary>Takes the page setup, headings and other formats from the document into the settings.</summary>
         Sub ApplyFormattingPasses()
-        ''' <summary>A8: one-click processing, the steps that C_企业化设置.一键处理_* switch on.</summary>
+        ''' <summary>One-click processing, the steps that C_企业化设置.一键处理_* switch on.</summary>
         Sub RunOneClickProcessing()
-        ''' <summary>A9: the headers and footers of the document's sections.</summary>
+        ''' <summary>The headers and footers of the document's sections.</summary>
         Sub ProcessSectionHeaders()
         ''' <summary>The separator step of the one-click processing on the options of the separator dialog.</summary>
         Sub ClearSeparators(ByVal 清除分隔符 As Boolean)

@@ -1,7 +1,7 @@
 Imports App.Workspace
 Imports TelvaNix
 
-''' <summary>A1: the sign-in window signs in at the server stand-in and opens the main window, which attaches Word, the settings and the controller.</summary>
+''' <summary>The sign-in window signs in at the server stand-in and opens the main window, which attaches Word, the settings and the controller.</summary>
 Public Class StartTests
     Inherits 程序测试
 

@@ -115,7 +115,7 @@ Public Class OneKeyTests
     End Sub
 
     <Fact>
-    Public Sub W1_arbitrary_numbering_tool_formats_numbered_paragraphs()
+    Public Sub Arbitrary_numbering_tool_formats_numbered_paragraphs()
         Dim settings = TestDocument.Attach("前言。", "甲、总则", "乙、内容如下。", "正文。")
         settings.中文_段落 = TestDocument.Preset("中文_段落", "黑体", 14, Word.WdParagraphAlignment.wdAlignParagraphLeft)
         settings.中文_段落.Str_段尾标点 = "。；"
@@ -128,7 +128,7 @@ Public Class OneKeyTests
     End Sub
 
     <Fact>
-    Public Sub W1_arbitrary_numbering_tool_leaves_body_text_when_only_tables_are_chosen()
+    Public Sub Arbitrary_numbering_tool_leaves_body_text_when_only_tables_are_chosen()
         Dim settings = TestDocument.Attach("前言。", "甲、总则", "正文。")
         settings.中文_段落 = TestDocument.Preset("中文_段落", "黑体", 14, Word.WdParagraphAlignment.wdAlignParagraphLeft)
         settings.中文_段落.Str_段尾标点 = "。；"
@@ -139,7 +139,7 @@ Public Class OneKeyTests
     End Sub
 
     <Fact>
-    Public Sub W3_equation_number_aligned()
+    Public Sub Equation_number_aligned()
         Dim settings = TestDocument.Attach("正文。", "E=mc2 (1)", "正文。")
         Dim doc = settings.W0
         doc.Range.OMaths.Add(doc.Range(4, 9))
@@ -157,7 +157,7 @@ Public Class OneKeyTests
     End Sub
 
     <Fact>
-    Public Sub W3_inline_picture_paragraph_laid_out()
+    Public Sub Inline_picture_paragraph_laid_out()
         Dim settings = TestDocument.Attach("正文。", "{{pic 120 80}}", "图1 示意")
         settings.W0.Paragraphs(2).Range.ParagraphFormat.LineSpacingRule = Word.WdLineSpacing.wdLineSpaceExactly
         settings.嵌入式图形 = TestDocument.Preset("嵌入式图形", "宋体", 10.5, Word.WdParagraphAlignment.wdAlignParagraphLeft)
@@ -176,7 +176,7 @@ Public Class OneKeyTests
     End Sub
 
     <Fact>
-    Public Sub W2_repeat_header_row_of_a_table_across_pages()
+    Public Sub Repeat_header_row_of_a_table_across_pages()
         Dim settings = TestDocument.Attach("正文。", "|项目|数值|", "|甲|1|", "|乙|2|", "正文。")
         Dim table = settings.W0.Tables(1)
         table.Borders(Word.WdBorderType.wdBorderTop).LineStyle = Word.WdLineStyle.wdLineStyleSingle
@@ -190,7 +190,7 @@ Public Class OneKeyTests
     End Sub
 
     <Fact>
-    Public Sub W2_table_title_fonts_and_borders()
+    Public Sub Table_title_fonts_and_borders()
         Dim settings = TestDocument.Attach("说明文字。", "表1 测试数据", "|项目|数值|", "|甲|1|", "制表：某某")
         Dim table = settings.W0.Tables(1)
         table.Borders(Word.WdBorderType.wdBorderTop).LineStyle = Word.WdLineStyle.wdLineStyleSingle
@@ -224,7 +224,7 @@ Public Class OneKeyTests
     End Sub
 
     <Fact>
-    Public Sub W4_section_break_before_a_chapter_heading_is_kept()
+    Public Sub Section_break_before_a_chapter_heading_is_kept()
         Dim settings = TestDocument.Attach("正文一", "<section>", "第二章 总则", "<section>", "正文二")
         settings.C_企业化设置.分隔符处理_分节符 = True
         settings.C_企业化设置.分隔符处理_不清除标题前合理的分隔符 = True
