@@ -20,16 +20,14 @@ Partial Public Class Tools
             WFS.中文_图标题.Int_当前编号 = 1
             Dim ni As Long
             Dim mi As Long
-            Dim endi As Long
-            Dim endR As word.Range
+            Dim endi As word.Range
             ' Without a selection range, W0 is selected to take its bounds, and then the cursor
             ' goes to the start of the story.
             If Not WFS.Chk_限于选定区域 Then
                 WFS.W0.Select()
                 mi = WFS.oWORD.Selection.Start
                 ni = mi
-                endi = WFS.oWORD.Selection.End
-                endR = WFS.oWORD.Selection.Range.Duplicate
+                endi = WFS.oWORD.Selection.Range.Duplicate
                 '选择全文
                 '2018-09-28 VS早期编号转化 的选择来自右键菜单 是选择全文 然后从头开始处理
                 WFS.oWORD.Selection.HomeKey(Unit:=word.WdUnits.wdStory)
@@ -37,8 +35,7 @@ Partial Public Class Tools
                 '正常
                 mi = WFS.oWORD.Selection.Start
                 ni = mi
-                endi = WFS.oWORD.Selection.End
-                endR = WFS.oWORD.Selection.Range.Duplicate
+                endi = WFS.oWORD.Selection.Range.Duplicate
                 ' When the selection is extended, moving left collapses it to its start, so the
                 ' walk begins at the first selected paragraph.
                 WFS.oWORD.Selection.MoveLeft(Unit:=word.WdUnits.wdCharacter, Count:=1)
@@ -47,7 +44,8 @@ Partial Public Class Tools
 
             WFS.mController.设置总完成量("请最小化Word以提高速度")
             Dim lsRange As word.Range
-            While ni < endR.End
+            ' The end is read from a range, so it follows the text that the walk lengthens or shortens.
+            While ni < endi.End
                 With WFS.oWORD.Selection
                     lsRange = .Paragraphs(1).Range
 
@@ -181,7 +179,7 @@ OK:
                         ' If MoveDown did not advance the end position, this is the last paragraph
                         ' of the story, so the loop stops.
                         If mi = ni Then
-                            ni = endi '如果是主文档最后一段则跳出
+                            ni = endi.End '如果是主文档最后一段则跳出
                             Exit While
                         Else
                             mi = .End
