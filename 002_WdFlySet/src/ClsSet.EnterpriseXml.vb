@@ -231,7 +231,7 @@ Partial Public Class ClsSet
             & "|纠错报告_字母间半角统一:" & C_企业化设置.纠错报告_字母间半角统一 _
             & "|纠错报告_汉字前后全角统一:" & C_企业化设置.纠错报告_汉字前后全角统一 _
             & "|纠错报告_段落首部全角统一:" & C_企业化设置.纠错报告_段落首部全角统一 _
-            & "|纠错报告_符号修正包括表格区域:" & C_企业化设置.纠错报告_符号修正包括表格区域
+            & "|纠错报告_符号修正包括表格区域:" & C_企业化设置.纠错报告_符号修正包括表格区域 & "|"
             AppSetting.SaveSetting("企业化设置", KeyCtHSet)
         Catch ex As Exception
             MsgBox(ex.Message & vbLf & "保存企业化参数设置出错，软件已经升级，请另存参数再启动程序，www.docformat.example！", vbOKOnly + vbSystemModal, "提示")

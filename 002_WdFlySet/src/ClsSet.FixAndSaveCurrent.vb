@@ -50,22 +50,22 @@ Partial Class ClsSet
             中文_脚注.Boolean_是否处理 = True
             中文_尾注.Boolean_是否处理 = True
 
-            ' One character per marker: custom 1–12 then extended 1–30, 42 in all. Reading (0)
-            ' on an empty or Nothing marker throws and lands in the catch below.
-            Str_全部自定义特征字符串首字 = 自定义1.Str_特征字符串(0) & 自定义2.Str_特征字符串(0) & 自定义3.Str_特征字符串(0) _
-            & 自定义4.Str_特征字符串(0) & 自定义5.Str_特征字符串(0) & 自定义6.Str_特征字符串(0) _
-             & 自定义7.Str_特征字符串(0) & 自定义8.Str_特征字符串(0) & 自定义9.Str_特征字符串(0) _
-              & 自定义10.Str_特征字符串(0) & 自定义11.Str_特征字符串(0) & 自定义12.Str_特征字符串(0) _
-               & 自定义扩展1.Str_特征字符串(0) & 自定义扩展2.Str_特征字符串(0) & 自定义扩展3.Str_特征字符串(0) _
-                & 自定义扩展4.Str_特征字符串(0) & 自定义扩展5.Str_特征字符串(0) & 自定义扩展6.Str_特征字符串(0) _
-                 & 自定义扩展7.Str_特征字符串(0) & 自定义扩展8.Str_特征字符串(0) & 自定义扩展9.Str_特征字符串(0) _
-                  & 自定义扩展10.Str_特征字符串(0) & 自定义扩展11.Str_特征字符串(0) & 自定义扩展12.Str_特征字符串(0) _
-                   & 自定义扩展13.Str_特征字符串(0) & 自定义扩展14.Str_特征字符串(0) & 自定义扩展15.Str_特征字符串(0) _
-                    & 自定义扩展16.Str_特征字符串(0) & 自定义扩展17.Str_特征字符串(0) & 自定义扩展18.Str_特征字符串(0) _
-                     & 自定义扩展19.Str_特征字符串(0) & 自定义扩展20.Str_特征字符串(0) & 自定义扩展21.Str_特征字符串(0) _
-                      & 自定义扩展22.Str_特征字符串(0) & 自定义扩展23.Str_特征字符串(0) & 自定义扩展24.Str_特征字符串(0) _
-                       & 自定义扩展25.Str_特征字符串(0) & 自定义扩展26.Str_特征字符串(0) & 自定义扩展27.Str_特征字符串(0) _
-                        & 自定义扩展28.Str_特征字符串(0) & 自定义扩展29.Str_特征字符串(0) & 自定义扩展30.Str_特征字符串(0)
+            ' One character per marker: custom 1–12 then extended 1–30, 42 in all. An empty or
+            ' Nothing marker gives no character here, so the string comes out shorter.
+            Str_全部自定义特征字符串首字 = Left(自定义1.Str_特征字符串, 1) & Left(自定义2.Str_特征字符串, 1) & Left(自定义3.Str_特征字符串, 1) _
+            & Left(自定义4.Str_特征字符串, 1) & Left(自定义5.Str_特征字符串, 1) & Left(自定义6.Str_特征字符串, 1) _
+             & Left(自定义7.Str_特征字符串, 1) & Left(自定义8.Str_特征字符串, 1) & Left(自定义9.Str_特征字符串, 1) _
+              & Left(自定义10.Str_特征字符串, 1) & Left(自定义11.Str_特征字符串, 1) & Left(自定义12.Str_特征字符串, 1) _
+               & Left(自定义扩展1.Str_特征字符串, 1) & Left(自定义扩展2.Str_特征字符串, 1) & Left(自定义扩展3.Str_特征字符串, 1) _
+                & Left(自定义扩展4.Str_特征字符串, 1) & Left(自定义扩展5.Str_特征字符串, 1) & Left(自定义扩展6.Str_特征字符串, 1) _
+                 & Left(自定义扩展7.Str_特征字符串, 1) & Left(自定义扩展8.Str_特征字符串, 1) & Left(自定义扩展9.Str_特征字符串, 1) _
+                  & Left(自定义扩展10.Str_特征字符串, 1) & Left(自定义扩展11.Str_特征字符串, 1) & Left(自定义扩展12.Str_特征字符串, 1) _
+                   & Left(自定义扩展13.Str_特征字符串, 1) & Left(自定义扩展14.Str_特征字符串, 1) & Left(自定义扩展15.Str_特征字符串, 1) _
+                    & Left(自定义扩展16.Str_特征字符串, 1) & Left(自定义扩展17.Str_特征字符串, 1) & Left(自定义扩展18.Str_特征字符串, 1) _
+                     & Left(自定义扩展19.Str_特征字符串, 1) & Left(自定义扩展20.Str_特征字符串, 1) & Left(自定义扩展21.Str_特征字符串, 1) _
+                      & Left(自定义扩展22.Str_特征字符串, 1) & Left(自定义扩展23.Str_特征字符串, 1) & Left(自定义扩展24.Str_特征字符串, 1) _
+                       & Left(自定义扩展25.Str_特征字符串, 1) & Left(自定义扩展26.Str_特征字符串, 1) & Left(自定义扩展27.Str_特征字符串, 1) _
+                        & Left(自定义扩展28.Str_特征字符串, 1) & Left(自定义扩展29.Str_特征字符串, 1) & Left(自定义扩展30.Str_特征字符串, 1)
 
 
             ' 42 is the 12 custom markers plus the 30 extended markers, one first character
@@ -73,66 +73,66 @@ Partial Class ClsSet
             If Len(Str_全部自定义特征字符串首字) < 42 Then
                 ' Markers are only changed inside this branch, and the new value is the whole
                 ' string "无".
-                If 自定义1.Str_特征字符串(0) = "" Then 自定义1.Str_特征字符串 = "无"
-                If 自定义2.Str_特征字符串(0) = "" Then 自定义2.Str_特征字符串 = "无"
-                If 自定义3.Str_特征字符串(0) = "" Then 自定义3.Str_特征字符串 = "无"
-                If 自定义4.Str_特征字符串(0) = "" Then 自定义4.Str_特征字符串 = "无"
-                If 自定义5.Str_特征字符串(0) = "" Then 自定义5.Str_特征字符串 = "无"
-                If 自定义6.Str_特征字符串(0) = "" Then 自定义6.Str_特征字符串 = "无"
-                If 自定义7.Str_特征字符串(0) = "" Then 自定义7.Str_特征字符串 = "无"
-                If 自定义8.Str_特征字符串(0) = "" Then 自定义8.Str_特征字符串 = "无"
-                If 自定义9.Str_特征字符串(0) = "" Then 自定义9.Str_特征字符串 = "无"
-                If 自定义10.Str_特征字符串(0) = "" Then 自定义10.Str_特征字符串 = "无"
-                If 自定义11.Str_特征字符串(0) = "" Then 自定义11.Str_特征字符串 = "无"
-                If 自定义12.Str_特征字符串(0) = "" Then 自定义12.Str_特征字符串 = "无"
+                If Left(自定义1.Str_特征字符串, 1) = "" Then 自定义1.Str_特征字符串 = "无"
+                If Left(自定义2.Str_特征字符串, 1) = "" Then 自定义2.Str_特征字符串 = "无"
+                If Left(自定义3.Str_特征字符串, 1) = "" Then 自定义3.Str_特征字符串 = "无"
+                If Left(自定义4.Str_特征字符串, 1) = "" Then 自定义4.Str_特征字符串 = "无"
+                If Left(自定义5.Str_特征字符串, 1) = "" Then 自定义5.Str_特征字符串 = "无"
+                If Left(自定义6.Str_特征字符串, 1) = "" Then 自定义6.Str_特征字符串 = "无"
+                If Left(自定义7.Str_特征字符串, 1) = "" Then 自定义7.Str_特征字符串 = "无"
+                If Left(自定义8.Str_特征字符串, 1) = "" Then 自定义8.Str_特征字符串 = "无"
+                If Left(自定义9.Str_特征字符串, 1) = "" Then 自定义9.Str_特征字符串 = "无"
+                If Left(自定义10.Str_特征字符串, 1) = "" Then 自定义10.Str_特征字符串 = "无"
+                If Left(自定义11.Str_特征字符串, 1) = "" Then 自定义11.Str_特征字符串 = "无"
+                If Left(自定义12.Str_特征字符串, 1) = "" Then 自定义12.Str_特征字符串 = "无"
 
-                If 自定义扩展1.Str_特征字符串(0) = "" Then 自定义扩展1.Str_特征字符串 = "无"
-                If 自定义扩展2.Str_特征字符串(0) = "" Then 自定义扩展2.Str_特征字符串 = "无"
-                If 自定义扩展3.Str_特征字符串(0) = "" Then 自定义扩展3.Str_特征字符串 = "无"
-                If 自定义扩展4.Str_特征字符串(0) = "" Then 自定义扩展4.Str_特征字符串 = "无"
-                If 自定义扩展5.Str_特征字符串(0) = "" Then 自定义扩展5.Str_特征字符串 = "无"
-                If 自定义扩展6.Str_特征字符串(0) = "" Then 自定义扩展6.Str_特征字符串 = "无"
-                If 自定义扩展7.Str_特征字符串(0) = "" Then 自定义扩展7.Str_特征字符串 = "无"
-                If 自定义扩展8.Str_特征字符串(0) = "" Then 自定义扩展8.Str_特征字符串 = "无"
-                If 自定义扩展9.Str_特征字符串(0) = "" Then 自定义扩展9.Str_特征字符串 = "无"
-                If 自定义扩展10.Str_特征字符串(0) = "" Then 自定义扩展10.Str_特征字符串 = "无"
-                If 自定义扩展11.Str_特征字符串(0) = "" Then 自定义扩展11.Str_特征字符串 = "无"
-                If 自定义扩展12.Str_特征字符串(0) = "" Then 自定义扩展12.Str_特征字符串 = "无"
-                If 自定义扩展13.Str_特征字符串(0) = "" Then 自定义扩展13.Str_特征字符串 = "无"
-                If 自定义扩展14.Str_特征字符串(0) = "" Then 自定义扩展14.Str_特征字符串 = "无"
-                If 自定义扩展15.Str_特征字符串(0) = "" Then 自定义扩展15.Str_特征字符串 = "无"
-                If 自定义扩展16.Str_特征字符串(0) = "" Then 自定义扩展16.Str_特征字符串 = "无"
-                If 自定义扩展17.Str_特征字符串(0) = "" Then 自定义扩展17.Str_特征字符串 = "无"
-                If 自定义扩展18.Str_特征字符串(0) = "" Then 自定义扩展18.Str_特征字符串 = "无"
-                If 自定义扩展19.Str_特征字符串(0) = "" Then 自定义扩展19.Str_特征字符串 = "无"
-                If 自定义扩展20.Str_特征字符串(0) = "" Then 自定义扩展20.Str_特征字符串 = "无"
-                If 自定义扩展21.Str_特征字符串(0) = "" Then 自定义扩展21.Str_特征字符串 = "无"
-                If 自定义扩展22.Str_特征字符串(0) = "" Then 自定义扩展22.Str_特征字符串 = "无"
-                If 自定义扩展23.Str_特征字符串(0) = "" Then 自定义扩展23.Str_特征字符串 = "无"
-                If 自定义扩展24.Str_特征字符串(0) = "" Then 自定义扩展24.Str_特征字符串 = "无"
-                If 自定义扩展25.Str_特征字符串(0) = "" Then 自定义扩展25.Str_特征字符串 = "无"
-                If 自定义扩展26.Str_特征字符串(0) = "" Then 自定义扩展26.Str_特征字符串 = "无"
-                If 自定义扩展27.Str_特征字符串(0) = "" Then 自定义扩展27.Str_特征字符串 = "无"
-                If 自定义扩展28.Str_特征字符串(0) = "" Then 自定义扩展28.Str_特征字符串 = "无"
-                If 自定义扩展29.Str_特征字符串(0) = "" Then 自定义扩展29.Str_特征字符串 = "无"
-                If 自定义扩展30.Str_特征字符串(0) = "" Then 自定义扩展30.Str_特征字符串 = "无"
+                If Left(自定义扩展1.Str_特征字符串, 1) = "" Then 自定义扩展1.Str_特征字符串 = "无"
+                If Left(自定义扩展2.Str_特征字符串, 1) = "" Then 自定义扩展2.Str_特征字符串 = "无"
+                If Left(自定义扩展3.Str_特征字符串, 1) = "" Then 自定义扩展3.Str_特征字符串 = "无"
+                If Left(自定义扩展4.Str_特征字符串, 1) = "" Then 自定义扩展4.Str_特征字符串 = "无"
+                If Left(自定义扩展5.Str_特征字符串, 1) = "" Then 自定义扩展5.Str_特征字符串 = "无"
+                If Left(自定义扩展6.Str_特征字符串, 1) = "" Then 自定义扩展6.Str_特征字符串 = "无"
+                If Left(自定义扩展7.Str_特征字符串, 1) = "" Then 自定义扩展7.Str_特征字符串 = "无"
+                If Left(自定义扩展8.Str_特征字符串, 1) = "" Then 自定义扩展8.Str_特征字符串 = "无"
+                If Left(自定义扩展9.Str_特征字符串, 1) = "" Then 自定义扩展9.Str_特征字符串 = "无"
+                If Left(自定义扩展10.Str_特征字符串, 1) = "" Then 自定义扩展10.Str_特征字符串 = "无"
+                If Left(自定义扩展11.Str_特征字符串, 1) = "" Then 自定义扩展11.Str_特征字符串 = "无"
+                If Left(自定义扩展12.Str_特征字符串, 1) = "" Then 自定义扩展12.Str_特征字符串 = "无"
+                If Left(自定义扩展13.Str_特征字符串, 1) = "" Then 自定义扩展13.Str_特征字符串 = "无"
+                If Left(自定义扩展14.Str_特征字符串, 1) = "" Then 自定义扩展14.Str_特征字符串 = "无"
+                If Left(自定义扩展15.Str_特征字符串, 1) = "" Then 自定义扩展15.Str_特征字符串 = "无"
+                If Left(自定义扩展16.Str_特征字符串, 1) = "" Then 自定义扩展16.Str_特征字符串 = "无"
+                If Left(自定义扩展17.Str_特征字符串, 1) = "" Then 自定义扩展17.Str_特征字符串 = "无"
+                If Left(自定义扩展18.Str_特征字符串, 1) = "" Then 自定义扩展18.Str_特征字符串 = "无"
+                If Left(自定义扩展19.Str_特征字符串, 1) = "" Then 自定义扩展19.Str_特征字符串 = "无"
+                If Left(自定义扩展20.Str_特征字符串, 1) = "" Then 自定义扩展20.Str_特征字符串 = "无"
+                If Left(自定义扩展21.Str_特征字符串, 1) = "" Then 自定义扩展21.Str_特征字符串 = "无"
+                If Left(自定义扩展22.Str_特征字符串, 1) = "" Then 自定义扩展22.Str_特征字符串 = "无"
+                If Left(自定义扩展23.Str_特征字符串, 1) = "" Then 自定义扩展23.Str_特征字符串 = "无"
+                If Left(自定义扩展24.Str_特征字符串, 1) = "" Then 自定义扩展24.Str_特征字符串 = "无"
+                If Left(自定义扩展25.Str_特征字符串, 1) = "" Then 自定义扩展25.Str_特征字符串 = "无"
+                If Left(自定义扩展26.Str_特征字符串, 1) = "" Then 自定义扩展26.Str_特征字符串 = "无"
+                If Left(自定义扩展27.Str_特征字符串, 1) = "" Then 自定义扩展27.Str_特征字符串 = "无"
+                If Left(自定义扩展28.Str_特征字符串, 1) = "" Then 自定义扩展28.Str_特征字符串 = "无"
+                If Left(自定义扩展29.Str_特征字符串, 1) = "" Then 自定义扩展29.Str_特征字符串 = "无"
+                If Left(自定义扩展30.Str_特征字符串, 1) = "" Then 自定义扩展30.Str_特征字符串 = "无"
 
                 ' Rebuilt in the same order as the first build, so it reflects any "无" markers
                 ' set above.
-                Str_全部自定义特征字符串首字 = 自定义1.Str_特征字符串(0) & 自定义2.Str_特征字符串(0) & 自定义3.Str_特征字符串(0) _
-                & 自定义4.Str_特征字符串(0) & 自定义5.Str_特征字符串(0) & 自定义6.Str_特征字符串(0) _
-                 & 自定义7.Str_特征字符串(0) & 自定义8.Str_特征字符串(0) & 自定义9.Str_特征字符串(0) _
-                  & 自定义10.Str_特征字符串(0) & 自定义11.Str_特征字符串(0) & 自定义12.Str_特征字符串(0) _
-                   & 自定义扩展1.Str_特征字符串(0) & 自定义扩展2.Str_特征字符串(0) & 自定义扩展3.Str_特征字符串(0) _
-                    & 自定义扩展4.Str_特征字符串(0) & 自定义扩展5.Str_特征字符串(0) & 自定义扩展6.Str_特征字符串(0) _
-                     & 自定义扩展7.Str_特征字符串(0) & 自定义扩展8.Str_特征字符串(0) & 自定义扩展9.Str_特征字符串(0) _
-                      & 自定义扩展10.Str_特征字符串(0) & 自定义扩展11.Str_特征字符串(0) & 自定义扩展12.Str_特征字符串(0) _
-                     & 自定义扩展13.Str_特征字符串(0) & 自定义扩展14.Str_特征字符串(0) & 自定义扩展15.Str_特征字符串(0) _
-                      & 自定义扩展16.Str_特征字符串(0) & 自定义扩展17.Str_特征字符串(0) & 自定义扩展18.Str_特征字符串(0) _
-                       & 自定义扩展19.Str_特征字符串(0) & 自定义扩展20.Str_特征字符串(0) & 自定义扩展21.Str_特征字符串(0) _
-                      & 自定义扩展22.Str_特征字符串(0) & 自定义扩展23.Str_特征字符串(0) & 自定义扩展24.Str_特征字符串(0) _
-                       & 自定义扩展25.Str_特征字符串(0) & 自定义扩展26.Str_特征字符串(0) & 自定义扩展27.Str_特征字符串(0) _
-                        & 自定义扩展28.Str_特征字符串(0) & 自定义扩展29.Str_特征字符串(0) & 自定义扩展30.Str_特征字符串(0)
+                Str_全部自定义特征字符串首字 = Left(自定义1.Str_特征字符串, 1) & Left(自定义2.Str_特征字符串, 1) & Left(自定义3.Str_特征字符串, 1) _
+                & Left(自定义4.Str_特征字符串, 1) & Left(自定义5.Str_特征字符串, 1) & Left(自定义6.Str_特征字符串, 1) _
+                 & Left(自定义7.Str_特征字符串, 1) & Left(自定义8.Str_特征字符串, 1) & Left(自定义9.Str_特征字符串, 1) _
+                  & Left(自定义10.Str_特征字符串, 1) & Left(自定义11.Str_特征字符串, 1) & Left(自定义12.Str_特征字符串, 1) _
+                   & Left(自定义扩展1.Str_特征字符串, 1) & Left(自定义扩展2.Str_特征字符串, 1) & Left(自定义扩展3.Str_特征字符串, 1) _
+                    & Left(自定义扩展4.Str_特征字符串, 1) & Left(自定义扩展5.Str_特征字符串, 1) & Left(自定义扩展6.Str_特征字符串, 1) _
+                     & Left(自定义扩展7.Str_特征字符串, 1) & Left(自定义扩展8.Str_特征字符串, 1) & Left(自定义扩展9.Str_特征字符串, 1) _
+                      & Left(自定义扩展10.Str_特征字符串, 1) & Left(自定义扩展11.Str_特征字符串, 1) & Left(自定义扩展12.Str_特征字符串, 1) _
+                     & Left(自定义扩展13.Str_特征字符串, 1) & Left(自定义扩展14.Str_特征字符串, 1) & Left(自定义扩展15.Str_特征字符串, 1) _
+                      & Left(自定义扩展16.Str_特征字符串, 1) & Left(自定义扩展17.Str_特征字符串, 1) & Left(自定义扩展18.Str_特征字符串, 1) _
+                       & Left(自定义扩展19.Str_特征字符串, 1) & Left(自定义扩展20.Str_特征字符串, 1) & Left(自定义扩展21.Str_特征字符串, 1) _
+                      & Left(自定义扩展22.Str_特征字符串, 1) & Left(自定义扩展23.Str_特征字符串, 1) & Left(自定义扩展24.Str_特征字符串, 1) _
+                       & Left(自定义扩展25.Str_特征字符串, 1) & Left(自定义扩展26.Str_特征字符串, 1) & Left(自定义扩展27.Str_特征字符串, 1) _
+                        & Left(自定义扩展28.Str_特征字符串, 1) & Left(自定义扩展29.Str_特征字符串, 1) & Left(自定义扩展30.Str_特征字符串, 1)
             End If
 
         Catch ex As Exception
@@ -149,10 +149,11 @@ Partial Class ClsSet
     ''' </summary>
     Public Sub DB3通过Public_当前使用的格式保存(dir As String, ByRef 使用格式 As Struct_自定义格式)
         Try
-            ' A freshly created file has no Style table yet, so the lookup below finds no row.
+            ' A freshly created file gets its Style table, with every preset, from the full save.
             If File.Exists(dir) = False Then
                 '创建数据库
                 SQLite.SQLiteConnection.CreateFile(dir)
+                DB3所有字体段落格式保存(dir)
             End If
             Dim SqliteCom1 As SQLite.SQLiteCommand
             Dim connection As SQLite.SQLiteConnection
@@ -167,7 +168,7 @@ Partial Class ClsSet
             ' ExecuteScalar returns Nothing when no Style table exists. ToString then throws,
             ' the catch shows the failure message, and nothing is written.
             Dim Str表是否存在 As String = SqliteCom1.ExecuteScalar.ToString
-            ' The table must already exist. This method never creates it.
+            ' The table must already exist in a file that was there before the call.
             If Str表是否存在 = "Style" Then '表存在时
                 ' The row is keyed by 名称. Deleting before inserting keeps at most one row per
                 ' name after a successful save.

@@ -70,6 +70,7 @@ Public Class SettingsTests
         s.数字_2Ji.Boolean_段落添加制表位 = True
         s.数字_2Ji.Str_段落制表位位置 = "2"
         s.数字_2Ji.Str_段落制表位对齐 = "竖线"
+        s.自定义3.Str_特征字符串 = ""
         s.DB3保存参数_企业化设置(db)
         s.DB3保存参数_章与节(db)
         s.DB3保存参数_工具(db)
@@ -94,6 +95,27 @@ Public Class SettingsTests
         Assert.Equal("1.1", back.数字_2Ji.Str_特征字符串)
         Assert.Equal(Word.WdParagraphAlignment.wdAlignParagraphCenter, back.数字_2Ji.Word_Paragraphs.Alignment)
         Assert.Equal(Word.WdTabAlignment.wdAlignTabBar, back.数字_2Ji.Word_Paragraphs.TabStops(1).Alignment)
+        ' An empty custom marker becomes "无", so every marker keeps its place among the 42 first characters.
+        Assert.Equal("无", back.自定义3.Str_特征字符串)
+        Assert.Equal(42, back.Str_全部自定义特征字符串首字.Length)
+
+        ' The current format alone, saved to a file that is not there yet.
+        s.Public_当前使用的格式 = s.数字_3Ji
+        s.Public_当前使用的格式.Str_特征字符串 = "1.1.1"
+        Dim 新文件 = Path.Combine(Folder, "new.db3")
+        s.DB3通过Public_当前使用的格式保存(新文件, s.数字_3Ji)
+        back.最快DB3所有字体段落格式加载(新文件)
+        Assert.Equal("1.1.1", back.数字_3Ji.Str_特征字符串)
+    End Sub
+
+    <Fact>
+    Public Sub The_last_enterprise_setting_saved_to_XML_is_read_back()
+        Dim xml = Path.Combine(Folder, "enterprise.xml")
+        Dim s = NewSettings()
+        s.C_企业化设置.纠错报告_符号修正包括表格区域 = False
+        s.XML保存参数_企业化设置(xml)
+        Dim saved = New ClassAppSettings(xml).GetSetting("企业化设置")
+        Assert.Equal("False", s.单个_读取参数_企业化设置(saved, "|纠错报告_符号修正包括表格区域:"))
     End Sub
 
     <Fact>
