@@ -37,6 +37,7 @@ Partial Public Class ClsSet
         End If
         cmd = New System.Data.SQLite.SQLiteCommand()
         cmd.Connection = connection
+        Try
 
 
         ' The table is dropped on every save, so earlier rows are always discarded. A changed
@@ -202,6 +203,11 @@ Partial Public Class ClsSet
         ' The commit makes the inserted row visible. Until then, other connections to the file see
         ' the freshly created empty table.
         tran.Commit()
+        Finally
+            ' Disposing the connection also rolls back a transaction that was not committed.
+            cmd.Dispose()
+            connection.Dispose()
+        End Try
 
     End Sub
 

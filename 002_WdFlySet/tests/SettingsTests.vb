@@ -109,13 +109,22 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub The_last_enterprise_setting_saved_to_XML_is_read_back()
+    Public Sub Enterprise_settings_saved_to_XML_are_read_back()
         Dim xml = Path.Combine(Folder, "enterprise.xml")
         Dim s = NewSettings()
+        s.C_企业化设置.一键处理_设置脚注 = False
         s.C_企业化设置.纠错报告_符号修正包括表格区域 = False
         s.XML保存参数_企业化设置(xml)
-        Dim saved = New ClassAppSettings(xml).GetSetting("企业化设置")
-        Assert.Equal("False", s.单个_读取参数_企业化设置(saved, "|纠错报告_符号修正包括表格区域:"))
+        Dim back = NewSettings()
+        back.C_企业化设置.一键处理_设置脚注 = True
+        back.C_企业化设置.纠错报告_符号修正包括表格区域 = True
+        back.XML读取参数_企业化设置(xml)
+        Assert.False(back.C_企业化设置.一键处理_设置脚注)
+        ' The last value of the saved string.
+        Assert.False(back.C_企业化设置.纠错报告_符号修正包括表格区域)
+        ' A setting missing from the string takes its default.
+        Assert.Equal("-1", back.单个_读取参数_企业化设置("|用户信息:甲|", "|插入目录_自定义目录格式:"))
+        Assert.Equal("-1", back.单个_读取参数_企业化设置("|用户信息:甲|", "|纠错报告_数字间半角统一:"))
     End Sub
 
     <Fact>

@@ -321,8 +321,8 @@ Partial Public Class CAD
     End Function
 
     ''' <summary>
-    ''' Draws a two-vertex polyline across the shape's box from the bottom-right corner to the
-    ''' top-left corner, then adds any arrowheads and records it.
+    ''' Draws a two-vertex polyline across the shape's scaled box from the bottom-right corner to
+    ''' the top-left corner, then adds any arrowheads and records it.
     ''' </summary>
     Public Function 线条_唯一()
         Dim PointInsert() As Double '中线数组
@@ -331,10 +331,10 @@ Partial Public Class CAD
                 Dim ii As Double
                 Dim w, h As Double '获取图形大小信息
                 Dim ii2 As Double
-                ii = .Left
-                ii2 = -.Top
-                w = .Width
-                h = -.Height
+                ii = .Left * System.Convert.ToSingle(My.Settings.CAD_输出比例) + System.Convert.ToSingle(My.Settings.CAD_输出坐标X)
+                ii2 = -.Top * System.Convert.ToSingle(My.Settings.CAD_输出比例) + System.Convert.ToSingle(My.Settings.CAD_输出坐标Y)
+                w = .Width * System.Convert.ToSingle(My.Settings.CAD_输出比例)
+                h = -.Height * System.Convert.ToSingle(My.Settings.CAD_输出比例)
 
                 Dim VectLineColor As Drawing.Color
                 ' AddLightWeightPolyline takes flat X, Y pairs, so four doubles make two vertices.
@@ -364,7 +364,7 @@ Partial Public Class CAD
                         Case Microsoft.Office.Core.MsoArrowheadStyle.msoArrowheadStyleMixed, Microsoft.Office.Core.MsoArrowheadStyle.msoArrowheadNone
                             '没有箭头
                         Case Else
-                            线条箭头(PointInsert(0), PointInsert(1), PointInsert(2), PointInsert(3), 单个图形.Line.EndArrowheadStyle, 0, plineObj.Layer)
+                            线条箭头(PointInsert(2), PointInsert(3), PointInsert(0), PointInsert(1), 单个图形.Line.EndArrowheadStyle, 1, plineObj.Layer)
                     End Select
                     WFS.mController.ExcelListView(WFS.Cout_PB, "线条", 单个图形.Name, .Layer, .ObjectName, "", 10, Drawing.Color.FromArgb(CInt(VectLineColor.B), CInt(VectLineColor.G), CInt(VectLineColor.R)))
                 End With
@@ -378,8 +378,8 @@ Partial Public Class CAD
         Return plineObj
     End Function
     ''' <summary>
-    ''' Like 线条_唯一, but the line runs from top-right to bottom-left, the end arrowhead gets the
-    ''' reversed points, and there is no error handling.
+    ''' Like 线条_唯一, but the line runs from top-right to bottom-left at unscaled sheet
+    ''' coordinates, and there is no error handling.
     ''' </summary>
     Public Function 线条bak()
         Dim PointInsert(3) As Double '中线数组

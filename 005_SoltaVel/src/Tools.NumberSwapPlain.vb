@@ -49,13 +49,13 @@ Partial Public Class Tools
                             i = i + 1
                             lsAsc = Asc(lsRange.Characters.Item(i).Text)
                             Select Case lsAsc
-                                ' Digits 0 to 9 (48 to 57), spaces and the other listed codes are
-                                ' stepped over as part of the number.
-                                Case 48 To 57, &HFFFFA1A2, &H20
-                                ' Tabs, question marks and the other listed codes found between
-                                ' the number and the text are deleted, so the new separator sits
-                                ' right after the digits.
-                                Case &H3F, &H9, &HFFFFA1A4, &HFFFFA1A1
+                                ' Digits 0 to 9 (48 to 57) and the other listed code are stepped
+                                ' over as part of the number.
+                                Case 48 To 57, &HFFFFA1A2
+                                ' Spaces, tabs, question marks and the other listed codes found
+                                ' between the number and the text are deleted, so the new separator
+                                ' sits right after the digits.
+                                Case &H20, &H3F, &H9, &HFFFFA1A4, &HFFFFA1A1
                                     ' Deleting the character shifts the rest of the paragraph
                                     ' left, so i is stepped back and the next pass checks the same
                                     ' position again.
@@ -95,8 +95,8 @@ Partial Public Class Tools
                             i = i + 1
                             lsAsc = Asc(lsRange.Characters.Item(i).Text)
                             Select Case lsAsc
-                                Case 48 To 57, &HFFFFA1A2, &H20
-                                Case &H3F, &H9, &HFFFFA1A4, &HFFFFA1A1
+                                Case 48 To 57, &HFFFFA1A2
+                                Case &H20, &H3F, &H9, &HFFFFA1A4, &HFFFFA1A1
                                     lsRange.Characters(i).Text = "" : i = i - 1
                                 Case &H2E, &HFFFFA3AE
                                     If IsNumeric(lsRange.Characters.Item(i + 1).Text) = True Then
@@ -124,8 +124,8 @@ Partial Public Class Tools
                             i = i + 1
                             lsAsc = Asc(lsRange.Characters.Item(i).Text)
                             Select Case lsAsc
-                                Case 48 To 57, &HFFFFA1A2, &H20
-                                Case &H3F, &H9, &HFFFFA1A4, &HFFFFA1A1
+                                Case 48 To 57, &HFFFFA1A2
+                                Case &H20, &H3F, &H9, &HFFFFA1A4, &HFFFFA1A1
                                     lsRange.Characters(i).Text = "" : i = i - 1
                                 Case &H2E, &HFFFFA3AE
                                     If IsNumeric(lsRange.Characters.Item(i + 1).Text) = True Then
@@ -153,8 +153,8 @@ Partial Public Class Tools
                             i = i + 1
                             lsAsc = Asc(lsRange.Characters.Item(i).Text)
                             Select Case lsAsc
-                                Case 48 To 57, &HFFFFA1A2, &H20
-                                Case &H3F, &H9, &HFFFFA1A4, &HFFFFA1A1
+                                Case 48 To 57, &HFFFFA1A2
+                                Case &H20, &H3F, &H9, &HFFFFA1A4, &HFFFFA1A1
                                     lsRange.Characters(i).Text = "" : i = i - 1
                                 Case &H2E, &HFFFFA3AE
                                     If IsNumeric(lsRange.Characters.Item(i + 1).Text) = True Then
@@ -182,8 +182,8 @@ Partial Public Class Tools
                             i = i + 1
                             lsAsc = Asc(lsRange.Characters.Item(i).Text)
                             Select Case lsAsc
-                                Case 48 To 57, &HFFFFA1A2, &H20
-                                Case &H3F, &H9, &HFFFFA1A4, &HFFFFA1A1
+                                Case 48 To 57, &HFFFFA1A2
+                                Case &H20, &H3F, &H9, &HFFFFA1A4, &HFFFFA1A1
                                     lsRange.Characters(i).Text = "" : i = i - 1
                                 Case &H2E, &HFFFFA3AE
                                     If IsNumeric(lsRange.Characters.Item(i + 1).Text) = True Then
@@ -219,8 +219,8 @@ Partial Public Class Tools
                             i = i + 1
                             lsAsc = Asc(lsRange.Characters.Item(i).Text)
                             Select Case lsAsc
-                                Case 48 To 57, &HFFFFA1A2, &H20
-                                Case &H3F, &H9, &HFFFFA1A4, &HFFFFA1A1
+                                Case 48 To 57, &HFFFFA1A2
+                                Case &H20, &H3F, &H9, &HFFFFA1A4, &HFFFFA1A1
                                     lsRange.Characters(i).Text = "" : i = i - 1
                                 Case &H2E, &HFFFFA3AE
                                     If IsNumeric(lsRange.Characters.Item(i + 1).Text) = True Then
@@ -251,8 +251,8 @@ Partial Public Class Tools
                             i = i + 1
                             lsAsc = Asc(lsRange.Characters.Item(i).Text)
                             Select Case lsAsc
-                                Case 48 To 57, &HFFFFA1A2, &H20
-                                Case &H3F, &H9, &HFFFFA1A4, &HFFFFA1A1
+                                Case 48 To 57, &HFFFFA1A2
+                                Case &H20, &H3F, &H9, &HFFFFA1A4, &HFFFFA1A1
                                     lsRange.Characters(i).Text = "" : i = i - 1
                                 Case &H2E, &HFFFFA3AE
                                     If IsNumeric(lsRange.Characters.Item(i + 1).Text) = True Then
@@ -305,8 +305,8 @@ Partial Public Class Tools
                             i = i + 1
                             lsAsc = Asc(lsRange.Characters.Item(i).Text)
                             Select Case lsAsc
-                                Case 48 To 57, &HFFFFA1A2, &H20
-                                Case &H3F, &H9, &HFFFFA1A4, &HFFFFA1A1
+                                Case 48 To 57, &HFFFFA1A2
+                                Case &H20, &H3F, &H9, &HFFFFA1A4, &HFFFFA1A1
                                     lsRange.Characters(i).Text = "" : i = i - 1
                                 Case &H2E, &HFFFFA3AE
                                     If IsNumeric(lsRange.Characters.Item(i + 1).Text) = True Then

@@ -144,7 +144,7 @@ Public Class CadTests
     Public Sub 图形画入图纸_矩形椭圆箭头线文本框和组合()
         Dim 表 = 工作簿("<shape Rectangle 10 20 100 50>", "<shape Oval 150 20 80 40 fill=none>", "<shape line 10 150 110 100 line=1.5 end=Triangle>",
                        "<shape textbox 250 20 120 40 text=说明文字>", "<shape Rectangle 10 200 40 30 name=甲>", "<shape Rectangle 60 200 40 30 name=乙>",
-                       "<shape group name=组合 items=甲,乙>")
+                       "<shape group name=组合 items=甲,乙>", "<shape Mixed 10 250 100 50 end=Triangle>")
         设置("CAD_转化Excel表格") = False : 设置("CAD_限于选定区域") = False
         设置("CAD_输出比例") = 2D : 设置("CAD_输出坐标X") = 100D : 设置("CAD_输出坐标Y") = 50D
 
@@ -163,12 +163,16 @@ Public Class CadTests
         ' back into a solid triangle whose tip is its end.
         Assert.Contains(线, Function(l) l.Contains("lineweight=50") AndAlso l.Contains("closed=False points=(120,-250) (3"))
         Assert.Contains(图元("AcDbSolid"), Function(l) l.Contains(" (320,-150) "))
+        ' A line shape without nodes is drawn across its box from bottom right to top left, scaled and moved the same way,
+        ' with its end arrow at the top left.
+        Assert.Contains(线, Function(l) l.Contains("closed=False points=(320,-550) (1"))
+        Assert.Contains(图元("AcDbSolid"), Function(l) l.Contains(" (120,-450) "))
         ' Text box: its fill, frame and text on the text-box layer.
         Assert.Contains(图元("AcDbMText"), Function(l) l.Contains("layer=Excel_文本框") AndAlso l.Contains("insertion=(604,6) attachment=TopLeft width=240 height=16") AndAlso l.EndsWith("text=""说明文字"""))
         ' The group's two rectangles are drawn, and the group is put back together on the sheet.
         Assert.Contains(线, Function(l) l.EndsWith("points=(120,-410) (200,-410) (200,-350) (120,-350)"))
         Assert.Contains(线, Function(l) l.EndsWith("points=(220,-410) (300,-410) (300,-350) (220,-350)"))
-        Assert.Equal(5, 表.Shapes.Count)
+        Assert.Equal(6, 表.Shapes.Count)
         Assert.Equal(2, 表.Shapes.Item("组合").GroupItems.Count)
     End Sub
 

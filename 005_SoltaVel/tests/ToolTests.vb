@@ -88,6 +88,15 @@ Public Class 文字工具测试
     End Sub
 
     <Fact>
+    Public Sub 编号处理_数字加空格编号换成数字加点()
+        打开("1 第一项", "2 第二项")
+        设置("E_原数字编号") = WdFlySet.E_数字编号互换.主123
+        设置("E_新数字编号") = WdFlySet.E_数字编号互换.主123点
+        工具.INIT_Tools_段落工具_编号处理(WFS)
+        Assert.Equal("1.第一项" & vbCr & "2.第二项" & vbCr, 正文)
+    End Sub
+
+    <Fact>
     Public Sub 编号处理_方括号一后接正文数字换成圈号一()
         打开("[1]2号楼")
         设置("E_原数字编号") = WdFlySet.E_数字编号互换.方括号123
