@@ -135,7 +135,7 @@ Partial Public Class OneKey
                                             ElseIf WFS.英文_Tab.Boolean_是否处理 And InStr(UCase(Left(myRange.Text, 10)), "TAB") > 0 Then
                                                 Auto_段落样式_设置(myRange, 3, WFS.英文_Tab)
                                             ElseIf WFS.英文_Fig.Boolean_是否处理 And InStr(UCase(Left(myRange.Text, 10)), "FIGURE") > 0 Then
-                                                Auto_段落样式_设置(myRange, 5, WFS.英文_Fig)
+                                                Auto_段落样式_设置(myRange, 6, WFS.英文_Fig)
                                             ElseIf WFS.英文_Fig.Boolean_是否处理 And InStr(UCase(Left(myRange.Text, 10)), "FIG") > 0 Then
                                                 Auto_段落样式_设置(myRange, 3, WFS.英文_Fig)
                                             End If
